@@ -1,0 +1,4 @@
+Partial Public Class WizDisplay
+    Inherits WizardPanel.WizardPanel
+
+End Class

@@ -1,0 +1,16 @@
+Partial Public Class FullPanel
+
+    ''' <summary>
+    ''' Background panel; derived panels reach the title through lblTitle.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+End Class
