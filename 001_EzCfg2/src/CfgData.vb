@@ -341,6 +341,14 @@
         SHOW_STATS = &H1
     End Enum
 
+    ' Carburetor data filter (carbfilt, 2 bits).
+    Public Enum CARB_FILTER As Integer
+        Off = 0
+        Low = 1
+        Med = 2
+        High = 3
+    End Enum
+
     ' Added version 3.0  - Fuel Level Measurement technique, default is 0x00 (Auto Select)
     Public Enum FS_TYPE As Byte
         AUTO_SEL = &H0
@@ -1397,7 +1405,8 @@
     ' CHT Enables
     ' CHT_Enabled(n) - PROPERTY READ/WRITE
     ' True/False response where n corresponds to CHT channel (n = 1 through 9)
-    Public Function CHT_Enabled(ByVal Cyl As Integer) As Boolean
+    Public Property CHT_Enabled(ByVal Cyl As Integer) As Boolean
+        Get
         Select Case Cyl
             Case 0
                 ' Index 0 means any CHT enabled across cfg0 and cfg1. CHT1-5 live in cfg0 and
@@ -1422,11 +1431,9 @@
             Case 9
                 Return IIf((cfg1 And CfgData.Cfg1Bits.CHT9_Enable) <> 0, True, False)
         End Select
-    End Function
-    ''' <summary>
-    ''' Indices outside 1 to 9, including 0, change nothing.
-    ''' </summary>
-    Public Sub CHT_Enabled(ByVal Cyl As Integer, ByVal enabled As Boolean)
+        End Get
+        ' Indices outside 1 to 9, including 0, change nothing.
+        Set(ByVal enabled As Boolean)
         Select Case Cyl
             Case 1
                 SetBitVal(cfg0, CfgData.Cfg0Bits.CHT1_Enable, enabled)
@@ -1447,11 +1454,12 @@
             Case 9
                 SetBitVal(cfg1, CfgData.Cfg1Bits.CHT9_Enable, enabled)
         End Select
-    End Sub
+        End Set
+    End Property
 
-    Public Function EGT_Enabled(ByVal Cyl As Object) As Boolean
-        ' Cyl is an Object but is compared numerically as in the Integer setter. Indices outside 0
-        ' to 9 return False.
+    Public Property EGT_Enabled(ByVal Cyl As Integer) As Boolean
+        ' Indices outside 0 to 9 return False.
+        Get
         Select Case Cyl
             Case 0
                 Return IIf((cfg0 And CfgData.Cfg0Bits.EGT_Any_Enabled) <> 0, True, False)
@@ -1474,11 +1482,11 @@
             Case 9
                 Return IIf((cfg0 And CfgData.Cfg0Bits.EGT9_Enable) <> 0, True, False)
         End Select
-    End Function
-    Public Sub EGT_Enabled(ByVal Cyl As Integer, ByVal enabled As Boolean)
+        End Get
+        Set(ByVal enabled As Boolean)
         ' EGT enables are locked while this primary instrument has EGT_Primary set, unless auto
         ' loading. EGT_Primary reads False on a non-primary instrument, so those are never locked.
-        If EGT_Primary And Not Globals.AutoLoad Then Exit Sub
+        If EGT_Primary And Not Globals.AutoLoad Then Exit Property
         Select Case Cyl
             Case 1
                 SetBitVal(cfg0, CfgData.Cfg0Bits.EGT1_Enable, enabled)
@@ -1499,7 +1507,8 @@
             Case 9
                 SetBitVal(cfg0, CfgData.Cfg0Bits.EGT9_Enable, enabled)
         End Select
-    End Sub
+        End Set
+    End Property
 
     ' Amp1_Enable - PROPERTY READ/WRITE
     '  True/False response indicates whether or not Amp1 is installed

@@ -456,7 +456,7 @@ Public Class CfgReport
         End If
 
         If TurbineMode() Then
-            oal = EDM.GetLowLimit(TestType.Peak_RPM)
+            oal = EDM.GetLowLimit(TURB_DATA.Np_IDX)
             If EDM.Cfg.ITT_Enable Then w = w & "High ITT alarm:   " & EDM.Cfg.ITT_lim & EngDegreeUnits() & vbCrLf
             If EDM.Cfg.Torque_Enable Then w = w & "High Torque alarm:" & (EDM.Cfg.Torque_lim / 10).ToString("F", n) & vbCrLf
             If EDM.Cfg.Ng_Enable Then

@@ -284,6 +284,13 @@ Partial Public Class EDM9xx
         Next
     End Sub
 
+    ' Only the fuel quantity and fuel flow gauges change with the fuel units.
+    Private Sub ConvertGaugeUnits(ByVal g As Gauge, ByVal from_units As Integer, ByVal to_units As Integer)
+        Dim fuel_gauges() As Integer = IIf(Globals.TurbineMode, New Integer() {3, 6, 7, 8, 15, 16, 17, 19}, New Integer() {7, 12, 13, 18, 21, 23, 24, 25})
+        If g Is Nothing OrElse Array.IndexOf(fuel_gauges, CInt(g.DispCfg.limit_idx)) < 0 Then Return
+        ConvertRangeData(m_Limits(g.DispCfg.limit_idx), from_units, to_units)
+    End Sub
+
     Public Property FuelUnitsIndex() As Integer
         Get
             Return m_Cfg.units_idx
@@ -406,11 +413,14 @@ Partial Public Class EDM9xx
         End Get
     End Property
 
-    Public ReadOnly Property MainTankSize() As Integer
+    Public Property MainTankSize() As Integer
         Get
             Dim scale_multiplier As Integer = IIf(Globals.EDM.Cfg.units_idx > 0, 1, 10)
             Return m_Cfg.main_tank
         End Get
+        Set(ByVal value As Integer)
+            m_Cfg.main_tank = value
+        End Set
     End Property
 
     Public Property NeedFuelTable() As Boolean
@@ -565,16 +575,19 @@ Partial Public Class EDM9xx
                     If EDMReady() Then
                         MyStatus = "EDM found on " & Port.Name
                         Port.Close()
+                        m_Open = False
                         System.Threading.Thread.Sleep(1000)
                         Return Port.Name
                     Else
                         MyStatus = "EDM not found"
                         Port.Close()
+                        m_Open = False
                     End If
                 End If
             Catch ex As Exception
                 Try
                     Port.Close()
+                    m_Open = False
                 Catch
 
                 End Try
@@ -1394,6 +1407,30 @@ Partial Public Class EDM9xx
         Catch ex As Exception
             Return Nothing
         End Try
+
+    End Function
+
+    Public Function SetHighLimit(ByRef limit_idx As Integer, ByVal value As Integer) As Boolean
+
+        Try
+            Dim limit As LimitData = Globals.EDM.Limits(limit_idx)
+            Dim ndx As Integer = IIf(limit.RangeCnt > 2, limit.RangeCnt - 2, limit.RangeCnt - 1)
+
+            If limit(ndx) <> value Then
+                limit(ndx) = value
+                DisplayChanged = True
+            End If
+            ' The top point is raised to the new value when needed, so the points stay ascending.
+            If limit(limit.RangeCnt - 1) < value Then
+                limit(limit.RangeCnt - 1) = value
+                DisplayChanged = True
+            End If
+
+            Return SetHighLimit(limit_idx)
+        Catch ex As Exception
+            If (EzCfgPrefs.Prefs.DebugLevel And -1) <> 0 Then DbgOut(ex.ToString)
+        End Try
+        Return Nothing
 
     End Function
 

@@ -149,6 +149,7 @@ Public Class ExpertCfg
                         cbFP5.Checked = True
                 End Select
             End If
+            FPSensor = IIf(EDM.Cfg.FuelP_Enable, EDM.Cfg.FPTransducer, -1)
 
             'Differential Fuel Flow
             cbDifF.Checked = EDM.Cfg.Differential_Fuel_Enable
@@ -306,7 +307,7 @@ Public Class ExpertCfg
                 LockPrimaryCtl(cbMAP, EDM.Cfg.MAP_Primary)
 
                 LockPrimaryCtl(cbN1, EDM.Cfg.Ng_Primary)
-                LockPrimaryCtl(cbN2, EDM.Cfg.Np_Enable)
+                LockPrimaryCtl(cbN2, EDM.Cfg.Np_Primary)
 
                 LockPrimaryCtl(rbNo_OAT, EDM.Cfg.OAT_Primary)
 
@@ -499,7 +500,7 @@ Public Class ExpertCfg
         DbgOut("EDM.Cfg.CDT_Enable = " & EDM.Cfg.CDT_Enable)
         DbgOut("EDM.Cfg.CRB_Enable = " & EDM.Cfg.CRB_Enable)
         DbgOut("EDM.Cfg.IAT_Enable = " & EDM.Cfg.IAT_Enable)
-        DbgOut("CDT_LABEL = " & GetLabel(GenCfg.GAUGE.CHT2))
+        DbgOut("CDT_LABEL = " & GetLabel(MFD_MAP_IDX.CDT_MAP_IDX))
         DbgOut("CDT_is_CRB = " & EDM.CDT_is_CRB)
     End Sub
 
@@ -523,7 +524,7 @@ Public Class ExpertCfg
                 EDM.Cfg.CDT_Enable = False
             End If
 
-            EDM.Gauges(GenCfg.GAUGE.CHT2).Label = "CRB"
+            EDM.Gauges(MFD_MAP_IDX.CDT_MAP_IDX).Label = "CRB"
         Catch e As Exception
         End Try
     End Sub
@@ -543,7 +544,7 @@ Public Class ExpertCfg
                 EDM.Cfg.IAT_Enable = True
             End If
 
-            EDM.Gauges(GenCfg.GAUGE.CHT2).Label = "CDT"
+            EDM.Gauges(MFD_MAP_IDX.CDT_MAP_IDX).Label = "CDT"
 
         Catch e As Exception
 
@@ -560,7 +561,7 @@ Public Class ExpertCfg
                 SelectCDT()
                 ' The slot switches from CRB to CDT, so the CHT2 gauge gets its defaults reloaded.
                 If iCRB Then
-                    EDM.LoadGaugeDefaults(GenCfg.GAUGE.CHT2)
+                    EDM.LoadGaugeDefaults(MFD_MAP_IDX.CDT_MAP_IDX)
                 End If
             Else
                 ' Unchecking only clears the flag. The CHT2 label keeps its last value.
@@ -586,7 +587,7 @@ Public Class ExpertCfg
                 EDM.Cfg.IAT_Enable = False
                 cbIAT.Checked = False
                 If iCDT Then
-                    EDM.LoadGaugeDefaults(GenCfg.GAUGE.CHT2)
+                    EDM.LoadGaugeDefaults(MFD_MAP_IDX.CDT_MAP_IDX)
                 End If
             Else
                 EDM.Cfg.CRB_Enable = False
@@ -621,7 +622,7 @@ Public Class ExpertCfg
 
             ' Gauge defaults are reloaded only when the CHT2 slot changes between CDT and CRB.
             If iCRB = True Then
-                EDM.LoadGaugeDefaults(GenCfg.GAUGE.CHT2)
+                EDM.LoadGaugeDefaults(MFD_MAP_IDX.CDT_MAP_IDX)
                 EDM.DisplayChanged = True
             End If
 
@@ -871,8 +872,8 @@ Public Class ExpertCfg
 #Region " Fuel Pressure Probe Select "
 
     ''' <summary>
-    ''' The transducer last chosen through SetFPEnable, or -1 when none has been chosen. It is used
-    ''' to detect a click on the selected box.
+    ''' The transducer checked on the page (set by LoadProbeData and SetFPEnable), or -1 when none
+    ''' is. It is used to detect a click on the selected box.
     ''' </summary>
     Private FPSensor As Integer = -1
 
@@ -894,7 +895,7 @@ Public Class ExpertCfg
         ' the previous transducer. Deselecting never changes FPTransducer, so the next pick
         ' converts from the last transducer's scale.
         Dim convert_data As Object = EDM.Cfg.FPTransducer
-        f = EDM.Gauges(GenCfg.GAUGE.FP)
+        f = EDM.Gauges(IIf(TurbineMode(), TURB_DATA.FUEL_PRES_IDX, MFD_MAP_IDX.FUELP_MAP_IDX))
         ld = EDM.Limits(f.DispCfg.limit_idx)
 
         ' Every cbFP box fires on both check and uncheck. Without this guard, clearing the other

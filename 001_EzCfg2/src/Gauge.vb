@@ -111,9 +111,9 @@
                     ' By the bits listed in ToString, &H14 is Upper Blink plus Center Zero and
                     ' &H18 is Upper Blink plus Zero Floor. A zero top value or a negative bottom
                     ' value selects &H14.
-                    If m_limit.RangeValue(1) = 0 Then
+                    If m_limit.RangeData(1) = 0 Then
                         dp_loc = &H14
-                    ElseIf m_limit.RangeValue(0) < 0 Then
+                    ElseIf m_limit.RangeData(0) < 0 Then
                         dp_loc = &H14
                     Else
                         dp_loc = &H18
@@ -265,16 +265,16 @@
             If m_limit.RangeCnt < 2 Or m_limit.RangeCnt > 6 Then
                 ret_str &= "RANGE COUNT ERROR - Forcing to 0 - 100" & vbCrLf
                 m_limit.RangeCnt = 2
-                m_limit.RangeValue(0) = 0
-                m_limit.RangeValue(1) = 100
+                m_limit.RangeData(0) = 0
+                m_limit.RangeData(1) = 100
             End If
             ' One pass that swaps each out-of-order neighbour pair once: 30, 20, 10 becomes 20,
             ' 10, 30.
             For idx = 0 To m_limit.RangeCnt - 2
-                If m_limit.RangeValue(idx) > m_limit.RangeValue(idx + 1) Then
-                    Dim swap As Object = m_limit.RangeValue(idx + 1)
-                    m_limit.RangeValue(idx + 1) = m_limit.RangeValue(idx)
-                    m_limit.RangeValue(idx) = CShort(swap)
+                If m_limit.RangeData(idx) > m_limit.RangeData(idx + 1) Then
+                    Dim swap As Object = m_limit.RangeData(idx + 1)
+                    m_limit.RangeData(idx + 1) = m_limit.RangeData(idx)
+                    m_limit.RangeData(idx) = CShort(swap)
                     ret_str &= "RANGE DATA ERROR - Sorting" & vbCrLf
                 End If
             Next
@@ -294,9 +294,9 @@
             For idx = 0 To m_limit.RangeCnt - 1
                 ' With the decimal bit set, stored values are tenths: 1234 prints as 123.4.
                 If (m_DispCfg.dp_loc And &H1) > 0 Then
-                    ret_str &= (m_limit.RangeValue(idx) / 10).ToString
+                    ret_str &= (m_limit.RangeData(idx) / 10).ToString
                 Else
-                    ret_str &= m_limit.RangeValue(idx).ToString
+                    ret_str &= m_limit.RangeData(idx).ToString
                 End If
                 If idx < m_limit.RangeCnt - 1 Then
                     ret_str &= " <" & Me.ColorName(m_DispCfg.colors(idx)) & "> "
@@ -308,12 +308,12 @@
             If ((EzCfgPrefs.Prefs.DebugLevel And 1024) <> 0) Then
                 ' Show limits in contsructor format.
                 ret_str &= m_limit.RangeCnt.ToString & ", "
-                ret_str &= m_limit.RangeValue(0).ToString & ", "
-                ret_str &= m_limit.RangeValue(1).ToString & ", "
-                ret_str &= m_limit.RangeValue(2).ToString & ", "
-                ret_str &= m_limit.RangeValue(3).ToString & ", "
-                ret_str &= m_limit.RangeValue(4).ToString & ", "
-                ret_str &= m_limit.RangeValue(5).ToString & vbCrLf
+                ret_str &= m_limit.RangeData(0).ToString & ", "
+                ret_str &= m_limit.RangeData(1).ToString & ", "
+                ret_str &= m_limit.RangeData(2).ToString & ", "
+                ret_str &= m_limit.RangeData(3).ToString & ", "
+                ret_str &= m_limit.RangeData(4).ToString & ", "
+                ret_str &= m_limit.RangeData(5).ToString & vbCrLf
             End If
             ret_str &= "Units = "
             ' Units are a fixed 8 bytes, and zero bytes are skipped.
@@ -433,15 +433,15 @@
                     If m_limit.RangeCnt < 2 Or m_limit.RangeCnt > 6 Then
                         ret_str &= "RANGE COUNT ERROR - Forcing to 0 - 100" & ControlChars.CrLf
                         m_limit.RangeCnt = 2
-                        m_limit.RangeValue(0) = 0
-                        m_limit.RangeValue(1) = 100
+                        m_limit.RangeData(0) = 0
+                        m_limit.RangeData(1) = 100
                     End If
 
                     For idx = 0 To m_limit.RangeCnt - 2
-                        If m_limit.RangeValue(idx) > m_limit.RangeValue(idx + 1) Then
-                            Dim swap As Object = m_limit.RangeValue(idx + 1)
-                            m_limit.RangeValue(idx + 1) = m_limit.RangeValue(idx)
-                            m_limit.RangeValue(idx) = CShort(swap)
+                        If m_limit.RangeData(idx) > m_limit.RangeData(idx + 1) Then
+                            Dim swap As Object = m_limit.RangeData(idx + 1)
+                            m_limit.RangeData(idx + 1) = m_limit.RangeData(idx)
+                            m_limit.RangeData(idx) = CShort(swap)
                             ret_str &= ControlChars.CrLf & "RANGE DATA ERROR - Sorting" & ControlChars.CrLf
                         End If
                     Next
@@ -458,7 +458,7 @@
 
                     ret_str &= "Color Band Information:" + ControlChars.CrLf + "   "
                     For idx = 0 To m_limit.RangeCnt - 1
-                        temp = m_limit.RangeValue(idx)
+                        temp = m_limit.RangeData(idx)
                         If is_f_temp Then
                             ' F_to_C is applied to the raw stored value, before the tenths scaling
                             ' below.
@@ -500,23 +500,7 @@
             If m_Turbine Then
                 Exit Sub
             End If
-            Select Case m_DispCfg.data_idx
-                Case CByte(EngArg.EGT), _
-                CByte(EngArg.RPM), _
-                EngArg.CHT2, _
-                EngArg.LastEng, _
-                EngArg.MDI_BAT, _
-                EngArg.AIRTEMP
-                    m_HighAlarmReqd = True
-
-                Case EngArg.Torque, _
-                EngArg.NG, _
-                EngArg.NP, _
-                EngArg.ITT, _
-                EngArg.FUELQTY4
-
-                    m_HighAlarmReqd = True
-            End Select
+            If Globals.HighLimitRequired(m_DispCfg.data_idx) Then m_HighAlarmReqd = True
         Catch ex As Exception
 
         End Try
@@ -531,17 +515,7 @@
             If m_Turbine Then
                 Exit Sub
             End If
-            Select Case m_DispCfg.data_idx
-                Case EngArg.RPM, _
-                EngArg.MDI_BAT, _
-                EngArg.MDI_RPM, _
-                EngArg.MDI_HP
-                    m_LowAlarmReqd = True
-
-                Case EngArg.Torque, _
-                EngArg.ITT
-                    m_LowAlarmReqd = True
-            End Select
+            If Globals.LowLimitRequired(m_DispCfg.data_idx) Then m_LowAlarmReqd = True
         Catch ex As Exception
 
         End Try

@@ -34,11 +34,11 @@ Module Globals
     Private Sub EDM_ProgressBarChanged(ByVal value As Integer) Handles EDM.ProgressBarChanged
         If PageIndex = PageNames.CABLE_UP Then
             Dim wc As WizConnect = Pages(PageNames.CABLE_UP)
-            wc.ProgressBar1.Value = value
+            wc.ProgressBar1.Value = Math.Max(wc.ProgressBar1.Minimum, Math.Min(value, wc.ProgressBar1.Maximum))
         End If
         If PageIndex = PageNames.FINISH_UP Then
             Dim wc As WizSave = Pages(PageNames.FINISH_UP)
-            wc.SaveProgress.Value = value
+            wc.SaveProgress.Value = Math.Max(wc.SaveProgress.Minimum, Math.Min(value, wc.SaveProgress.Maximum))
         End If
         Application.DoEvents()
     End Sub
@@ -1390,7 +1390,7 @@ Module Globals
                 Case EngArg.OilPressure
                     Return EDM.Cfg.OILP_Lo_Primary
                 Case EngArg.FuelFlow
-                    Return EDM.Cfg.FP_LO_Primary
+                    Return EDM.Cfg.FFLW_Primary
                 Case Else
                     Return False
             End Select

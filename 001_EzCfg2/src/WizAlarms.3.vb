@@ -27,9 +27,9 @@ Partial Public Class WizAlarms
                 ' handler.
                 LoadingForm = True
                 If TurbineMode() Then
-                    LoadAlarmCtl(HiAmps, EDM.GetHighLimit(JDEV_VARS.JENG_AMP), Not OnDisplay(MFD_MAP_IDX.AMPS_MAP_IDX), EDM.Cfg.AMP1_Primary)
+                    LoadAlarmCtl(HiAmps, EDM.GetHighLimit(TURB_DATA.AMPS1_IDX), Not OnDisplay(MFD_MAP_IDX.AMPS_MAP_IDX), EDM.Cfg.AMP1_Primary)
                 Else
-                    LoadAlarmCtl(HiAmps, EDM.GetHighLimit(JDEV_VARS.JENG_AMP), Not OnDisplay(MFD_MAP_IDX.AMPS_MAP_IDX), EDM.Cfg.AMP1_Primary)
+                    LoadAlarmCtl(HiAmps, EDM.GetHighLimit(MFD_MAP_IDX.AMPS_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.AMPS_MAP_IDX), EDM.Cfg.AMP1_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -48,11 +48,11 @@ Partial Public Class WizAlarms
             If CtlLocked(HiBatt) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' In turbine mode the battery field is fed from the TIT 1 high limit and
-                    ' the TIT display slot, not from the battery sensor.
-                    LoadAlarmCtl(HiBatt, EDM.GetHighLimit(JDEV_VARS.JENG_TIT_1) / 10, Not OnDisplay(MFD_MAP_IDX.TIT_MAP_IDX), EDM.Cfg.BUS1_Hi_Primary)
+                    ' In turbine mode the battery limit is TURB_DATA 20, the number of the piston
+                    ' TIT display slot.
+                    LoadAlarmCtl(HiBatt, EDM.GetHighLimit(TURB_DATA.BATT1_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.TIT_MAP_IDX), EDM.Cfg.BUS1_Hi_Primary)
                 Else
-                    LoadAlarmCtl(HiBatt, EDM.GetHighLimit(JDEV_VARS.JENG_BAT_VOLT) / 10, Not OnDisplay(MFD_MAP_IDX.BAT_MAP_IDX), EDM.Cfg.BUS1_Hi_Primary)
+                    LoadAlarmCtl(HiBatt, EDM.GetHighLimit(MFD_MAP_IDX.BAT_MAP_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.BAT_MAP_IDX), EDM.Cfg.BUS1_Hi_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -73,10 +73,10 @@ Partial Public Class WizAlarms
             If CtlLocked(LowBatt) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' In turbine mode this reads the TIT 1 low limit, mirroring HiBatt.
-                    LoadAlarmCtl(LowBatt, EDM.GetLowLimit(JDEV_VARS.JENG_TIT_1) / 10, Not OnDisplay(MFD_MAP_IDX.TIT_MAP_IDX), EDM.Cfg.BUS1_Lo_Primary)
+                    ' In turbine mode this reads the turbine battery low limit, mirroring HiBatt.
+                    LoadAlarmCtl(LowBatt, EDM.GetLowLimit(TURB_DATA.BATT1_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.TIT_MAP_IDX), EDM.Cfg.BUS1_Lo_Primary)
                 Else
-                    LoadAlarmCtl(LowBatt, EDM.GetLowLimit(JDEV_VARS.JENG_BAT_VOLT) / 10, Not OnDisplay(MFD_MAP_IDX.BAT_MAP_IDX), EDM.Cfg.BUS1_Lo_Primary)
+                    LoadAlarmCtl(LowBatt, EDM.GetLowLimit(MFD_MAP_IDX.BAT_MAP_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.BAT_MAP_IDX), EDM.Cfg.BUS1_Lo_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -97,7 +97,7 @@ Partial Public Class WizAlarms
             If CtlLocked(HiCHT) Then
                 LoadingForm = True
                 ' This passes False instead of a display-map check, unlike most fields here.
-                LoadAlarmCtl(HiCHT, EDM.GetHighLimit(JDEV_VARS.JENG_CHT), False, EDM.Cfg.CHT_Primary)
+                LoadAlarmCtl(HiCHT, EDM.GetHighLimit(MFD_MAP_IDX.CHT_MAP_IDX), False, EDM.Cfg.CHT_Primary)
                 LoadingForm = False
             Else
                 ' The CHT limit is stored as entered, with no scaling.
@@ -114,7 +114,7 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiCLD) Then
                 LoadingForm = True
-                LoadAlarmCtl(HiCLD, EDM.GetHighLimit(JDEV_VARS.JENG_CLD), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.CLD_Primary)
+                LoadAlarmCtl(HiCLD, EDM.GetHighLimit(MFD_MAP_IDX.CLD_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.CLD_Primary)
                 LoadingForm = False
             Else
                 EDM.Cfg.hi_cld = HiCLD.Value
@@ -130,7 +130,7 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiDif) Then
                 LoadingForm = True
-                LoadAlarmCtl(HiDif, EDM.GetHighLimit(JDEV_VARS.JENG_DIF), Not OnDisplay(MFD_MAP_IDX.DIF_MAP_IDX), EDM.Cfg.DIF_Primary)
+                LoadAlarmCtl(HiDif, EDM.GetHighLimit(MFD_MAP_IDX.DIF_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.DIF_MAP_IDX), EDM.Cfg.DIF_Primary)
                 LoadingForm = False
             Else
                 EDM.Cfg.egt_dif = HiDif.Value
@@ -148,15 +148,15 @@ Partial Public Class WizAlarms
             If CtlLocked(LowEnd) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    Dim val = EDM.GetLowLimit(JDEV_VARS.JENG_CDT)
-                    ' A turbine CDT low limit of zero or less is treated as unset, and the
+                    Dim val = EDM.GetLowLimit(TURB_DATA.FUEL_END_IDX)
+                    ' A turbine endurance low limit of zero or less is treated as unset, and the
                     ' configured low_end is shown instead. For example, a limit of 0 with
                     ' low_end 300 shows 300.
                     LoadAlarmCtl(LowEnd, IIf(val > 0, val, EDM.Cfg.low_end), Not OnDisplay(MFD_MAP_IDX.CDT_MAP_IDX), EDM.Cfg.MIN_Primary)
                 Else
-                    ' Piston mode uses the EGT END low limit and END display slot. Turbine
-                    ' mode uses CDT instead.
-                    LoadAlarmCtl(LowEnd, EDM.GetLowLimit(JDEV_VARS.JENG_EGT_END), Not OnDisplay(MFD_MAP_IDX.END_MAP_IDX), EDM.Cfg.MIN_Primary)
+                    ' Piston mode uses the END low limit and END display slot. Turbine mode
+                    ' uses its own endurance index (2, the piston CDT number) instead.
+                    LoadAlarmCtl(LowEnd, EDM.GetLowLimit(MFD_MAP_IDX.END_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.END_MAP_IDX), EDM.Cfg.MIN_Primary)
                 End If
                 ' This runs while LoadingForm is still True. Replacing the loaded value with
                 ' the stored low_end therefore does not fire the store branch and write back
@@ -183,11 +183,11 @@ Partial Public Class WizAlarms
             If CtlLocked(LowRem) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' Turbine mode takes the OAT low limit and piston mode takes the torque
-                    ' low limit. Both are divided by the same units scale.
-                    LoadAlarmCtl(LowRem, EDM.GetLowLimit(JDEV_VARS.JENG_OAT) / sf, Not OnDisplay(MFD_MAP_IDX.OAT_MAP_IDX), EDM.Cfg.REM_Primary)
+                    ' Turbine fuel remaining is index 15 (the piston OAT number) and piston
+                    ' fuel remaining is 18. Both are divided by the same units scale.
+                    LoadAlarmCtl(LowRem, EDM.GetLowLimit(TURB_DATA.FUEL_REM_IDX) / sf, Not OnDisplay(MFD_MAP_IDX.OAT_MAP_IDX), EDM.Cfg.REM_Primary)
                 Else
-                    LoadAlarmCtl(LowRem, EDM.GetLowLimit(JDEV_VARS.JENG_TORQ) / sf, Not OnDisplay(MFD_MAP_IDX.REM_MAP_IDX), EDM.Cfg.REM_Primary)
+                    LoadAlarmCtl(LowRem, EDM.GetLowLimit(MFD_MAP_IDX.REM_MAP_IDX) / sf, Not OnDisplay(MFD_MAP_IDX.REM_MAP_IDX), EDM.Cfg.REM_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -216,11 +216,11 @@ Partial Public Class WizAlarms
             If CtlLocked(HiFP) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' In turbine mode the fuel pressure field uses the CLD high limit and CLD
-                    ' display slot. The transducer scale is not applied on this path.
-                    LoadAlarmCtl(HiFP, EDM.GetHighLimit(JDEV_VARS.JENG_CLD), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.FP_HI_Primary)
+                    ' In turbine mode the fuel pressure limit is index 4, the number of the
+                    ' piston CLD display slot. The transducer scale is not applied on this path.
+                    LoadAlarmCtl(HiFP, EDM.GetHighLimit(TURB_DATA.FUEL_PRES_IDX), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.FP_HI_Primary)
                 Else
-                    LoadAlarmCtl(HiFP, EDM.GetHighLimit(JDEV_VARS.JENG_FUEL_PRESS) / sf, Not OnDisplay(MFD_MAP_IDX.FUELP_MAP_IDX), EDM.Cfg.FP_HI_Primary)
+                    LoadAlarmCtl(HiFP, EDM.GetHighLimit(MFD_MAP_IDX.FUELP_MAP_IDX) / sf, Not OnDisplay(MFD_MAP_IDX.FUELP_MAP_IDX), EDM.Cfg.FP_HI_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -247,11 +247,11 @@ Partial Public Class WizAlarms
             If CtlLocked(LowFP) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' In turbine mode this reads the CLD low limit, with no transducer scale,
-                    ' as HiFP does.
-                    LoadAlarmCtl(LowFP, EDM.GetLowLimit(JDEV_VARS.JENG_CLD), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.FP_LO_Primary)
+                    ' In turbine mode this reads the turbine fuel pressure low limit, with no
+                    ' transducer scale, as HiFP does.
+                    LoadAlarmCtl(LowFP, EDM.GetLowLimit(TURB_DATA.FUEL_PRES_IDX), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.FP_LO_Primary)
                 Else
-                    LoadAlarmCtl(LowFP, EDM.GetLowLimit(JDEV_VARS.JENG_FUEL_PRESS) / sf, Not OnDisplay(MFD_MAP_IDX.FUELP_MAP_IDX), EDM.Cfg.FP_LO_Primary)
+                    LoadAlarmCtl(LowFP, EDM.GetLowLimit(MFD_MAP_IDX.FUELP_MAP_IDX) / sf, Not OnDisplay(MFD_MAP_IDX.FUELP_MAP_IDX), EDM.Cfg.FP_LO_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -268,23 +268,22 @@ Partial Public Class WizAlarms
     '*********************************************************************************
     Private Sub LowFF_ValueChanged() Handles LowFF.Changed
         Try
-            ' Units index 0 gives a scale of 10 and any other index gives 1. The scale is
-            ' applied only when showing the device limit on the locked path.
+            ' Units index 0 gives a scale of 10 and any other index gives 1, as in LowRem.
             Dim sf As Integer = 10
             If EDM.Cfg.units_idx > 0 Then sf = 1
             If LoadingForm Then Exit Sub
             If CtlLocked(LowFF) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' In turbine mode this fuel-flow field reads the CHT low limit and CHT
-                    ' display slot.
-                    LoadAlarmCtl(LowFF, EDM.GetLowLimit(JDEV_VARS.JENG_CHT) / sf, Not OnDisplay(MFD_MAP_IDX.CHT_MAP_IDX), EDM.Cfg.FFLW_Primary)
+                    ' In turbine mode fuel flow is index 3, the number of the piston CHT display
+                    ' slot.
+                    LoadAlarmCtl(LowFF, EDM.GetLowLimit(TURB_DATA.FUEL_FLOW_IDX) / sf, Not OnDisplay(MFD_MAP_IDX.CHT_MAP_IDX), EDM.Cfg.FFLW_Primary)
                 Else
-                    LoadAlarmCtl(LowFF, EDM.GetLowLimit(JDEV_VARS.JENG_FUEL_FLOW) / sf, Not OnDisplay(MFD_MAP_IDX.FF_MAP_IDX), EDM.Cfg.FFLW_Primary)
+                    LoadAlarmCtl(LowFF, EDM.GetLowLimit(MFD_MAP_IDX.FF_MAP_IDX) / sf, Not OnDisplay(MFD_MAP_IDX.FF_MAP_IDX), EDM.Cfg.FFLW_Primary)
                 End If
                 LoadingForm = False
             Else
-                EDM.Cfg.ff_lo = LowFF.Value
+                EDM.Cfg.ff_lo = LowFF.Value * sf
             End If
         Catch ex As Exception
 
@@ -300,7 +299,7 @@ Partial Public Class WizAlarms
             If CtlLocked(HiCDT) Then
                 LoadingForm = True
                 ' The CDT high limit is shown and stored without scaling.
-                LoadAlarmCtl(HiCDT, EDM.GetHighLimit(JDEV_VARS.JENG_CDT), Not OnDisplay(MFD_MAP_IDX.CDT_MAP_IDX), EDM.Cfg.CDT_Primary)
+                LoadAlarmCtl(HiCDT, EDM.GetHighLimit(MFD_MAP_IDX.CDT_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.CDT_MAP_IDX), EDM.Cfg.CDT_Primary)
                 LoadingForm = False
             Else
                 EDM.Cfg.cdt_limit = HiCDT.Value
@@ -316,7 +315,7 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiMAP) Then
                 LoadingForm = True
-                LoadAlarmCtl(HiMAP, EDM.GetHighLimit(JDEV_VARS.JENG_MAP) / 10, Not OnDisplay(MFD_MAP_IDX.MAP_MAP_IDX), EDM.Cfg.MAP_Primary)
+                LoadAlarmCtl(HiMAP, EDM.GetHighLimit(MFD_MAP_IDX.MAP_MAP_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.MAP_MAP_IDX), EDM.Cfg.MAP_Primary)
                 LoadingForm = False
             Else
                 ' Manifold pressure limits are held in tenths. An entry of 30 is stored as
@@ -334,7 +333,7 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(LowMAP) Then
                 LoadingForm = True
-                LoadAlarmCtl(LowMAP, EDM.GetLowLimit(JDEV_VARS.JENG_MAP) / 10, Not OnDisplay(MFD_MAP_IDX.MAP_MAP_IDX), EDM.Cfg.MAP_Primary)
+                LoadAlarmCtl(LowMAP, EDM.GetLowLimit(MFD_MAP_IDX.MAP_MAP_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.MAP_MAP_IDX), EDM.Cfg.MAP_Primary)
                 LoadingForm = False
             Else
                 ' This uses the same tenths scale as HiMAP.
@@ -355,9 +354,9 @@ Partial Public Class WizAlarms
                 If TurbineMode() Then
                     ' Turbine mode uses oil temperature sensor 1 with the LTL display slot.
                     ' Piston mode uses sensor 2 with the OIL display slot.
-                    LoadAlarmCtl(HiOilT, EDM.GetHighLimit(JDEV_VARS.JENG_OILT_1), Not OnDisplay(MFD_MAP_IDX.LTL_MAP_IDX), EDM.Cfg.OILT_Hi_Primary)
+                    LoadAlarmCtl(HiOilT, EDM.GetHighLimit(TURB_DATA.OILT_IDX), Not OnDisplay(MFD_MAP_IDX.LTL_MAP_IDX), EDM.Cfg.OILT_Hi_Primary)
                 Else
-                    LoadAlarmCtl(HiOilT, EDM.GetHighLimit(JDEV_VARS.JENG_OILT_2), Not OnDisplay(MFD_MAP_IDX.OIL_MAP_IDX), EDM.Cfg.OILT_Hi_Primary)
+                    LoadAlarmCtl(HiOilT, EDM.GetHighLimit(MFD_MAP_IDX.OIL_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.OIL_MAP_IDX), EDM.Cfg.OILT_Hi_Primary)
                 End If
                 ' As in LowEnd, this is assigned under LoadingForm. Showing the stored oilt_hi
                 ' here does not re-enter and overwrite the configuration.
@@ -379,9 +378,9 @@ Partial Public Class WizAlarms
                 LoadingForm = True
                 If TurbineMode() Then
                     ' This uses the same sensor and display-slot split as HiOilT.
-                    LoadAlarmCtl(LowOilT, EDM.GetLowLimit(JDEV_VARS.JENG_OILT_1), Not OnDisplay(MFD_MAP_IDX.LTL_MAP_IDX), EDM.Cfg.OILT_Lo_Primary)
+                    LoadAlarmCtl(LowOilT, EDM.GetLowLimit(TURB_DATA.OILT_IDX), Not OnDisplay(MFD_MAP_IDX.LTL_MAP_IDX), EDM.Cfg.OILT_Lo_Primary)
                 Else
-                    LoadAlarmCtl(LowOilT, EDM.GetLowLimit(JDEV_VARS.JENG_OILT_2), Not OnDisplay(MFD_MAP_IDX.OIL_MAP_IDX), EDM.Cfg.OILT_Lo_Primary)
+                    LoadAlarmCtl(LowOilT, EDM.GetLowLimit(MFD_MAP_IDX.OIL_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.OIL_MAP_IDX), EDM.Cfg.OILT_Lo_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -404,9 +403,9 @@ Partial Public Class WizAlarms
                 If TurbineMode() Then
                     ' Turbine mode uses the RTO oil pressure limit and RTL display slot.
                     ' Piston mode uses the plain oil pressure sensor.
-                    LoadAlarmCtl(HiOilP, EDM.GetHighLimit(JDEV_VARS.JENG_RTO_OILP), Not OnDisplay(MFD_MAP_IDX.RTL_MAP_IDX), EDM.Cfg.OILP_Hi_Primary)
+                    LoadAlarmCtl(HiOilP, EDM.GetHighLimit(TURB_DATA.OILP_IDX), Not OnDisplay(MFD_MAP_IDX.RTL_MAP_IDX), EDM.Cfg.OILP_Hi_Primary)
                 Else
-                    LoadAlarmCtl(HiOilP, EDM.GetHighLimit(JDEV_VARS.JENG_OILP), Not OnDisplay(MFD_MAP_IDX.OILP_MAP_IDX), EDM.Cfg.OILP_Hi_Primary)
+                    LoadAlarmCtl(HiOilP, EDM.GetHighLimit(MFD_MAP_IDX.OILP_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.OILP_MAP_IDX), EDM.Cfg.OILP_Hi_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -425,9 +424,9 @@ Partial Public Class WizAlarms
             If CtlLocked(LowOilP) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    LoadAlarmCtl(LowOilP, EDM.GetLowLimit(JDEV_VARS.JENG_RTO_OILP), Not OnDisplay(MFD_MAP_IDX.RTL_MAP_IDX), EDM.Cfg.OILP_Lo_Primary)
+                    LoadAlarmCtl(LowOilP, EDM.GetLowLimit(TURB_DATA.OILP_IDX), Not OnDisplay(MFD_MAP_IDX.RTL_MAP_IDX), EDM.Cfg.OILP_Lo_Primary)
                 Else
-                    LoadAlarmCtl(LowOilP, EDM.GetLowLimit(JDEV_VARS.JENG_OILP), Not OnDisplay(MFD_MAP_IDX.OILP_MAP_IDX), EDM.Cfg.OILP_Lo_Primary)
+                    LoadAlarmCtl(LowOilP, EDM.GetLowLimit(MFD_MAP_IDX.OILP_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.OILP_MAP_IDX), EDM.Cfg.OILP_Lo_Primary)
                 End If
                 LoadingForm = False
             Else
@@ -446,10 +445,10 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiRPM) Then
                 LoadingForm = True
-                LoadAlarmCtl(HiRPM, EDM.GetHighLimit(JDEV_VARS.JENG_RPM), Not OnDisplay(MFD_MAP_IDX.RPM_MAP_IDX), EDM.Cfg.RPM_Primary)
+                LoadAlarmCtl(HiRPM, EDM.GetHighLimit(MFD_MAP_IDX.RPM_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.RPM_MAP_IDX), EDM.Cfg.RPM_Primary)
                 LoadingForm = False
             Else
-                EDM.Cfg.rpm_hi = HiRPM.Value
+                EDM.Cfg.rpm_lim = HiRPM.Value
             End If
         Catch ex As Exception
 
@@ -465,7 +464,7 @@ Partial Public Class WizAlarms
             If CtlLocked(HiTIT) Then
                 LoadingForm = True
                 ' Like HiCHT, this passes False instead of checking the display map.
-                LoadAlarmCtl(HiTIT, EDM.GetHighLimit(JDEV_VARS.JENG_TIT_1), False, EDM.Cfg.TIT1_Primary)
+                LoadAlarmCtl(HiTIT, EDM.GetHighLimit(MFD_MAP_IDX.TIT_MAP_IDX), False, EDM.Cfg.TIT1_Primary)
                 LoadingForm = False
             Else
                 EDM.Cfg.hi_tit = HiTIT.Value
@@ -482,8 +481,8 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiITT) Then
                 LoadingForm = True
-                ' The ITT field reads the DIF high limit and DIF display slot.
-                LoadAlarmCtl(HiITT, EDM.GetHighLimit(JDEV_VARS.JENG_DIF), Not OnDisplay(MFD_MAP_IDX.DIF_MAP_IDX), EDM.Cfg.ITT_Primary)
+                ' ITT is turbine index 5, the number of the piston DIF display slot.
+                LoadAlarmCtl(HiITT, EDM.GetHighLimit(TURB_DATA.ITT_IDX), Not OnDisplay(MFD_MAP_IDX.DIF_MAP_IDX), EDM.Cfg.ITT_Primary)
                 LoadingForm = False
             Else
                 EDM.Cfg.ITT_lim = HiITT.Value
@@ -500,12 +499,12 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiTorque) Then
                 LoadingForm = True
-                ' The device torque limit is divided by 10 for display and uses the REM
-                ' display slot.
-                LoadAlarmCtl(HiTorque, EDM.GetHighLimit(JDEV_VARS.JENG_TORQ) / 10, Not OnDisplay(MFD_MAP_IDX.REM_MAP_IDX), EDM.Cfg.TORQ_Primary)
+                ' The device torque limit is held in tenths: divided by 10 for display and
+                ' multiplied back when stored. It uses the REM display slot.
+                LoadAlarmCtl(HiTorque, EDM.GetHighLimit(TURB_DATA.TORQUE_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.REM_MAP_IDX), EDM.Cfg.TORQ_Primary)
                 LoadingForm = False
             Else
-                EDM.Cfg.Torque_lim = HiTorque.Value
+                EDM.Cfg.Torque_lim = HiTorque.Value * 10
             End If
         Catch ex As Exception
 
@@ -520,12 +519,11 @@ Partial Public Class WizAlarms
             If LoadingForm Then Exit Sub
             If CtlLocked(HiNg) Then
                 LoadingForm = True
-                ' NG limits are divided by 10 on the locked path and use the HCHT display
-                ' slot.
-                LoadAlarmCtl(HiNg, EDM.GetHighLimit(JDEV_VARS.JENG_NG) / 10, Not OnDisplay(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.Cfg.Ng_Primary)
+                ' NG limits are held in tenths, as torque is, and use the HCHT display slot.
+                LoadAlarmCtl(HiNg, EDM.GetHighLimit(TURB_DATA.Ng_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.Cfg.Ng_Primary)
                 LoadingForm = False
             Else
-                EDM.Cfg.Ng_hi_lim = HiNg.Value
+                EDM.Cfg.Ng_hi_lim = HiNg.Value * 10
             End If
         Catch ex As Exception
         End Try
@@ -538,10 +536,10 @@ Partial Public Class WizAlarms
                 LoadingForm = True
                 ' The low NG limit shares the high NG field's primary flag and HCHT display
                 ' slot.
-                LoadAlarmCtl(LowNg, EDM.GetLowLimit(JDEV_VARS.JENG_NG) / 10, Not OnDisplay(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.Cfg.Ng_Primary)
+                LoadAlarmCtl(LowNg, EDM.GetLowLimit(TURB_DATA.Ng_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.Cfg.Ng_Primary)
                 LoadingForm = False
             Else
-                EDM.Cfg.Ng_lo_lim = LowNg.Value
+                EDM.Cfg.Ng_lo_lim = LowNg.Value * 10
             End If
         Catch ex As Exception
         End Try
@@ -555,7 +553,7 @@ Partial Public Class WizAlarms
             If CtlLocked(HiNp) Then
                 LoadingForm = True
                 ' NP uses the HP display slot and is shown without scaling.
-                LoadAlarmCtl(HiNp, EDM.GetHighLimit(JDEV_VARS.JENG_NP), Not OnDisplay(MFD_MAP_IDX.HP_MAP_IDX), EDM.Cfg.Np_Primary)
+                LoadAlarmCtl(HiNp, EDM.GetHighLimit(TURB_DATA.Np_IDX), Not OnDisplay(MFD_MAP_IDX.HP_MAP_IDX), EDM.Cfg.Np_Primary)
                 LoadingForm = False
             Else
                 EDM.Cfg.Np_lim = HiNp.Value

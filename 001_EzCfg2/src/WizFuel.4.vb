@@ -624,12 +624,14 @@ Partial Public Class WizFuel
 
             ' Falls back to splitting the main tank in two when TankCount throws.
             Try
-                tank_size = MainTankSize / TankCount()
+                tank_size = EDM.MainTankSize / TankCount()
             Catch ex As Exception
-                tank_size = MainTankSize / 2
+                tank_size = EDM.MainTankSize / 2
             End Try
 
-            If cbLTank.Checked And _lrdg > 0 Then
+            ' Forward and aft tanks read on the left and right channels. A tank that is off is
+            ' skipped without a message.
+            If (cbLTank.Checked Or cbForwardTank.Checked) And _lrdg > 0 Then
                 lrdg = _lrdg
                 ' Gallons already entered are kept. Only an empty point gets a value proportional
                 ' to its position.
@@ -640,10 +642,10 @@ Partial Public Class WizFuel
                     lgal = CDbl((LTankSize.Value * level) / max_lvl)
                 End If
                 EDM.CfgDataChanged = True
-            Else
+            ElseIf cbLTank.Checked Or cbForwardTank.Checked Then
                 MessageBox.Show("Failed to read left fuel levels.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
-            If cbRTank.Checked And _rrdg > 0 Then
+            If (cbRTank.Checked Or cbAftTank.Checked) And _rrdg > 0 Then
                 rrdg = _rrdg
                 If rgal = 0 Then
                     If RTankSize.Value = 0 Then
@@ -652,7 +654,7 @@ Partial Public Class WizFuel
                     rgal = CDbl((RTankSize.Value * level) / max_lvl)
                 End If
                 EDM.CfgDataChanged = True
-            Else
+            ElseIf cbRTank.Checked Or cbAftTank.Checked Then
                 MessageBox.Show("Failed to read right fuel levels.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception

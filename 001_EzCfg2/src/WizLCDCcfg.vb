@@ -31,7 +31,7 @@ Public Class WizLCDCcfg
         LoadingForm = True
         cbStats.Checked = EDM.Cfg.ShowStats
         cbSmoothing.Checked = EDM.Cfg.NoSmoothing
-        cbGrobDisplay.Checked = EDM.Cfg.GROB_Display
+        cbGrobDisplay.Checked = EDM.Cfg.MIRORO_Display
         cbClock.Checked = EDM.Cfg.Display12HourClock
         cbDbgMsgs.Checked = EDM.Cfg.DisplayDebug
         cbForeAft.Checked = EDM.Cfg.DisplayForeAftTanks
@@ -68,7 +68,13 @@ Public Class WizLCDCcfg
 
     Private Sub cbGrobDisplay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbGrobDisplay.CheckedChanged
         If Not LoadingForm Then
-            EDM.Cfg.GROB_Display = cbGrobDisplay.Checked
+            EDM.Cfg.MIRORO_Display = cbGrobDisplay.Checked
+        End If
+    End Sub
+
+    Private Sub cbClock_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbClock.CheckedChanged
+        If Not LoadingForm Then
+            EDM.Cfg.Display12HourClock = cbClock.Checked
         End If
     End Sub
 

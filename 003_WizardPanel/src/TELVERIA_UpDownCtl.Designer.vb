@@ -32,6 +32,9 @@ Partial Public Class TELVERIA_UpDownCtl
         '
         'TELVERIA_UpDownCtl
         '
+        ' Explicit colours: an unset colour reads the parent's, whose overrides read this one.
+        Me.UpDownCtl.BackColor = System.Drawing.SystemColors.Window
+        Me.UpDownCtl.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Controls.Add(Me.UpDownCtl)
         Me.Name = "TELVERIA_UpDownCtl"
         Me.Size = New System.Drawing.Size(64, 20)

@@ -90,7 +90,7 @@ Public Class TimePicker
 
     Private Sub SetValue(ByVal valuestr As String)
         Try
-            Dim t As DateTime = CDate(Today.ToShortDateString & "#" & valuestr & "#")
+            Dim t As DateTime = CDate(Today.ToShortDateString & " " & valuestr)
             m_Offset = m_Value.Subtract(t)
         Catch ex As Exception
 

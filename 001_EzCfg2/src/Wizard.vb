@@ -1,0 +1,142 @@
+''' <summary>
+''' Main window. Hosts the pages of Globals.Pages directly in its Controls, one at a time, and
+''' keeps Globals.PageIndex equal to the page shown.
+''' </summary>
+Public Class Wizard
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents mnuApplication As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuExpert As System.Windows.Forms.MenuItem
+    Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
+    Friend WithEvents lblChanged As System.Windows.Forms.Label
+    Friend WithEvents btnPrev As System.Windows.Forms.Button
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents btnFinish As System.Windows.Forms.Button
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu
+        Me.mnuApplication = New System.Windows.Forms.MenuItem
+        Me.mnuExpert = New System.Windows.Forms.MenuItem
+        Me.StatusBar1 = New System.Windows.Forms.StatusBar
+        Me.lblChanged = New System.Windows.Forms.Label
+        Me.btnPrev = New System.Windows.Forms.Button
+        Me.btnNext = New System.Windows.Forms.Button
+        Me.btnFinish = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        Me.MainMenu1.MenuItems.Add(Me.mnuApplication)
+        Me.mnuApplication.Text = "&Application"
+        Me.mnuApplication.MenuItems.Add(Me.mnuExpert)
+        Me.mnuExpert.Text = "&Expert Configuration"
+        Me.StatusBar1.Text = "Ready"
+        Me.lblChanged.ForeColor = System.Drawing.Color.Red
+        Me.lblChanged.Location = New System.Drawing.Point(8, 324)
+        Me.lblChanged.Size = New System.Drawing.Size(200, 24)
+        Me.lblChanged.Text = "Configuration changed"
+        Me.lblChanged.Visible = False
+        Me.btnPrev.Location = New System.Drawing.Point(296, 320)
+        Me.btnPrev.Size = New System.Drawing.Size(80, 24)
+        Me.btnPrev.Text = "< &Back"
+        Me.btnNext.Location = New System.Drawing.Point(376, 320)
+        Me.btnNext.Size = New System.Drawing.Size(80, 24)
+        Me.btnNext.Text = "&Start"
+        Me.btnFinish.Location = New System.Drawing.Point(464, 320)
+        Me.btnFinish.Size = New System.Drawing.Size(80, 24)
+        Me.btnFinish.Text = "&Finish"
+        Me.ClientSize = New System.Drawing.Size(552, 378)
+        Me.Controls.Add(Me.lblChanged)
+        Me.Controls.Add(Me.btnPrev)
+        Me.Controls.Add(Me.btnNext)
+        Me.Controls.Add(Me.btnFinish)
+        Me.Controls.Add(Me.StatusBar1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.Menu = Me.MainMenu1
+        Me.Text = "EzCfg2"
+        Me.ResumeLayout(False)
+    End Sub
+
+    ''' <summary>
+    ''' Adds the pages of Globals.Pages to the window and shows the welcome page.
+    ''' </summary>
+    Public Sub AddPages()
+        For Each page As UserControl In Pages
+            If page Is Nothing Then Continue For
+            page.Location = New System.Drawing.Point(8, 8)
+            page.Visible = False
+            Me.Controls.Add(page)
+        Next
+        mnuExpert.Checked = EzCfgPrefs.Prefs.ExpertMode
+        ShowPage(PageNames.WELCOME)
+    End Sub
+
+    ' The expert pages are part of the walk only in expert mode.
+    Private Function InWalk(ByVal idx As Integer) As Boolean
+        If idx < 0 Or idx >= PageNames.MAX_PAGES Then Return False
+        If Pages(idx) Is Nothing Then Return False
+        Select Case idx
+            Case PageNames.PROBE_CFG, PageNames.CAL_INFO, PageNames.LCD_CFG
+                Return EzCfgPrefs.Prefs.ExpertMode
+        End Select
+        Return True
+    End Function
+
+    ' The next page of the walk in direction dir (+1 or -1), or -1 when there is none.
+    Private Function NextPage(ByVal dir As Integer) As Integer
+        Dim idx As Integer = PageIndex + dir
+        Do While idx >= 0 And idx < PageNames.MAX_PAGES
+            If InWalk(idx) Then Return idx
+            idx += dir
+        Loop
+        Return -1
+    End Function
+
+    Public Sub ShowPage(ByVal idx As Integer)
+        If Not Pages(PageIndex) Is Nothing Then Pages(PageIndex).Visible = False
+        PageIndex = idx
+        Pages(idx).Visible = True
+        Pages(idx).BringToFront()
+        btnNext.Text = IIf(idx = PageNames.WELCOME, "&Start", "&Next >")
+        btnPrev.Enabled = NextPage(-1) >= 0
+        btnNext.Enabled = NextPage(1) >= 0
+        btnFinish.Enabled = True
+        Select Case idx
+            Case PageNames.CABLE_UP
+                btnNext.Enabled = Not EDM.Offline
+            Case PageNames.PROBE_CFG
+                CType(Pages(idx), ExpertCfg).LoadProbeData()
+            Case PageNames.ALARM_INFO
+                CType(Pages(idx), WizAlarms).LoadAlarms()
+            Case PageNames.LCD_CFG
+                CType(Pages(idx), WizLCDCcfg).LoadData()
+        End Select
+    End Sub
+
+    Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
+        Dim idx As Integer = NextPage(1)
+        If idx >= 0 Then ShowPage(idx)
+    End Sub
+
+    Private Sub btnPrev_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrev.Click
+        Dim idx As Integer = NextPage(-1)
+        If idx >= 0 Then ShowPage(idx)
+    End Sub
+
+    Private Sub btnFinish_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFinish.Click
+        If PageIndex <> PageNames.FINISH_UP Then ShowPage(PageNames.FINISH_UP)
+        CType(Pages(PageNames.FINISH_UP), WizSave).Save()
+    End Sub
+
+    Private Sub mnuExpert_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExpert.Click
+        EzCfgPrefs.Prefs.ExpertMode = Not EzCfgPrefs.Prefs.ExpertMode
+        mnuExpert.Checked = EzCfgPrefs.Prefs.ExpertMode
+        EzCfgPrefs.Save()
+        ShowPage(PageIndex)
+    End Sub
+
+End Class

@@ -1,0 +1,26 @@
+Imports EzCfg2
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub StartShowsWizardAndWalksItsPages()
+        Dim w As Wizard = Program.Start()
+        w.Show()
+        Assert.Same(w, WizardForm)
+        Assert.Equal(PageNames.WELCOME, CType(PageIndex, PageNames))
+        Assert.True(Pages(PageNames.WELCOME).Visible)
+        ' Start goes to the Connect page, where Next waits for an instrument.
+        w.btnNext.PerformClick()
+        Assert.Equal(PageNames.CABLE_UP, CType(PageIndex, PageNames))
+        Assert.Same(w, Pages(PageNames.CABLE_UP).Parent)
+        Assert.False(w.btnNext.Enabled)
+        w.btnPrev.PerformClick()
+        Assert.Equal(PageNames.WELCOME, CType(PageIndex, PageNames))
+        ' Finish goes to the Save page, which refuses to write without an instrument.
+        w.btnFinish.PerformClick()
+        Assert.Equal(PageNames.FINISH_UP, CType(PageIndex, PageNames))
+        Assert.False(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
+        w.Close()
+    End Sub
+
+End Class
