@@ -708,7 +708,7 @@ Partial Public Class EDM9xx
                         End Try
                         If clAutoSN > 0 Then
                             If Not SetSN(clAutoSN) Then
-                                MyStatus = "Failed to set serial number.  SN must be a number between 1 and 65535"
+                                MyStatus = "Failed to set serial number.  SN must be a number between 1 and 32767"
                                 Port.Close()
                                 ReadingEDM = False
                                 Return False

@@ -149,7 +149,7 @@ Public Class ExpertCal
             lblFFVer.Text = "Fuel Flow: " & IIf(EDM.FFVersion > 0, EDM.FFVersion, "N/A")
             lblDspVer.Text = "Display: " & IIf(EDM.DspVersion > 0, EDM.DspVersion, "N/A")
             Dim myFileVersionInfo As System.Diagnostics.FileVersionInfo
-            myFileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(".\EzCfg2.exe")
+            myFileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
             lblEzCfgVer.Text = "EzConfig II: " & CStr(myFileVersionInfo.FileMajorPart) & "." & myFileVersionInfo.FileMinorPart & "." & myFileVersionInfo.FileBuildPart
         Catch ex As Exception
 

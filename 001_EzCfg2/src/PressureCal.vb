@@ -70,7 +70,7 @@ Partial Public Class PressureCal
 
         Try
             ' Only units below this version number get map_val written here. The button below
-            ' passes the MAP value to CalibrateMAP for every unit.
+            ' passes the MAP value (the torque value on a turbine unit) to CalibrateMAP.
             If EDM.FullVersion < 107855 Then
                 EDM.Cfg.map_val = Decimal.Multiply(MAPSetting.Value, 10)
             End If
@@ -121,7 +121,7 @@ Partial Public Class PressureCal
             UpdateStatus("Calibrating pressures")
 
             ' If CalibrateMAP returns False, no message is shown and the form still closes.
-            If EDM.CalibrateMAP(Decimal.Multiply(MAPSetting.Value, 10)) Then
+            If EDM.CalibrateMAP(Decimal.Multiply(IIf(TurbineMode(), TRQSetting.Value, MAPSetting.Value), 10)) Then
 
                 Threading.Thread.Sleep(4000)
                 EDM.Close()

@@ -63,8 +63,6 @@ Module ScaleUtils
         Dim MaxLimit As Integer = 9
         Dim Round As Integer = favored_major
 
-        Remainder = (AbsSpan Mod favored_major)
-
         If Type = GAUGE_TYPE.MAP Or Type = GAUGE_TYPE.RPM Then
             MaxLimit = 10
         Else
@@ -72,8 +70,9 @@ Module ScaleUtils
         End If
         Do
             ' Assigning to Integer rounds half to even (7.5 gives 8). The check below turns a
-            ' round-down into a ceiling.
+            ' round-down into a ceiling; the remainder is taken for the step of this pass.
             tmp = AbsSpan / favored_major
+            Remainder = (AbsSpan Mod favored_major)
             If Remainder Then
 
                 'the clean MajorOK will have a RMTest value of 0 or very close to 0.  If candidate

@@ -1,7 +1,7 @@
 Public Class TypeReset
     Inherits System.Windows.Forms.Form
 
-    Public daModels As OleDb.OleDbDataAdapter
+    Public daModels As Mono.Data.Sqlite.SqliteDataAdapter
 
 #Region " Windows Form Designer generated code "
 

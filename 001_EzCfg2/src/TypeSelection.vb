@@ -10,8 +10,8 @@ Partial Public Class TypeSelection
 
     End Sub
 
-    Public daModels As System.Data.OleDb.OleDbDataAdapter
-    Public daMfrs As System.Data.OleDb.OleDbDataAdapter
+    Public daModels As Mono.Data.Sqlite.SqliteDataAdapter
+    Public daMfrs As Mono.Data.Sqlite.SqliteDataAdapter
 
     Private AC_Type As String
 

@@ -7,13 +7,13 @@ Partial Public Class WizAircraft
     Inherits WizardPanel.WizardPanel
 
     Friend WithEvents TailNo As System.Windows.Forms.TextBox
-    Friend WithEvents daManufacturers As System.Data.OleDb.OleDbDataAdapter
+    Friend WithEvents daManufacturers As Mono.Data.Sqlite.SqliteDataAdapter
     Friend WithEvents DsManufacturers1 As EzCfg2.dsManufacturers
-    Friend WithEvents daModelSpecs As System.Data.OleDb.OleDbDataAdapter
+    Friend WithEvents daModelSpecs As Mono.Data.Sqlite.SqliteDataAdapter
     Friend WithEvents DsModelSpecs1 As EzCfg2.dsModelSpecs
     Friend WithEvents NonPrimaryMsg As System.Windows.Forms.Label
     Friend WithEvents EDMHobs As System.Windows.Forms.Label
-    Friend WithEvents daEngineData As System.Data.OleDb.OleDbDataAdapter
+    Friend WithEvents daEngineData As Mono.Data.Sqlite.SqliteDataAdapter
     Friend WithEvents DsEngineData1 As EzCfg2.dsEngineData
     Friend WithEvents PrimaryPanel As System.Windows.Forms.Panel
     Friend WithEvents tbModel As System.Windows.Forms.Label
@@ -499,7 +499,7 @@ Partial Public Class WizAircraft
 
 
     ' We used to prohibit tail numbers shorter than 3 chars but that changed with new ICAO regs
-    Private Sub TailNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TailNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TailNo.TextChanged
         If LoadingData Then Return
 
         ' Clearing the box leaves the stored tail number unchanged. Valid still rejects the empty
@@ -508,5 +508,48 @@ Partial Public Class WizAircraft
             EDM.TailNumber = TailNo.Text
         End If
     End Sub
+
+    ' Showing the count the instrument already has writes nothing, so LoadData leaves the probes
+    ' as read; a count from the engine data or the user's pick is written.
+    Private Sub NumberOfCyls_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumberOfCyls.SelectedIndexChanged
+        If NumberOfCyls.Text <> EDM.Cylinders.ToString Then EDM.Cylinders = CInt(NumberOfCyls.Text)
+    End Sub
+
+    Private Sub cbLeftEngine_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbLeftEngine.CheckedChanged
+        EDM.Cfg.TwinLeft = cbLeftEngine.Checked
+    End Sub
+
+    Private Sub cbRightEngine_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbRightEngine.CheckedChanged
+        EDM.Cfg.TwinRight = cbRightEngine.Checked
+    End Sub
+
+    Private Sub Hobs_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericAirHobs.ValueChanged, NumericEngHobs.ValueChanged
+        If LoadingData Then Return
+        btnHobsUpdate.Visible = True
+    End Sub
+
+    ' The Hobbs setters write to the instrument at once and read the counters back.
+    Private Sub btnHobsUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHobsUpdate.Click
+        EDM.Airframe_HOBS = NumericAirHobs.Value
+        EDM.Engine_HOBS = NumericEngHobs.Value
+        btnHobsUpdate.Visible = False
+    End Sub
+
+    Private Sub btnTypeKey_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTypeKey.Click
+        Dim ts As New TypeSelection
+        ts.daModels = daModelSpecs
+        ts.daMfrs = daManufacturers
+        If ts.ShowDialog(Me) = DialogResult.OK Then LoadData()
+    End Sub
+
+    Private Sub btnTypeReset_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnTypeReset.Click
+        If ShowTypeReset() Then LoadData()
+    End Sub
+
+    ' The shipped database holds no gauge sets of their own, so a model's gauges are the EDM
+    ' defaults.
+    Private Function LoadGauges(ByVal Model_ID As Integer, ByVal AutoLoad As Boolean) As Boolean
+        Return EDM.LoadDfltDisplay()
+    End Function
 
 End Class

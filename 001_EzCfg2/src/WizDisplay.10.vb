@@ -15,6 +15,64 @@ Partial Public Class WizDisplay
         TELVERIA_BLUE = &HC5
     End Enum
 
+    ''' <summary>
+    ''' Display slots of the piston overview (the Tag of each gauge), the first turbine slot as
+    ''' ConfigureGauge numbers it, and the bounds of the loops over the 28 EDM.Gauges entries.
+    ''' </summary>
+    Enum GaugeLocs
+        BAT1_X_BAT1 = 0
+        BAT2_X_BAT2 = 1
+        AMPS_X_AMPS = 2
+        EGT1_X_EGT1 = 3
+        CHT1_X_CHT1 = 4
+        CHT2_X_CHT2 = 5
+        CHT3_X_CHT3 = 6
+        OP_X_OP = 7
+        IAT_X_IAT = 8
+        RPM_X_RPM = 9
+        MAP_X_MAP = 10
+        EGT_X_EGT = 12
+        CHT4_X_CHT = 13
+        TIT_X_TIT1 = 32
+        TIT_X_TIT4 = 0
+        MAP_INIT = EDM9xx.GaugeMax - 1
+        CHT_X_CHT3 = EDM9xx.GaugeMax
+    End Enum
+
+    ''' <summary>
+    ''' The data indices GaugeVisible tests, numbered as Globals.EngArg.
+    ''' </summary>
+    Enum IP_PARAM
+        AMP1_X_AMP1 = EngArg.Amps
+        VOLT1_X_VOLT1 = EngArg.Batt
+        CDT_X_CRB = EngArg.CDT
+        FUEL_F_X_FUEL_F = EngArg.FuelFlow
+        FUEL_P_X_FUEL_P = EngArg.FuelPressure
+        IAT_X_IAT = EngArg.IAT
+        LVLL_X_LVLL = EngArg.LVLL
+        LVLR_X_LVLR = EngArg.LVLR
+        MAP_X_MAP = EngArg.MAP
+        OAT_X_OAT = EngArg.OAT
+        OILT_X_OILT = EngArg.OilTemp
+        OILP_X_OILP = EngArg.OilPressure
+        RPM_X_RPM = EngArg.RPM
+    End Enum
+
+    ''' <summary>
+    ''' Overview slots from EGTSCALE up (the EGT and CHT scales) are not primary instruments.
+    ''' </summary>
+    Enum ENGINE_DISPLAY_IDX
+        EGTSCALE = 12
+    End Enum
+
+    Private Const crlf As String = vbCrLf
+
+    Private ReadOnly Property CanModifyPrimary() As Boolean
+        Get
+            Return Not PrimaryCfgLocked()
+        End Get
+    End Property
+
     Private Sub RefreshMAP()
         Dim d As DisplayCfgData
         Dim incr As Double
@@ -60,19 +118,19 @@ Partial Public Class WizDisplay
             Me.MAPBand5.Visible = (Me.MapBandCnt.Value > 4)
             Me.lblMapBand5.Visible = (Me.MapBandCnt.Value > 4)
             ' The band just below the top is never a limit. The top band is a high limit only when
-            ' gauge 24 requires a high alarm.
+            ' the MAP gauge requires a high alarm.
             Select Case Me.MapBandCnt.Value
                 Case 5
                     Me.MAPBand4.HighOrLowLimit = False
-                    Me.MAPBand5.HighOrLowLimit = Globals.EDM.Gauges(24).HighAlarmReqd
+                    Me.MAPBand5.HighOrLowLimit = Globals.EDM.Gauges(MFD_MAP_IDX.MAP_MAP_IDX).HighAlarmReqd
                 Case 4
                     Me.MAPBand3.HighOrLowLimit = False
-                    Me.MAPBand4.HighOrLowLimit = Globals.EDM.Gauges(24).HighAlarmReqd
+                    Me.MAPBand4.HighOrLowLimit = Globals.EDM.Gauges(MFD_MAP_IDX.MAP_MAP_IDX).HighAlarmReqd
                 Case 3
                     Me.MAPBand2.HighOrLowLimit = False
-                    Me.MAPBand3.HighOrLowLimit = Globals.EDM.Gauges(24).HighAlarmReqd
+                    Me.MAPBand3.HighOrLowLimit = Globals.EDM.Gauges(MFD_MAP_IDX.MAP_MAP_IDX).HighAlarmReqd
                 Case Else
-                    Me.MAPBand2.HighOrLowLimit = Globals.EDM.Gauges(24).HighAlarmReqd
+                    Me.MAPBand2.HighOrLowLimit = Globals.EDM.Gauges(MFD_MAP_IDX.MAP_MAP_IDX).HighAlarmReqd
             End Select
 
             ' AnnularID picks which ring the Annular* properties that follow will write to. Each
@@ -239,7 +297,7 @@ Partial Public Class WizDisplay
                 Case Else
                     Me.MAPBand2.Value = CDec(Me.MapHiAlarm.Value)
                     'CONFIG: 'EXTENDED' Feature
-                    Me.MAPBand2.Enabled = Not Globals.EDM.Gauges(9).HighAlarmReqd
+                    Me.MAPBand2.Enabled = Not Globals.EDM.Gauges(MFD_MAP_IDX.MAP_MAP_IDX).HighAlarmReqd
             End Select
             'reset each band
             For i = 0 To Me.MapGauge.Annulars - 1
@@ -261,7 +319,7 @@ Partial Public Class WizDisplay
         NeedPreview = True
         ' Band 1 pushes band 2 up so the bands stay in rising order.
         If MAPBand1.Value > MAPBand2.Value Then MAPBand2.Value = MAPBand1.Value
-        If Band1.HighOrLowLimit Then MapMin.Value = CDec(Band1.Value)
+        If MAPBand1.HighOrLowLimit Then MapMin.Value = CDec(MAPBand1.Value)
     End Sub
 
     Private Sub MapBand2_Changed() Handles MAPBand2.Changed
@@ -318,7 +376,7 @@ Partial Public Class WizDisplay
         If Initialized = False Then Exit Sub
         Try
             If Me.MapBandCnt.Value = 5 Then
-                If MAPBand4.Value > Me.MapMax.Value Then Me.MapMax.Value = CDec(Me.MAPBand5.Value)
+                If MAPBand5.Value > Me.MapMax.Value Then Me.MapMax.Value = CDec(Me.MAPBand5.Value)
                 If MAPBand5.Value < MAPBand4.Value Then MAPBand4.Value = MAPBand5.Value
                 If MapBandCnt.Value = 5 Then Me.MapHiAlarm.Value = CDec(Me.MAPBand5.Value)
                 GaugeChanged = True
@@ -333,6 +391,22 @@ Partial Public Class WizDisplay
         RefreshMAP()
         RefreshMAP()
         NeedPreview = False
+    End Sub
+
+    ''' <summary>
+    ''' Loads the default limits of the MAP gauge into the MAP editor, alarms included, and
+    ''' previews them.
+    ''' </summary>
+    Private Sub btnMAPDefaults_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMAPDefaults.Click
+        Try
+            Dim p() As Double = LoadZoomDefaults(GaugeLocs.MAP_X_MAP, New WizardPanel.LimitCtl() {MAPBand1, MAPBand2, MAPBand3, MAPBand4, MAPBand5}, MapBandCnt, MapMax)
+            MapMin.Value = p(0)
+            MapLoAlarm.Value = p(1)
+            MapHiAlarm.Value = p(p.Length - 2)
+            RefreshMAP()
+        Catch ex As Exception
+            DbgOut(ex.ToString)
+        End Try
     End Sub
 
     ''' <summary>

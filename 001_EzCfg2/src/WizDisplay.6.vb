@@ -26,6 +26,67 @@ Partial Public Class WizDisplay
         EnableNavigation(True)
         Status = "Gauge changes not saved"
     End Sub
+
+    ''' <summary>
+    ''' Save of the gauge editor: the previewed bands of Gauge go into the limits of the gauge
+    ''' that was double-clicked.
+    ''' </summary>
+    Private Sub Unzoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Unzoom.Click
+        Dim p(Gauge.Bands) As Double
+        Dim c(Gauge.Bands - 1) As Color
+        For i As Integer = 0 To Gauge.Bands - 1
+            Gauge.BandID = i
+            p(i) = Gauge.BandStart
+            p(i + 1) = Gauge.BandStop
+            c(i) = Gauge.BandColor
+        Next
+        SaveGauge(CByte(LastCtlUsed.Tag And 31), p, c)
+    End Sub
+
+    ''' <summary>
+    ''' Save of the RPM and MAP editors: the previewed rings of the editor's dial go into the
+    ''' limits of the RPM or MAP gauge.
+    ''' </summary>
+    Private Sub RPMUnzoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RPMUnzoom.Click, MapUnzoom.Click
+        Dim ctl As AxAGAUGELib.AxAGauge = IIf(sender Is RPMUnzoom, RPMGauge, MapGauge)
+        Dim p(ctl.Annulars) As Double
+        Dim c(ctl.Annulars - 1) As Color
+        For i As Integer = 0 To ctl.Annulars - 1
+            ctl.AnnularID = i
+            p(i) = ctl.AnnularStartValue
+            p(i + 1) = ctl.AnnularStopValue
+            c(i) = ctl.AnnularColor
+        Next
+        SaveGauge(IIf(sender Is RPMUnzoom, GaugeLocs.RPM_X_RPM, GaugeLocs.MAP_X_MAP), p, c)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the edited points (shown units, one more than the bands) and band colours into the
+    ''' limits and display colours of the gauge in display slot disp_idx, copies its required
+    ''' alarms into the configuration, then returns to the overview rebuilt from them.
+    ''' </summary>
+    Private Sub SaveGauge(ByVal disp_idx As Byte, ByVal p() As Double, ByVal c() As Color)
+        Try
+            Dim d As DisplayCfgData = Globals.EDM.GetGauge(disp_idx).DispCfg
+            Dim l As LimitData = Globals.EDM.Limits(d.limit_idx)
+            Dim scale As Integer = IIf((d.dp_loc And 1) <> 0, 10, 1)
+            l.RangeCnt = p.Length
+            For i As Integer = 0 To p.Length - 1
+                l(i) = CShort(Math.Round(p(i) * scale))
+            Next
+            For i As Integer = 0 To c.Length - 1
+                d.colors(i) = ColorNoLookup(c(i))
+            Next
+            If HighLimitRequired(d.data_idx) Then Globals.EDM.SetHighLimit(d.limit_idx)
+            If LowLimitRequired(d.data_idx) Then Globals.EDM.SetLowLimit(d.limit_idx)
+            Globals.EDM.DisplayChanged = True
+            LoadGaugeData()
+            Status = "Gauge changes saved"
+        Catch ex As Exception
+            DbgOut(ex.ToString)
+        End Try
+        EnableNavigation(True)
+    End Sub
     ''' <summary>
     ''' The unzoom buttons stay disabled while a preview is pending.
     ''' </summary>

@@ -103,6 +103,76 @@ Partial Public Class WizDisplay
     End Sub
 
     ''' <summary>
+    ''' Loads a linear gauge from its display configuration and limits: caption and units, the
+    ''' scale from the first to the last point, band i from point i in colour i. A label now on
+    ''' display leaves the selection list. Nothing (a slot without a gauge) is skipped.
+    ''' </summary>
+    Public Sub ConfigureGauge(ByVal ctl As AxLGAUGELib.AxLGauge, _
+                ByVal g As DisplayCfgData, _
+                ByVal l As LimitData)
+        Dim scale As Integer = IIf((g.dp_loc And 1) <> 0, 10, 1)
+        Dim lbl As String = g.label
+
+        If ctl Is Nothing Then Exit Sub
+        If lbl Is Nothing OrElse lbl.Trim.Length < 2 Then lbl = GetLabel(g.limit_idx)
+        ctl.Caption = lbl
+        ctl.Text = GetUnits(g.data_idx)
+        ctl.Bands = l.RangeCnt - 1
+        ctl.ScaleMin = l(0) / scale
+        ctl.ScaleMax = l(l.RangeCnt - 1) / scale
+        For i As Integer = 0 To l.RangeCnt - 2
+            Bands(i) = l(i) / scale
+            GaugeColors(i) = ColorLookup(g.colors(i))
+        Next
+        SetBands(ctl)
+        RemoveGaugeFromList(lbl)
+    End Sub
+
+    ''' <summary>
+    ''' Loads a round gauge the same way: ring i from point i to point i+1 in colour i, the needle
+    ''' parked mid-scale. Returns the divisor from stored to shown values.
+    ''' </summary>
+    Private Function ConfigureAGauge(ByVal ctl As AxAGAUGELib.AxAGauge, _
+                ByVal g As DisplayCfgData, _
+                ByVal l As LimitData) As Integer
+        Dim scale As Integer = IIf((g.dp_loc And 1) <> 0, 10, 1)
+
+        ctl.ScaleMinValue = l(0) / scale
+        ctl.ScaleMaxValue = l(l.RangeCnt - 1) / scale
+        ctl.Annulars = l.RangeCnt - 1
+        For i As Integer = 0 To l.RangeCnt - 2
+            ctl.AnnularID = i
+            ctl.AnnularStartValue = l(i) / scale
+            ctl.AnnularStopValue = l(i + 1) / scale
+            ctl.AnnularColor = ColorLookup(g.colors(i))
+            ctl.AnnularInnerRadius = 0.9
+            ctl.AnnularOuterRadius = 1
+        Next
+        ctl.NeedleID = 0
+        ctl.NeedleValue = ctl.ScaleMinValue + (ctl.ScaleMaxValue - ctl.ScaleMinValue) / 2
+        Return scale
+    End Function
+
+    ''' <summary>
+    ''' Loads the RPM dial and its high alarm, which the RPM editor keeps as its top band.
+    ''' </summary>
+    Private Sub ConfigureRPMGauge(ByVal g As DisplayCfgData, ByVal l As LimitData)
+        Dim scale As Integer = ConfigureAGauge(RPM, g, l)
+        RPMHiAlarm.Value = l(l.RangeCnt - 2) / scale
+    End Sub
+
+    ''' <summary>
+    ''' Loads the MAP dial and its alarms. The maximum goes first, so the high alarm is not clamped
+    ''' to the previous one.
+    ''' </summary>
+    Private Sub ConfigureMAPGauge(ByVal g As DisplayCfgData, ByVal l As LimitData)
+        Dim scale As Integer = ConfigureAGauge(MAP, g, l)
+        MapMax.Value = l(l.RangeCnt - 1) / scale
+        MapHiAlarm.Value = l(l.RangeCnt - 2) / scale
+        MapLoAlarm.Value = l(1) / scale
+    End Sub
+
+    ''' <summary>
     ''' Set gauge scales to smooth values if the mode allows smoothing 
     ''' </summary>
     ''' <param name="ctl"> gauge whose body is to be revised. </param>
@@ -256,7 +326,7 @@ Partial Public Class WizDisplay
             ' In piston mode the voltage gauge takes the 12 V or 24 V preset from the radio
             ' buttons instead of the stored defaults. It then previews and returns before
             ' LoadGaugeDefaults runs.
-            If ((Not TurbineMode) AndAlso (gg.DispCfg.data_idx = MFD_MAP_IDX.VOLT)) Then
+            If ((Not TurbineMode) AndAlso (gg.DispCfg.data_idx = EngArg.Batt)) Then
                 Voltage_CheckedChanged(sender, e)
                 btnPreview_Click(sender, e)
                 Exit Sub
@@ -351,10 +421,10 @@ Partial Public Class WizDisplay
                 ' set the OAT data to the mode defaults
                 ' This will override any user setting on the individual gauge dialog
                 ' ---------------------------
-                If gg.DispCfg.limit_idx = MFD_MAP_IDX.OAT Then
+                If gg.DispCfg.limit_idx = TURB_DATA.OAT_IDX Then
                     EDM.Cfg.OAT_Is_F = True
                 End If
-            ElseIf gg.DispCfg.limit_idx = MFD_MAP_IDX.OAT _
+            ElseIf gg.DispCfg.limit_idx = MFD_MAP_IDX.OAT_MAP_IDX _
                         Then
                 '-------------------------------------------
                 ' set the OAT data to the mode defaults

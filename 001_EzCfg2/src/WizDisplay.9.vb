@@ -292,9 +292,9 @@ Partial Public Class WizDisplay
         Try
             Dim dc As DisplayCfgData = EDM.GetGauge(9).DispCfg
 
-            ' dp_loc is set from whether Band1 is zero; a failure here is ignored so the preview
+            ' dp_loc is set from whether RPMBand1 is zero; a failure here is ignored so the preview
             ' still redraws.
-            If Band1.Value = 0 Then
+            If RPMBand1.Value = 0 Then
                 dc.dp_loc = 24
             Else
                 dc.dp_loc = 16
@@ -317,6 +317,43 @@ Partial Public Class WizDisplay
         LoadRPMDefaults()
         RefreshRPM()
     End Sub
+
+    ''' <summary>
+    ''' Loads the default limits of the RPM gauge and puts them into the RPM editor.
+    ''' </summary>
+    Private Sub LoadRPMDefaults()
+        Try
+            Dim p() As Double = LoadZoomDefaults(GaugeLocs.RPM_X_RPM, New WizardPanel.LimitCtl() {RPMBand1, RPMBand2, RPMBand3, RPMBand4, RPMBand5}, RPMBandCnt, RPMMax)
+            RPMHiAlarm.Value = p(p.Length - 2)
+        Catch ex As Exception
+            DbgOut(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the default limits of the round gauge in display slot disp_idx into the
+    ''' configuration and into its editor's scale maximum, band count, band values and colours.
+    ''' Returns the points in shown units.
+    ''' </summary>
+    Private Function LoadZoomDefaults(ByVal disp_idx As Byte, ByVal BandCtls() As WizardPanel.LimitCtl, _
+                ByVal Cnt As NumericUpDown, ByVal Max As NumericUpDown) As Double()
+        EDM.LoadGaugeDefaults(EDM.GetGauge(disp_idx).DispCfg.limit_idx)
+        Dim d As DisplayCfgData = EDM.GetGauge(disp_idx).DispCfg
+        Dim l As LimitData = EDM.Limits(d.limit_idx)
+        Dim p(l.RangeCnt - 1) As Double
+
+        For i As Integer = 0 To l.RangeCnt - 1
+            p(i) = l(i) / IIf((d.dp_loc And 1) <> 0, 10, 1)
+        Next
+        Max.Value = p(l.RangeCnt - 1)
+        Cnt.Value = l.RangeCnt - 1
+        ' From the lowest band up, so each band only pushes the ones above it.
+        For i As Integer = 0 To l.RangeCnt - 2
+            BandCtls(i).ColorValue = ColorLookup(d.colors(i))
+            BandCtls(i).Value = p(i)
+        Next
+        Return p
+    End Function
 
 #Region "rpm formating 08/29/2008"
 
@@ -392,7 +429,7 @@ Partial Public Class WizDisplay
                 ' Only a primary unit checks permission; when it is refused, the message shows and
                 ' the defaults and unzoom buttons are hidden.
                 If EDM.Cfg.IsPrimary Then
-                    If Not OKtoChange(Dranorix_IDX.ZM_MAP_SENS_IDX) Then
+                    If Not OKtoChange(MFD_MAP_IDX.MAP_MAP_IDX) Then
                         MessageBox.Show(CANNOT_MODIFY)
                         btnMAPDefaults.Visible = False
                         MapUnzoom.Visible = False

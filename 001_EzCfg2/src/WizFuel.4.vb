@@ -672,4 +672,437 @@ Partial Public Class WizFuel
         SetFuelLevels(LRdg1.Value, RRdg1.Value, LGal1.Value, RGal1.Value, 0)
     End Sub
 
+    Private Sub ReadLvl2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadLvl2.Click
+        SetFuelLevels(LRdg2.Value, RRdg2.Value, LGal2.Value, RGal2.Value, 1)
+    End Sub
+
+    Private Sub ReadLvl3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadLvl3.Click
+        SetFuelLevels(LRdg3.Value, RRdg3.Value, LGal3.Value, RGal3.Value, 2)
+    End Sub
+
+    Private Sub ReadLvl4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadLvl4.Click
+        SetFuelLevels(LRdg4.Value, RRdg4.Value, LGal4.Value, RGal4.Value, 3)
+    End Sub
+
+    Private Sub ReadLvl5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReadLvl5.Click
+        SetFuelLevels(LRdg5.Value, RRdg5.Value, LGal5.Value, RGal5.Value, 4)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the page from EDM.Cfg. The wizard calls it on entering the page, and it runs again
+    ''' after a change of units or sensor type, which change how the stored values are shown.
+    ''' </summary>
+    Public Sub LoadFuelData()
+        LoadingForm = True
+        Try
+            ' Gallons are stored in tenths, the other units whole.
+            units_factor = IIf(EDM.FuelUnitsIndex = 0, 10, 1)
+            cboUnits.SelectedIndex = EDM.FuelUnitsIndex
+            Dim units As String = StrConv(EDM.FuelUnits, VbStrConv.ProperCase)
+            lblMain.Text = units
+            lblAux.Text = units
+            lblLGal.Text = units
+            lblRGal.Text = units
+            LowAlarmUnits.Text = units & " remaining each tank"
+
+            ' Readings are stored as ohms x 10, hertz, or volts x 1000, as the report prints them.
+            Dim places As Integer = 0
+            ReadingFactor = 1
+            Select Case EDM.Cfg.fuel_sensor_type
+                Case CfgData.FS_TYPE.RESISTIVE
+                    cboSensorType.SelectedIndex = 0
+                    ReadingFactor = 10
+                    places = 1
+                Case CfgData.FS_TYPE.CAPACITIVE
+                    cboSensorType.SelectedIndex = 1
+                Case CfgData.FS_TYPE.VOLTS
+                    cboSensorType.SelectedIndex = 2
+                    ReadingFactor = 1000
+                    places = 3
+                Case CfgData.FS_TYPE.NONE
+                    cboSensorType.SelectedIndex = 3
+                Case Else
+                    cboSensorType.SelectedIndex = 4
+            End Select
+            ShowAutoCal()
+
+            NumPts.Value = EDM.Cfg.fuel_sensor_pts
+            NumPts_ValueChanged()
+
+            ' Forward and aft tanks use the left and right channels; one display bit names them.
+            cbLTank.Checked = EDM.Cfg.LVLL_Enable And Not EDM.Cfg.DisplayForeAftTanks
+            cbForwardTank.Checked = EDM.Cfg.LVLL_Enable And EDM.Cfg.DisplayForeAftTanks
+            cbRTank.Checked = EDM.Cfg.LVLR_Enable And Not EDM.Cfg.DisplayForeAftTanks
+            cbAftTank.Checked = EDM.Cfg.LVLR_Enable And EDM.Cfg.DisplayForeAftTanks
+
+            ' The readings are cleared first, so the ordering checks of points 3-5 never compare
+            ' against values left from an earlier load.
+            Dim rdgs() As WizardPanel.TELVERIA_UpDownCtl = {LRdg1, LRdg2, LRdg3, LRdg4, LRdg5, RRdg1, RRdg2, RRdg3, RRdg4, RRdg5}
+            Dim gals() As WizardPanel.TELVERIA_UpDownCtl = {LGal1, LGal2, LGal3, LGal4, LGal5, RGal1, RGal2, RGal3, RGal4, RGal5}
+            For Each ctl As WizardPanel.TELVERIA_UpDownCtl In rdgs
+                ctl.Value = 0
+                ctl.DecimalPlaces = places
+                ctl.Increment = CDec(1 / ReadingFactor)
+            Next
+            For i As Integer = 0 To 4
+                rdgs(i).Value = CDec(EDM.Cfg.lvl_lft(i).rdg / ReadingFactor)
+                gals(i).Value = CDec(EDM.Cfg.lvl_lft(i).val / units_factor)
+                rdgs(i + 5).Value = CDec(EDM.Cfg.lvl_rht(i).rdg / ReadingFactor)
+                gals(i + 5).Value = CDec(EDM.Cfg.lvl_rht(i).val / units_factor)
+            Next
+            LTankSize.Value = CDec(EDM.Cfg.LeftTankSize / units_factor)
+            RTankSize.Value = CDec(EDM.Cfg.RightTankSize / units_factor)
+            InitLTankSize()
+            InitRTankSize()
+
+            MainSize.Value = EDM.MainTankSize
+            AuxSize.Value = EDM.Cfg.aux_tank
+            KF1.Value = EDM.Cfg.kf1
+            KF2.Value = EDM.Cfg.kf2
+
+            ' Tank-level and balance alarms exist from firmware 107776 on; 0 turns each off.
+            cbAlarms.Enabled = EDM.FullVersion > 107775
+            LVLAlarm.Maximum = CDec(255 / units_factor)
+            cbTankAlarm.Checked = EDM.Cfg.LowLVLLAlarm > 0
+            If cbTankAlarm.Checked Then LVLAlarm.Value = CDec(EDM.Cfg.LowLVLLAlarm / units_factor)
+            cbBalAlarm.Checked = EDM.Cfg.FuelBalAlarm > 0
+            If cbBalAlarm.Checked Then BalAlarm.Value = EDM.Cfg.FuelBalAlarm
+        Catch ex As Exception
+            If (EzCfgPrefs.Prefs.DebugLevel And -1) <> 0 Then DbgOut(ex.ToString)
+        End Try
+        LoadingForm = False
+    End Sub
+
+    ''' <summary>
+    ''' Only an auto-selected sensor calibrates itself. Begin shows while no calibration is
+    ''' pending, End while one is.
+    ''' </summary>
+    Private Sub ShowAutoCal()
+        Dim auto_sel As Boolean = EDM.Cfg.fuel_sensor_type = CfgData.FS_TYPE.AUTO_SEL
+        Dim pending As Boolean = EDM.Cfg.FuelCalState <> CfgData.FUEL_CAL_STATE.AUTO_FUEL_CAL_COMPLETE
+        btnAutoCal.Visible = auto_sel And Not pending
+        btnAutoCal.Enabled = btnAutoCal.Visible
+        btnEndAutoCal.Visible = auto_sel And pending
+        btnEndAutoCal.Enabled = btnEndAutoCal.Visible
+    End Sub
+
+    ''' <summary>
+    ''' Readings count as rising when point 1 is below any later point, as for the right tank.
+    ''' </summary>
+    Private Function LRdgIncreasing() As Boolean
+        If LRdg1.Value < LRdg2.Value Then Return True
+        If LRdg1.Value < LRdg3.Value Then Return True
+        If LRdg1.Value < LRdg4.Value Then Return True
+        If LRdg1.Value < LRdg5.Value Then Return True
+
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Pulls a reading into the range of the selected sensor kind. 0 marks an unset point and is
+    ''' left alone, as is any reading of a sensor kind without a range. The flag is False at every
+    ''' call and changes nothing.
+    ''' </summary>
+    Private Sub ForceValidReading(ByVal ctl As WizardPanel.TELVERIA_UpDownCtl, ByVal flag As Boolean)
+        Dim min, max As Double
+        Select Case EDM.Cfg.fuel_sensor_type
+            Case CfgData.FS_TYPE.RESISTIVE
+                min = MIN_OHMS
+                max = MAX_OHMS
+            Case CfgData.FS_TYPE.CAPACITIVE
+                min = MIN_FREQ
+                max = MAX_FREQ
+            Case CfgData.FS_TYPE.VOLTS
+                min = MIN_VOLTS
+                max = MAX_VOLTS
+            Case Else
+                Exit Sub
+        End Select
+
+        If ctl.Value = 0 Then Exit Sub
+        If ctl.Value < min Then ctl.Value = CDec(min)
+        If ctl.Value > max Then ctl.Value = CDec(max)
+    End Sub
+
+    ''' <summary>
+    ''' Asks once whether a new tank size may spread the gallon points again, and gives the same
+    ''' answer from then on.
+    ''' </summary>
+    Private Function AdjustOK() As Boolean
+        If AskAdjustOK Then
+            AskAdjustOK = False
+            GalsAdjustOK = MessageBox.Show("Spread the fuel levels evenly up to the new tank size?", "Tank size changed", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
+        End If
+        Return GalsAdjustOK
+    End Function
+
+    ''' <summary>
+    ''' Rewrites points 2 to NumPts in equal steps from the empty point's value up to size (in the
+    ''' units shown), so the top point holds the tank size.
+    ''' </summary>
+    Private Sub SpreadFuel(ByVal lvl() As CfgData.f_lvl_struct, ByVal size As Double)
+        Dim top As Integer = CInt(NumPts.Value) - 1
+        Dim empty As Double = lvl(0).val
+
+        For i As Integer = 1 To top
+            lvl(i).val = CShort(empty + (size * units_factor - empty) * i / top)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the low-level alarm within the smaller tank in use and within its byte (255 stored
+    ''' units). A lower maximum pulls a larger alarm down, and its handler stores it.
+    ''' </summary>
+    Private Sub UpdateLimits()
+        Dim max As Decimal = CDec(255 / units_factor)
+
+        If (cbLTank.Checked Or cbForwardTank.Checked) And LTankSize.Value > 0 And LTankSize.Value < max Then max = LTankSize.Value
+        If (cbRTank.Checked Or cbAftTank.Checked) And RTankSize.Value > 0 And RTankSize.Value < max Then max = RTankSize.Value
+        LVLAlarm.Maximum = max
+    End Sub
+
+    ''' <summary>
+    ''' Number of points in a tank table: it ends at the first point without a reading.
+    ''' </summary>
+    Private Function FuelLvlCount(ByVal lvl() As CfgData.f_lvl_struct) As Integer
+        Dim count As Integer = 0
+
+        Do While count < 5
+            If lvl(count) Is Nothing OrElse lvl(count).rdg <= 0 Then Exit Do
+            count += 1
+        Loop
+        Return count
+    End Function
+
+    ''' <summary>
+    ''' Tanks in use: left or forward, right or aft. At least 1, as the main tank is divided by it.
+    ''' </summary>
+    Private Function TankCount() As Integer
+        Dim count As Integer = 0
+
+        If cbLTank.Checked Or cbForwardTank.Checked Then count += 1
+        If cbRTank.Checked Or cbAftTank.Checked Then count += 1
+        If count = 0 Then count = 1
+        Return count
+    End Function
+
+    Private Sub LRdg1_ValueChanged() Handles LRdg1.Changed
+        If LoadingForm Then Exit Sub
+
+        ForceValidReading(LRdg1, False)
+        EDM.Cfg.lvl_lft(0).rdg = CShort(LRdg1.Value * ReadingFactor)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub LRdg2_ValueChanged() Handles LRdg2.Changed
+        If LoadingForm Then Exit Sub
+
+        ForceValidReading(LRdg2, False)
+        EDM.Cfg.lvl_lft(1).rdg = CShort(LRdg2.Value * ReadingFactor)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub LRdg3_ValueChanged() Handles LRdg3.Changed
+        Try
+            If Not LoadingForm Then
+                ForceValidReading(LRdg3, False)
+            End If
+
+            If LRdgIncreasing() Then
+                If LRdg3.Value > 0 And LRdg3.Value < LRdg2.Value Then
+                    LRdg3.Value = LRdg2.Value + 1
+                End If
+            Else
+                If LRdg3.Value > 0 And LRdg3.Value > LRdg2.Value Then
+                    LRdg3.Value = LRdg2.Value - 1
+                End If
+            End If
+
+        Catch ex As Exception
+
+        End Try
+
+        If LoadingForm Then Exit Sub
+
+        EDM.Cfg.lvl_lft(2).rdg = CShort(LRdg3.Value * ReadingFactor)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub cbLTank_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbLTank.CheckedChanged
+        gbLeft.Enabled = cbLTank.Checked Or cbForwardTank.Checked
+
+        If LoadingForm Then Exit Sub
+
+        ' The left and forward tanks exclude each other. Turning the left tank off clears its
+        ' calibration in EDM.Cfg through the value handlers.
+        If cbLTank.Checked Then
+            cbForwardTank.Checked = False
+        Else
+            Try
+                LRdg1.Value = 0
+                LGal1.Value = 0
+                LRdg2.Value = 0
+                LGal2.Value = 0
+                LRdg3.Value = 0
+                LGal3.Value = 0
+                LRdg4.Value = 0
+                LGal4.Value = 0
+                LRdg5.Value = 0
+                LGal5.Value = 0
+            Catch ex As Exception
+
+            End Try
+        End If
+
+        EDM.Cfg.LVLL_Enable = cbLTank.Checked Or cbForwardTank.Checked
+    End Sub
+
+    ''' <summary>
+    ''' The forward tank is the left channel under another name, so switching from the left tank
+    ''' keeps the table. The name goes to the display bit shared with the aft tank.
+    ''' </summary>
+    Private Sub cbForwardTank_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbForwardTank.CheckedChanged
+        gbLeft.Enabled = cbLTank.Checked Or cbForwardTank.Checked
+
+        If LoadingForm Then Exit Sub
+
+        If cbForwardTank.Checked Then
+            LoadingForm = True
+            cbLTank.Checked = False
+            LoadingForm = False
+        End If
+
+        EDM.Cfg.LVLL_Enable = cbLTank.Checked Or cbForwardTank.Checked
+        EDM.Cfg.DisplayForeAftTanks = cbForwardTank.Checked Or cbAftTank.Checked
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub cbAftTank_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbAftTank.CheckedChanged
+        gbRight.Enabled = cbRTank.Checked Or cbAftTank.Checked
+
+        If LoadingForm Then Exit Sub
+
+        If cbAftTank.Checked Then
+            LoadingForm = True
+            cbRTank.Checked = False
+            LoadingForm = False
+        End If
+
+        EDM.Cfg.LVLR_Enable = cbRTank.Checked Or cbAftTank.Checked
+        EDM.Cfg.DisplayForeAftTanks = cbForwardTank.Checked Or cbAftTank.Checked
+        EDM.CfgDataChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' Points past NumPts are not part of the table, so their rows and read buttons are off.
+    ''' </summary>
+    Private Sub NumPts_ValueChanged() Handles NumPts.Changed
+        Dim rows()() As Control = {New Control() {LRdg3, LGal3, RRdg3, RGal3, ReadLvl3}, _
+                                   New Control() {LRdg4, LGal4, RRdg4, RGal4, ReadLvl4}, _
+                                   New Control() {LRdg5, LGal5, RRdg5, RGal5, ReadLvl5}}
+        For i As Integer = 0 To 2
+            For Each ctl As Control In rows(i)
+                ctl.Enabled = NumPts.Value > i + 2
+            Next
+        Next
+
+        If LoadingForm Then Exit Sub
+
+        EDM.Cfg.fuel_sensor_pts = CInt(NumPts.Value)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub cboSensorType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboSensorType.SelectedIndexChanged
+        If LoadingForm Or cboSensorType.SelectedIndex < 0 Then Exit Sub
+
+        ' Same order as the list: Resistive, Capacitive, Voltage, None, Auto Selected.
+        Dim types() As CfgData.FS_TYPE = {CfgData.FS_TYPE.RESISTIVE, CfgData.FS_TYPE.CAPACITIVE, CfgData.FS_TYPE.VOLTS, CfgData.FS_TYPE.NONE, CfgData.FS_TYPE.AUTO_SEL}
+        EDM.Cfg.fuel_sensor_type = types(cboSensorType.SelectedIndex)
+        ' The calibration state is kept only for an auto-selected sensor.
+        If EDM.Cfg.fuel_sensor_type <> CfgData.FS_TYPE.AUTO_SEL Then
+            EDM.Cfg.FuelCalState = CfgData.FUEL_CAL_STATE.AUTO_FUEL_CAL_COMPLETE
+        End If
+        EDM.CfgDataChanged = True
+        ' The stored readings stay; the reload shows them in the new sensor's units.
+        LoadFuelData()
+    End Sub
+
+    Private Sub cboUnits_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboUnits.SelectedIndexChanged
+        If LoadingForm Or cboUnits.SelectedIndex < 0 Then Exit Sub
+
+        ' FuelUnitsIndex asks, then converts the tank sizes, tables and alarms in EDM.Cfg. The
+        ' reload shows them, and puts the box back when the user declined.
+        EDM.FuelUnitsIndex = cboUnits.SelectedIndex
+        LoadFuelData()
+    End Sub
+
+    Private Sub MainSize_ValueChanged() Handles MainSize.Changed
+        If LoadingForm Then Exit Sub
+
+        EDM.MainTankSize = CInt(MainSize.Value)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub AuxSize_ValueChanged() Handles AuxSize.Changed
+        If LoadingForm Then Exit Sub
+
+        EDM.Cfg.aux_tank = CInt(AuxSize.Value)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' The one low-level alarm goes to both tanks; 0 in both turns it off.
+    ''' </summary>
+    Private Sub cbTankAlarm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbTankAlarm.CheckedChanged
+        LVLAlarm.Enabled = cbTankAlarm.Checked
+
+        If LoadingForm Then Exit Sub
+
+        Dim limit As Integer = IIf(cbTankAlarm.Checked, CInt(LVLAlarm.Value * units_factor), 0)
+        EDM.Cfg.LowLVLLAlarm = limit
+        EDM.Cfg.LowLVLRAlarm = limit
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub LVLAlarm_ValueChanged() Handles LVLAlarm.Changed
+        If LoadingForm Or Not cbTankAlarm.Checked Then Exit Sub
+
+        EDM.Cfg.LowLVLLAlarm = CInt(LVLAlarm.Value * units_factor)
+        EDM.Cfg.LowLVLRAlarm = CInt(LVLAlarm.Value * units_factor)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' The balance alarm is the largest difference between the tanks in percent; 0 turns it off.
+    ''' </summary>
+    Private Sub cbBalAlarm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbBalAlarm.CheckedChanged
+        If LoadingForm Then Exit Sub
+
+        EDM.Cfg.FuelBalAlarm = IIf(cbBalAlarm.Checked, CInt(BalAlarm.Value), 0)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    Private Sub BalAlarm_ValueChanged() Handles BalAlarm.Changed
+        If LoadingForm Or Not cbBalAlarm.Checked Then Exit Sub
+
+        EDM.Cfg.FuelBalAlarm = CInt(BalAlarm.Value)
+        EDM.CfgDataChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' The instrument runs the auto calibration after the configuration is saved. Begin marks it
+    ''' to start; End marks it complete.
+    ''' </summary>
+    Private Sub btnAutoCal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAutoCal.Click
+        EDM.Cfg.FuelCalState = CfgData.FUEL_CAL_STATE.AUTO_FUEL_CAL_INIT
+        EDM.CfgDataChanged = True
+        ShowAutoCal()
+    End Sub
+
+    Private Sub btnEndAutoCal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEndAutoCal.Click
+        EDM.Cfg.FuelCalState = CfgData.FUEL_CAL_STATE.AUTO_FUEL_CAL_COMPLETE
+        EDM.CfgDataChanged = True
+        ShowAutoCal()
+    End Sub
+
 End Class

@@ -8,6 +8,11 @@ Public Class Wizard
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents mnuApplication As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExpert As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuOpen As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSave As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem
     Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
     Friend WithEvents lblChanged As System.Windows.Forms.Label
     Friend WithEvents btnPrev As System.Windows.Forms.Button
@@ -23,13 +28,24 @@ Public Class Wizard
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
         Me.mnuApplication = New System.Windows.Forms.MenuItem
         Me.mnuExpert = New System.Windows.Forms.MenuItem
+        Me.mnuFile = New System.Windows.Forms.MenuItem
+        Me.mnuOpen = New System.Windows.Forms.MenuItem
+        Me.mnuSave = New System.Windows.Forms.MenuItem
+        Me.mnuPrint = New System.Windows.Forms.MenuItem
+        Me.mnuHelp = New System.Windows.Forms.MenuItem
         Me.StatusBar1 = New System.Windows.Forms.StatusBar
         Me.lblChanged = New System.Windows.Forms.Label
         Me.btnPrev = New System.Windows.Forms.Button
         Me.btnNext = New System.Windows.Forms.Button
         Me.btnFinish = New System.Windows.Forms.Button
         Me.SuspendLayout()
-        Me.MainMenu1.MenuItems.Add(Me.mnuApplication)
+        Me.MainMenu1.MenuItems.AddRange(New MenuItem() {Me.mnuFile, Me.mnuApplication, Me.mnuHelp})
+        Me.mnuFile.Text = "&File"
+        Me.mnuFile.MenuItems.AddRange(New MenuItem() {Me.mnuOpen, Me.mnuSave, Me.mnuPrint})
+        Me.mnuOpen.Text = "&Open configuration file..."
+        Me.mnuSave.Text = "&Save configuration file..."
+        Me.mnuPrint.Text = "&Print configuration report"
+        Me.mnuHelp.Text = "&Help"
         Me.mnuApplication.Text = "&Application"
         Me.mnuApplication.MenuItems.Add(Me.mnuExpert)
         Me.mnuExpert.Text = "&Expert Configuration"
@@ -97,6 +113,7 @@ Public Class Wizard
     End Function
 
     Public Sub ShowPage(ByVal idx As Integer)
+        If PageIndex = PageNames.CAL_INFO Then CType(Pages(PageIndex), ExpertCal).HideCalDataForm()
         If Not Pages(PageIndex) Is Nothing Then Pages(PageIndex).Visible = False
         PageIndex = idx
         Pages(idx).Visible = True
@@ -107,17 +124,26 @@ Public Class Wizard
         btnFinish.Enabled = True
         Select Case idx
             Case PageNames.CABLE_UP
-                btnNext.Enabled = Not EDM.Offline
+                btnNext.Enabled = Not EDM.Offline Or Not EDM.Cfg Is Nothing
+            Case PageNames.AIRCRAFT_INFO
+                CType(Pages(idx), WizAircraft).LoadData()
             Case PageNames.PROBE_CFG
                 CType(Pages(idx), ExpertCfg).LoadProbeData()
+            Case PageNames.DISPLAY_CFG
+                CType(Pages(idx), WizDisplay).LoadGaugeData()
             Case PageNames.ALARM_INFO
                 CType(Pages(idx), WizAlarms).LoadAlarms()
+            Case PageNames.CAL_INFO
+                CType(Pages(idx), ExpertCal).LoadCalSettings()
+            Case PageNames.FUEL_CFG
+                CType(Pages(idx), WizFuel).LoadFuelData()
             Case PageNames.LCD_CFG
                 CType(Pages(idx), WizLCDCcfg).LoadData()
         End Select
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
+        If PageIndex = PageNames.AIRCRAFT_INFO AndAlso Not CType(Pages(PageIndex), WizAircraft).Valid Then Return
         Dim idx As Integer = NextPage(1)
         If idx >= 0 Then ShowPage(idx)
     End Sub
@@ -130,6 +156,51 @@ Public Class Wizard
     Private Sub btnFinish_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnFinish.Click
         If PageIndex <> PageNames.FINISH_UP Then ShowPage(PageNames.FINISH_UP)
         CType(Pages(PageNames.FINISH_UP), WizSave).Save()
+    End Sub
+
+    ' A .cfg file and the .dcf of the same name beside it. Without an instrument this is
+    ' offline editing of the file's configuration.
+    Private Sub mnuOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOpen.Click
+        Dim dlg As New OpenFileDialog
+        dlg.Filter = "Configuration files (*.cfg)|*.cfg"
+        If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+        If EDM.ReadNVFile(dlg.FileName) And EDM.ReadDcfFile(dlg.FileName) Then
+            UpdateStatus("Opened " & dlg.FileName)
+        Else
+            UpdateStatus("Unable to open " & dlg.FileName)
+        End If
+        ShowPage(PageIndex)
+    End Sub
+
+    Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSave.Click
+        Dim dlg As New SaveFileDialog
+        dlg.Filter = "Configuration files (*.cfg)|*.cfg"
+        If EDM.Cfg Is Nothing OrElse dlg.ShowDialog(Me) <> DialogResult.OK Then Return
+        If EDM.WriteNVFile(dlg.FileName) And EDM.WriteDcfFile(dlg.FileName) Then
+            UpdateStatus("Saved " & dlg.FileName)
+        Else
+            UpdateStatus("Unable to save " & dlg.FileName)
+        End If
+    End Sub
+
+    Private Sub mnuPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPrint.Click
+        Try
+            ConfigurationReport.Print()
+        Catch ex As Exception
+            UpdateStatus("Unable to print: " & ex.Message)
+        End Try
+    End Sub
+
+    ' Help for the page shown: Help\<page name>.txt beside the program.
+    Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelp.Click
+        If Help.IsDisposed Then Help = New HelpForm()
+        Help.LoadFile("Help\" & CType(PageIndex, PageNames).ToString() & ".txt", "EzCfg2 Help")
+        Help.Show()
+        Help.UpdateWindowPostion(Me)
+    End Sub
+
+    Private Sub Wizard_Move(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Move
+        If Help.Visible Then Help.UpdateWindowPostion(Me)
     End Sub
 
     Private Sub mnuExpert_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExpert.Click

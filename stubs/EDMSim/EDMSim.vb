@@ -11,7 +11,10 @@
 ' - Prints the slave path as the first line on stdout. Given a path on the command line, it first
 '   makes a symlink at that path pointing to the slave (an old link there is replaced).
 ' - Then prints one line per command received ("CMD $A", "CMD $T121424153045",
-'   "CMD $BW +268 bytes", ...), which tests can read. Bare CR polls are not logged.
+'   "CMD $BW +268 bytes", ...), which tests can read. Bare CR polls are not logged. A command
+'   with something to say gets a second line "NOTE <command>: <text>" (ignored, unknown, the
+'   clock set by $T, records erased by $ZAP, a wrong unlock key); lines the unit does not take
+'   as commands are logged as "IGNORED ...".
 ' - "-turbine" on the command line makes it a turbine unit (cfg2 &H4 set, turbine records).
 '
 ' State: a 268-byte configuration block (40-byte calibration header + 228-byte payload, VER 107)
@@ -288,7 +291,7 @@ Module Program
             BaudRate = 115200
             Send("$DBH" & vbCr)                     ' accept 115200 (a pty ignores the rate)
         ElseIf cmd.StartsWith("$DB") Then
-            note = " (rate confirmation, no reply)"
+            note = "rate confirmation, no reply"
         ElseIf cmd = "$NR" Then
             Work = CType(Nvram.Clone(), Byte())
         ElseIf cmd = "$BR" Then
@@ -313,7 +316,7 @@ Module Program
             If sel >= 0 AndAlso sel <= 2 Then
                 Send(Hobbs(sel).ToString(CultureInfo.InvariantCulture) & vbCrLf)
             Else
-                note = " (ignored)"
+                note = "ignored"
             End If
         ElseIf cmd.StartsWith("$HW") AndAlso cmd.Length > 4 Then
             Dim sel As Integer = AscW(cmd(3)) - AscW("0"c)
@@ -321,15 +324,15 @@ Module Program
             If (sel = 1 OrElse sel = 2) AndAlso Integer.TryParse(cmd.Substring(4).Trim(), secs) AndAlso secs >= 0 Then
                 Hobbs(sel) = secs
             Else
-                note = " (ignored)"
+                note = "ignored"
             End If
         ElseIf cmd.StartsWith("$T") Then
             Dim t As DateTime
             If DateTime.TryParseExact(cmd.Substring(2), "MMddyyHHmmss", CultureInfo.InvariantCulture, DateTimeStyles.None, t) Then
                 ClockOffset = t - DateTime.Now
-                note = " (clock " & t.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & ")"
+                note = "clock " & t.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
             Else
-                note = " (ignored)"
+                note = "ignored"
             End If
         ElseIf cmd = "$SR" Then
             Send(UnitSN().ToString("00000", CultureInfo.InvariantCulture) & vbCrLf)
@@ -344,7 +347,7 @@ Module Program
                     KeySN = sn
                 End If
             Else
-                note = " (ignored)"
+                note = "ignored"
             End If
         ElseIf cmd = "$O?" Then
             Dim oat As Integer = Math.Max(-99, Math.Min(999, OatReading()))
@@ -368,7 +371,7 @@ Module Program
             If VerMajor * 1000 + BuildNo < 107820 Then r &= "0000"     ' older units send 12 bytes
             Send(r)
         ElseIf cmd = "$ZAP" Then
-            note = " (" & LogRecords & " data log records erased)"
+            note = LogRecords & " data log records erased"
             LogRecords = 0
         ElseIf cmd = "$GW4A" Then
             CommitGauges()
@@ -376,7 +379,7 @@ Module Program
             Dim recs()() As Byte = Nothing
             Dim idx As Integer = RecordIndex(cmd, recs)
             If idx < 0 Then
-                note = " (ignored)"
+                note = "ignored"
             ElseIf cmd(2) = "R"c Then
                 Send(CType(recs(idx).Clone(), Byte()))
             Else
@@ -384,10 +387,11 @@ Module Program
                 logIt = False
             End If
         Else
-            note = " (unknown)"
+            note = "unknown"
         End If
 
-        If logIt Then Log("CMD " & cmd & note)
+        If logIt Then Log("CMD " & cmd)
+        If note <> "" Then Log("NOTE " & cmd & ": " & note)
     End Sub
 
     ' Data taken by count after $BW, $MW or $GW.. has arrived.
@@ -405,14 +409,15 @@ Module Program
                 Send("OK" & vbCrLf)
             Else
                 Send("ERR" & vbCrLf)
-                note = " (wrong key)"
+                note = "wrong key, not unlocked"
             End If
         Else
             Dim recs()() As Byte = Nothing
             Dim idx As Integer = RecordIndex(cmd, recs)
             recs(idx) = CType(data.Clone(), Byte())
         End If
-        Log("CMD " & cmd & " +" & data.Length & " bytes" & note)
+        Log("CMD " & cmd & " +" & data.Length & " bytes")
+        If note <> "" Then Log("NOTE " & cmd & ": " & note)
     End Sub
 
     ' "$GR1C" -> limit record 2; "$GW6A" -> display record 14; "$GR5\" -> label 27;

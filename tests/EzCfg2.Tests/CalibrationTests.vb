@@ -1,0 +1,156 @@
+Imports EzCfg2
+
+' The calibration page (CAL_INFO) with its dialogs, against the instrument stand-in.
+Public Class CalibrationTests
+
+    ' Answers each message box with Yes, and runs onForm once on the first other dialog that opens.
+    Private Class Boxes
+        Implements IDisposable
+        Private ReadOnly tick As New Timer With {.Interval = 100}
+        Private dialogDone As Boolean
+
+        Public Sub New(Optional onForm As Action(Of Form) = Nothing)
+            AddHandler tick.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                          If f.GetType().Name = "MessageBoxForm" Then
+                                              f.DialogResult = DialogResult.Yes
+                                          ElseIf f.Modal AndAlso onForm IsNot Nothing AndAlso Not dialogDone Then
+                                              dialogDone = True
+                                              onForm(f)
+                                          End If
+                                      Next
+                                  End Sub
+            tick.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            tick.Dispose()
+        End Sub
+    End Class
+
+    ' Starts the program and shows the calibration page, which loads on entering.
+    Private Function OpenCalPage() As ExpertCal
+        Dim w As Wizard = Program.Start()
+        w.Show()
+        w.ShowPage(PageNames.CAL_INFO)
+        Return CType(Pages(PageNames.CAL_INFO), ExpertCal)
+    End Function
+
+    <Fact>
+    Public Sub AdjustmentsReachCfg()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            Dim page As ExpertCal = OpenCalPage()
+            Assert.StartsWith("EzConfig II: ", page.lblEzCfgVer.Text)
+            page.OATAdjust.Value = 3
+            page.EngineConstant.Value = 15.5D
+            Assert.Equal(3, EDM.Cfg.oat_adj)
+            Assert.Equal(1550, EDM.Cfg.eng_constant)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AmpsZeroSendsA()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            EzCfgPrefs.Prefs.ComPort = "COM1"
+            Dim page As ExpertCal = OpenCalPage()
+            ' The designer hides the Amps Zero group and no code shows it; shown here to run the job.
+            page.gbAmpsZero.Visible = True
+            Using b As New Boxes()
+                page.btnAmpsCal.PerformClick()
+            End Using
+            Assert.Contains("$A", inst.Commands())
+            Assert.False(EDM.Offline)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    ' Sets the value in the pressure dialog and calibrates; returns the commands the stand-in got.
+    Private Function CalibratePressure(inst As Instrument, value As Decimal) As List(Of String)
+        Assert.True(inst.Connect())
+        EzCfgPrefs.Prefs.ComPort = "COM1"
+        Dim page As ExpertCal = OpenCalPage()
+        Using b As New Boxes(Sub(f)
+                                 Dim pc As PressureCal = CType(f, PressureCal)
+                                 If TurbineMode() Then pc.TRQSetting.Value = value Else pc.MAPSetting.Value = value
+                                 pc.btnCalibrate.PerformClick()
+                             End Sub)
+            page.btnMapCal.PerformClick()
+        End Using
+        WizardForm.Close()
+        Return inst.Commands()
+    End Function
+
+    <Fact>
+    Public Sub MapCalibrationSendsTheBaseline()
+        Using inst As New Instrument()
+            Assert.Contains("$P295", CalibratePressure(inst, 29.5D))
+            ' The page reopened the instrument and read the new calibration back.
+            Assert.Equal(295, EDM.Cfg.map_val)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TorqueCalibrationSendsTheTorqueValue()
+        Using inst As New Instrument(turbine:=True)
+            Assert.Contains("$P500", CalibratePressure(inst, 50D))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SerialNumberReadsBack()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            EzCfgPrefs.Prefs.DebugLevel = 128
+            Try
+                Dim page As ExpertCal = OpenCalPage()
+                Assert.True(page.btnSetSN.Visible)
+                page.tbSerialNo.Text = "1234"
+                Using b As New Boxes()
+                    page.btnSetSN.PerformClick()
+                End Using
+                WizardForm.Close()
+            Finally
+                EzCfgPrefs.Prefs.DebugLevel = 0
+            End Try
+            EDM.Close()
+            Assert.True(inst.Connect())
+            Assert.Equal(1234, EDM.SerialNumber)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CalDataWindowShowsWithDebugBit2AndHidesOnLeaving()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            EzCfgPrefs.Prefs.DebugLevel = 2
+            Try
+                OpenCalPage()
+                Dim cdf As CalDataForm = Application.OpenForms.OfType(Of CalDataForm).Single()
+                Assert.True(cdf.Visible)
+                Assert.Equal(EDM.Cfg.map_rdg.ToString("X4"), cdf.MAP.Text)
+                WizardForm.btnPrev.PerformClick()
+                Assert.False(cdf.Visible)
+                WizardForm.Close()
+            Finally
+                EzCfgPrefs.Prefs.DebugLevel = 0
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OfflineDisablesCalibration()
+        ' Read once, then the link is gone.
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+        End Using
+        Dim page As ExpertCal = OpenCalPage()
+        Assert.False(page.gbPressCal.Enabled)
+        Assert.False(page.gbOAT.Enabled)
+        Assert.False(page.gbAmpsZero.Enabled)
+        WizardForm.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,117 @@
+Imports EzCfg2
+
+' The fuel page on the wizard's walk, against the instrument stand-in. Its table: resistive, 5
+' points, left readings 15.0-107.0 ohms for 0-2.0 gal, main tank 40 gal; $R reads 61.0 / 60.0.
+Public Class FuelTests
+
+    ' Answers each message box with Yes while it lives, and keeps their captions.
+    Private Class Boxes
+        Implements IDisposable
+        Public ReadOnly Captions As New List(Of String)
+        Private ReadOnly tick As New Timer With {.Interval = 100}
+
+        Public Sub New()
+            AddHandler tick.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                          If f.GetType().Name = "MessageBoxForm" Then
+                                              Captions.Add(f.Text)
+                                              f.DialogResult = DialogResult.Yes
+                                          End If
+                                      Next
+                                  End Sub
+            tick.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            tick.Dispose()
+        End Sub
+    End Class
+
+    ' Connects, starts the program and walks to the fuel page, which loads on entering.
+    Private Function OpenFuelPage(inst As Instrument) As WizFuel
+        Assert.True(inst.Connect())
+        Dim w As Wizard = Program.Start()
+        w.Show()
+        w.ShowPage(PageNames.FUEL_CFG)
+        Return CType(Pages(PageNames.FUEL_CFG), WizFuel)
+    End Function
+
+    <Fact>
+    Public Sub LoadShowsTheInstrumentsTable()
+        Using inst As New Instrument()
+            Dim page As WizFuel = OpenFuelPage(inst)
+            Assert.True(page.Visible)
+            Assert.Equal("Resistive", page.cboSensorType.Text)
+            Assert.Equal(5D, page.NumPts.Value)
+            Assert.True(page.cbLTank.Checked)
+            Assert.Equal(61D, page.LRdg3.Value)
+            Assert.Equal(2D, page.LGal5.Value)
+            Assert.Equal(2D, page.LTankSize.Value)
+            Assert.Equal(40D, page.MainSize.Value)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditsReachCfgInStoredUnits()
+        Using inst As New Instrument()
+            Dim page As WizFuel = OpenFuelPage(inst)
+            page.LRdg1.Value = 12.5D
+            page.RGal2.Value = 0.7D
+            Assert.Equal(125S, EDM.Cfg.lvl_lft(0).rdg)
+            Assert.Equal(7S, EDM.Cfg.lvl_rht(1).val)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadQuarterTakesTheLevelFromR()
+        Using inst As New Instrument()
+            Dim page As WizFuel = OpenFuelPage(inst)
+            Using b As New Boxes()
+                page.ReadLvl2.PerformClick()
+                Assert.Empty(b.Captions)
+            End Using
+            Assert.Contains("$R", inst.Commands())
+            Assert.Equal(61D, page.LRdg2.Value)
+            Assert.Equal(610S, EDM.Cfg.lvl_lft(1).rdg)
+            Assert.Equal(600S, EDM.Cfg.lvl_rht(1).rdg)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SingleForwardTankReadsWithoutError()
+        Using inst As New Instrument()
+            Dim page As WizFuel = OpenFuelPage(inst)
+            page.cbRTank.Checked = False
+            page.cbForwardTank.Checked = True
+            Assert.True(EDM.Cfg.LVLL_Enable And EDM.Cfg.DisplayForeAftTanks)
+            Using b As New Boxes()
+                page.ReadLvl1.PerformClick()
+                Assert.Empty(b.Captions)
+            End Using
+            Assert.Equal(610S, EDM.Cfg.lvl_lft(0).rdg)
+            Assert.Equal(0S, EDM.Cfg.lvl_rht(0).rdg)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnitsChangeConvertsTankSizes()
+        Using inst As New Instrument()
+            Dim page As WizFuel = OpenFuelPage(inst)
+            Using b As New Boxes()
+                page.cboUnits.SelectedIndex = 2
+            End Using
+            ' 40 gal = 151 liters; the left table's top point 2.0 gal = 8 liters.
+            Assert.Equal(2, EDM.FuelUnitsIndex)
+            Assert.Equal(151, EDM.MainTankSize)
+            Assert.Equal(151D, page.MainSize.Value)
+            Assert.Equal(8D, page.LTankSize.Value)
+            Assert.Equal("Ltr", page.lblMain.Text)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+End Class
