@@ -289,6 +289,8 @@ Partial Public Class EDM9xx
         Dim fuel_gauges() As Integer = IIf(Globals.TurbineMode, New Integer() {3, 6, 7, 8, 15, 16, 17, 19}, New Integer() {7, 12, 13, 18, 21, 23, 24, 25})
         If g Is Nothing OrElse Array.IndexOf(fuel_gauges, CInt(g.DispCfg.limit_idx)) < 0 Then Return
         ConvertRangeData(m_Limits(g.DispCfg.limit_idx), from_units, to_units)
+        ' Gallons are held in tenths, the other units whole.
+        g.DispCfg.dp_loc = (g.DispCfg.dp_loc And Not DP_Flags.DP_BIT) Or IIf(to_units = 0, DP_Flags.DP_BIT, 0)
     End Sub
 
     Public Property FuelUnitsIndex() As Integer
@@ -792,7 +794,8 @@ Partial Public Class EDM9xx
                         ' entries.
                         If Globals.EDM.Cfg.Turbine_EDM Then
                             m_GaugeCnt = GaugeMax
-
+                        Else
+                            m_GaugeCnt = 14
                         End If
                         LoadDefaults()
 
@@ -2341,7 +2344,7 @@ Partial Public Class EDM9xx
                 limit = Globals.EDM.Limits(19)
                 m_Cfg.rpm_hi = limit(limit.RangeCnt - 1)
             End If
-            If m_Cfg.rpm_lim < 2000 Then m_Cfg.rpm_lim = Globals.EDM.GetHighLimit(7)
+            If m_Cfg.rpm_lim < 2000 Then m_Cfg.rpm_lim = Globals.EDM.GetHighLimit(19)
             ' This runs after both RPM fields have been filled, so it compares their final values.
             If m_Cfg.rpm_lim > m_Cfg.rpm_hi Then errs &= "RPM alarm > RPM maximum value" & vbCrLf
             If m_Cfg.TIT1_Enable And m_Cfg.hi_tit < 500 Then m_Cfg.hi_tit = Globals.EDM.GetHighLimit(20)
@@ -2796,7 +2799,7 @@ Partial Public Class EDM9xx
                                 Catch ex As Exception
                                     MyStatus = "Invalid gauge(" & ndx & ") data."
                                     MyStatus = "Loading default gauge configuration"
-                                    LoadGaugeDefault(0)
+                                    LoadGaugeDefault(Dflt.MappedGauges(ndx))
                                 End Try
 
                                 ProgressBarValue = ProgressBarValue + 2
@@ -2819,7 +2822,7 @@ Partial Public Class EDM9xx
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.BAT_MAP_IDX, Me.GetHighLimitValue(m_Cfg.bat_hi, Globals.MFD_MAP_IDX.BAT_MAP_IDX))
                         Me.SetLowLimit(Globals.MFD_MAP_IDX.BAT_MAP_IDX, Me.GetLowLimitValue(m_Cfg.bat_lo, Globals.MFD_MAP_IDX.BAT_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.CHT_MAP_IDX, Me.GetHighLimitValue(m_Cfg.hi_cht, Globals.MFD_MAP_IDX.CHT_MAP_IDX))
-                        Me.SetHighLimit(5, Me.GetHighLimitValue(m_Cfg.egt_dif, Globals.MFD_MAP_IDX.EGT_MAP_IDX))
+                        Me.SetHighLimit(5, Me.GetHighLimitValue(m_Cfg.egt_dif, Globals.MFD_MAP_IDX.DIF_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.TIT_MAP_IDX, Me.GetHighLimitValue(m_Cfg.hi_tit, Globals.MFD_MAP_IDX.TIT_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.CLD_MAP_IDX, Me.GetHighLimitValue(m_Cfg.hi_cld, Globals.MFD_MAP_IDX.CLD_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.MAP_MAP_IDX, Me.GetHighLimitValue(m_Cfg.map_lim, Globals.MFD_MAP_IDX.MAP_MAP_IDX))

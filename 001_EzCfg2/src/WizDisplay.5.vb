@@ -797,6 +797,7 @@ Partial Public Class WizDisplay
         '
         'lbGauges
         '
+        Me.lbGauges.BackColor = System.Drawing.SystemColors.Window
         Me.lbGauges.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lbGauges.Items.AddRange(New Object() {"AMPS", "CDT", "CLD", "DIF", "END", "FUEL-FLW", "FUEL-P", "HCHT", "HP", "IAT", "LFT FUEL", "MPG", "OAT", "OIL-P", "OIL-T", "REM", "REQ", "RES", "RHT FUEL", "USD", "VOLTS"})
         Me.lbGauges.Location = New System.Drawing.Point(8, 8)
@@ -2092,6 +2093,7 @@ Partial Public Class WizDisplay
         '
         'lbTGauges
         '
+        Me.lbTGauges.BackColor = System.Drawing.SystemColors.Window
         Me.lbTGauges.Location = New System.Drawing.Point(312, 40)
         Me.lbTGauges.Name = "lbTGauges"
         Me.lbTGauges.Size = New System.Drawing.Size(72, 251)

@@ -41,12 +41,26 @@ Public Class CalibrationTests
         Using inst As New Instrument()
             Assert.True(inst.Connect())
             Dim page As ExpertCal = OpenCalPage()
-            Assert.StartsWith("EzConfig II: ", page.lblEzCfgVer.Text)
             page.OATAdjust.Value = 3
             page.EngineConstant.Value = 15.5D
             Assert.Equal(3, EDM.Cfg.oat_adj)
             Assert.Equal(1550, EDM.Cfg.eng_constant)
             WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VersionShownWhenStartedFromAnotherFolder()
+        Dim dir As String = Environment.CurrentDirectory
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            Environment.CurrentDirectory = IO.Path.GetTempPath()
+            Try
+                Assert.StartsWith("EzConfig II: ", OpenCalPage().lblEzCfgVer.Text)
+                WizardForm.Close()
+            Finally
+                Environment.CurrentDirectory = dir
+            End Try
         End Using
     End Sub
 

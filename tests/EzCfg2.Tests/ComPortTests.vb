@@ -7,7 +7,7 @@ Imports System.Threading
 Public Class ComPortTests
 
     ' A pty pair: the test keeps the master and one slave descriptor (set to raw mode).
-    Private Class Pty
+    Friend Class Pty
         Implements IDisposable
         Public Master As Integer
         Public Slave As Integer
@@ -80,11 +80,13 @@ Public Class ComPortTests
 
     ' The fake instrument: answers a bare CR with '?' (if AnswerReady), a CR-ended command with
     ' Replies(command) if there is one, and records every chunk it reads with its arrival time.
-    Private Class FakeEdm
+    Friend Class FakeEdm
         Implements IDisposable
         Public ReadOnly Term As New Pty
         Public AnswerReady As Boolean = True
         Public ReadOnly Replies As New Dictionary(Of String, Byte())
+        ' A reply that takes the place of Replies(command) once that has been sent.
+        Public ReadOnly Later As New Dictionary(Of String, Byte())
         Public ReadOnly Commands As New List(Of String)
         Public ReadOnly Chunks As New List(Of KeyValuePair(Of DateTime, Byte()))
         Private stopping As Boolean
@@ -112,6 +114,7 @@ Public Class ComPortTests
                                 Commands.Add(line)
                             End SyncLock
                             If Replies.ContainsKey(line) Then Term.Write(Replies(line))
+                            If Later.ContainsKey(line) Then Replies(line) = Later(line)
                             line = ""
                         End If
                     ElseIf b <> 10 Then
@@ -165,7 +168,7 @@ Public Class ComPortTests
         Return Nothing
     End Function
 
-    Private Shared Function Ascii(s As String) As Byte()
+    Friend Shared Function Ascii(s As String) As Byte()
         Return System.Text.Encoding.ASCII.GetBytes(s)
     End Function
 

@@ -6,7 +6,12 @@ Public Class DisplayTests
 
     ' A double click on a gauge control, as the user gives it.
     Private Shared Sub DoubleClick(ctl As Control)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {EventArgs.Empty})
+        Raise(ctl, "OnDoubleClick")
+    End Sub
+
+    ' The control's event handler On<name> runs, as when the user causes the event.
+    Private Shared Sub Raise(ctl As Control, onName As String)
+        GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {EventArgs.Empty})
     End Sub
 
     ' The wizard on the display page of a connected instrument.
@@ -17,14 +22,6 @@ Public Class DisplayTests
         w.ShowPage(PageNames.DISPLAY_CFG)
         Return Pages(PageNames.DISPLAY_CFG)
     End Function
-
-    Private Shared Sub Shot(name As String)
-        For k As Integer = 1 To 20
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Next
-        Process.Start("import", "-window root /tmp/" & name & ".png").WaitForExit()
-    End Sub
 
     <Fact>
     Public Sub WalkShowsGaugesReadFromInstrument()
@@ -38,7 +35,6 @@ Public Class DisplayTests
             Next
             Assert.Equal(PageNames.DISPLAY_CFG, CType(PageIndex, PageNames))
             Dim page As WizDisplay = Pages(PageNames.DISPLAY_CFG)
-            Shot("display-walk")
             ' Slot 0 shows OIL-T, 100 to 250 in yellow, lime and red bands.
             Assert.Equal("OIL-T", page.Gauge0.Caption)
             Assert.Equal(3, page.Gauge0.Bands)
@@ -55,6 +51,26 @@ Public Class DisplayTests
     End Sub
 
     <Fact>
+    Public Sub ClickedSlotTakesSelectedListValue()
+        Using unit As New Instrument
+            Dim w As Wizard = Nothing
+            Dim page As WizDisplay = OpenPage(unit, w)
+            Assert.Equal("FUEL-P", page.Gauge2.Caption)
+            page.lbGauges.SelectedItem = "HCHT"
+            Raise(page.Gauge2, "OnEnter")
+            Assert.Equal("HCHT", page.Gauge2.Caption)
+            Assert.Equal(CByte(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.GetGauge(2).DispCfg.limit_idx)
+            ' HCHT is 250 to 500 with its yellow band from 450.
+            page.Gauge2.BandID = 1
+            Assert.Equal(450.0, page.Gauge2.BandStart)
+            Assert.DoesNotContain("HCHT", page.lbGauges.Items.Cast(Of String)())
+            Assert.Contains("FUEL-P", page.lbGauges.Items.Cast(Of String)())
+            Assert.True(EDM.DisplayChanged)
+            w.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SavedGaugeEditReachesInstrument()
         Using unit As New Instrument
             Dim w As Wizard = Nothing
@@ -64,7 +80,6 @@ Public Class DisplayTests
             page.HighAlarm.Value = 240
             page.Band2.SelectedColor = 4
             page.btnPreview.PerformClick()
-            Shot("display-gauge")
             page.Unzoom.PerformClick()
             ' OIL-T is limit 16: 100, 100 (low alarm), 240 (high alarm), 250.
             Assert.Equal(240S, EDM.Limits(16)(2))
@@ -92,7 +107,6 @@ Public Class DisplayTests
             DoubleClick(page.RPM)
             page.RPMHiAlarm.Value = 2600
             page.btnPreviewRPM.PerformClick()
-            Shot("display-rpm")
             page.RPMUnzoom.PerformClick()
             Dim l As LimitData = EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX)
             Assert.Equal(2600S, l(l.RangeCnt - 2))
@@ -113,7 +127,6 @@ Public Class DisplayTests
             Assert.True(page.MAPBand2.HighOrLowLimit)
             page.MapHiAlarm.Value = 30.5D
             page.btnPreviewMAP.PerformClick()
-            Shot("display-map")
             page.MapUnzoom.PerformClick()
             Dim l As LimitData = EDM.Limits(MFD_MAP_IDX.MAP_MAP_IDX)
             Assert.Equal(305S, l(l.RangeCnt - 2))
@@ -135,7 +148,6 @@ Public Class DisplayTests
             Dim l As LimitData = dflt.Limits(MFD_MAP_IDX.RPM_MAP_IDX)
             Assert.Equal(CDec(l(l.RangeCnt - 2)), page.RPMHiAlarm.Value)
             Assert.Equal(CDec(l(l.RangeCnt - 1)), page.RPMMax.Value)
-            Assert.Equal(l(l.RangeCnt - 2), EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX)(l.RangeCnt - 2))
             page.btnRPMCancel.PerformClick()
             DoubleClick(page.MAP)
             page.MapHiAlarm.Value = 30

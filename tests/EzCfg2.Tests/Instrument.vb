@@ -18,6 +18,7 @@ Public Class Instrument
         Dim psi As New ProcessStartInfo("mono", """" & exe & """ " & Link & IIf(turbine, " -turbine", ""))
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
+        psi.RedirectStandardError = True
         sim = Process.Start(psi)
         AddHandler sim.OutputDataReceived, Sub(s, e)
                                                If e.Data IsNot Nothing Then SyncLock log : log.Add(e.Data) : End SyncLock
