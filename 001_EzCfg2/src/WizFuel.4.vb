@@ -781,9 +781,9 @@ Partial Public Class WizFuel
         Dim auto_sel As Boolean = EDM.Cfg.fuel_sensor_type = CfgData.FS_TYPE.AUTO_SEL
         Dim pending As Boolean = EDM.Cfg.FuelCalState <> CfgData.FUEL_CAL_STATE.AUTO_FUEL_CAL_COMPLETE
         btnAutoCal.Visible = auto_sel And Not pending
-        btnAutoCal.Enabled = btnAutoCal.Visible
+        btnAutoCal.Enabled = auto_sel And Not pending
         btnEndAutoCal.Visible = auto_sel And pending
-        btnEndAutoCal.Enabled = btnEndAutoCal.Visible
+        btnEndAutoCal.Enabled = auto_sel And pending
     End Sub
 
     ''' <summary>

@@ -163,25 +163,27 @@ Public Class Wizard
     Private Sub mnuOpen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOpen.Click
         Dim dlg As New OpenFileDialog
         dlg.Filter = "Configuration files (*.cfg)|*.cfg"
-        If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-        If EDM.ReadNVFile(dlg.FileName) And EDM.ReadDcfFile(dlg.FileName) Then
-            UpdateStatus("Opened " & dlg.FileName)
-        Else
-            UpdateStatus("Unable to open " & dlg.FileName)
-        End If
-        ShowPage(PageIndex)
+        If dlg.ShowDialog(Me) = DialogResult.OK Then OpenConfiguration(dlg.FileName)
     End Sub
+
+    Public Function OpenConfiguration(ByVal fname As String) As Boolean
+        Dim ok As Boolean = EDM.ReadNVFile(fname) AndAlso EDM.ReadDcfFile(fname)
+        UpdateStatus(IIf(ok, "Opened ", "Unable to open ") & fname)
+        ShowPage(PageIndex)
+        Return ok
+    End Function
 
     Private Sub mnuSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSave.Click
         Dim dlg As New SaveFileDialog
         dlg.Filter = "Configuration files (*.cfg)|*.cfg"
-        If EDM.Cfg Is Nothing OrElse dlg.ShowDialog(Me) <> DialogResult.OK Then Return
-        If EDM.WriteNVFile(dlg.FileName) And EDM.WriteDcfFile(dlg.FileName) Then
-            UpdateStatus("Saved " & dlg.FileName)
-        Else
-            UpdateStatus("Unable to save " & dlg.FileName)
-        End If
+        If EDM.Cfg IsNot Nothing AndAlso dlg.ShowDialog(Me) = DialogResult.OK Then SaveConfiguration(dlg.FileName)
     End Sub
+
+    Public Function SaveConfiguration(ByVal fname As String) As Boolean
+        Dim ok As Boolean = EDM.WriteNVFile(fname) AndAlso EDM.WriteDcfFile(fname)
+        UpdateStatus(IIf(ok, "Saved ", "Unable to save ") & fname)
+        Return ok
+    End Function
 
     Private Sub mnuPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPrint.Click
         Try

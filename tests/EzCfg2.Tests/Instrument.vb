@@ -48,6 +48,18 @@ Public Class Instrument
     End Function
 
     ''' <summary>
+    ''' Waits up to 3 s for the stand-in to log cmd: its log lags the program's sending a little.
+    ''' </summary>
+    Public Function Received(ByVal cmd As String) As Boolean
+        Dim t As DateTime = DateTime.Now.AddSeconds(3)
+        Do Until Commands().Contains(cmd)
+            If DateTime.Now > t Then Return False
+            Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Opens Globals.EDM on COM1 without a reset, reading the whole instrument.
     ''' </summary>
     Public Function Connect() As Boolean

@@ -14,7 +14,7 @@ Public Class InstrumentTests
             EDM.Cfg.hp_c = EDM.Cfg.hp_c + 7
             Dim hp As Integer = EDM.Cfg.hp_c
             Assert.True(EDM.SaveAll())
-            Assert.True(inst.Commands().Contains("$NW"), String.Join(" ", inst.Commands()))
+            Assert.True(inst.Received("$NW"))
             EDM.Close()
             Assert.True(inst.Connect())
             Assert.Equal("N4711___", EDM.TailNumber)

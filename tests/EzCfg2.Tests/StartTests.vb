@@ -9,11 +9,11 @@ Public Class StartTests
         Assert.Same(w, WizardForm)
         Assert.Equal(PageNames.WELCOME, CType(PageIndex, PageNames))
         Assert.True(Pages(PageNames.WELCOME).Visible)
-        ' Start goes to the Connect page, where Next waits for an instrument.
+        ' Start goes to the Connect page, where Next waits for a configuration.
         w.btnNext.PerformClick()
         Assert.Equal(PageNames.CABLE_UP, CType(PageIndex, PageNames))
         Assert.Same(w, Pages(PageNames.CABLE_UP).Parent)
-        Assert.False(w.btnNext.Enabled)
+        Assert.Equal(EDM.Cfg IsNot Nothing, w.btnNext.Enabled)
         w.btnPrev.PerformClick()
         Assert.Equal(PageNames.WELCOME, CType(PageIndex, PageNames))
         ' Finish goes to the Save page, which refuses to write without an instrument.
