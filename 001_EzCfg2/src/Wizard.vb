@@ -95,6 +95,8 @@ Public Class Wizard
     Private Function InWalk(ByVal idx As Integer) As Boolean
         If idx < 0 Or idx >= PageNames.MAX_PAGES Then Return False
         If Pages(idx) Is Nothing Then Return False
+        ' The pages between Connect and Save edit a configuration, read or opened from a file.
+        If idx > PageNames.CABLE_UP And idx < PageNames.FINISH_UP And EDM.Cfg Is Nothing Then Return False
         Select Case idx
             Case PageNames.PROBE_CFG, PageNames.CAL_INFO, PageNames.LCD_CFG
                 Return EzCfgPrefs.Prefs.ExpertMode

@@ -667,12 +667,19 @@ Namespace Global.AxLGAUGELib
             Using sf As New StringFormat
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
-                Using br As New SolidBrush(ForeColor)
+                Using br As New SolidBrush(Ink)
                     g.DrawString(m_Caption, f, br, New RectangleF(0, 0, Width, 14), sf)
                 End Using
             End Using
             f.Dispose()
         End Sub
+
+        ' Caption, ticks and labels contrast with the background (the lost OcxState set their colours).
+        Private ReadOnly Property Ink() As Color
+            Get
+                Return IIf(BackColor.GetBrightness() < 0.5, Color.White, Color.Black)
+            End Get
+        End Property
 
         Private Sub DrawBands(ByVal g As Graphics)
             For Each b As BandData In m_Bands
@@ -689,7 +696,7 @@ Namespace Global.AxLGAUGELib
         End Sub
 
         Private Sub DrawTics(ByVal g As Graphics)
-            Using f As New Font(FontFamily.GenericSansSerif, 6.5F), pen As New Pen(ForeColor), br As New SolidBrush(ForeColor)
+            Using f As New Font(FontFamily.GenericSansSerif, 6.5F), pen As New Pen(Ink), br As New SolidBrush(Ink)
                 Dim h As Single = f.GetHeight(g)
                 For Each t As TicData In m_Tics
                     Dim d As Double = Math.Abs(t.Delta)
