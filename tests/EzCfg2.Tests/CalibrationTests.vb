@@ -3,31 +3,6 @@ Imports EzCfg2
 ' The calibration page (CAL_INFO) with its dialogs, against the instrument stand-in.
 Public Class CalibrationTests
 
-    ' Answers each message box with Yes, and runs onForm once on the first other dialog that opens.
-    Private Class Boxes
-        Implements IDisposable
-        Private ReadOnly tick As New Timer With {.Interval = 100}
-        Private dialogDone As Boolean
-
-        Public Sub New(Optional onForm As Action(Of Form) = Nothing)
-            AddHandler tick.Tick, Sub()
-                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                          If f.GetType().Name = "MessageBoxForm" Then
-                                              f.DialogResult = DialogResult.Yes
-                                          ElseIf f.Modal AndAlso onForm IsNot Nothing AndAlso Not dialogDone Then
-                                              dialogDone = True
-                                              onForm(f)
-                                          End If
-                                      Next
-                                  End Sub
-            tick.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
     ' Starts the program and shows the calibration page, which loads on entering.
     Private Function OpenCalPage() As ExpertCal
         Dim w As Wizard = Program.Start()
@@ -72,7 +47,7 @@ Public Class CalibrationTests
             Dim page As ExpertCal = OpenCalPage()
             ' The designer hides the Amps Zero group and no code shows it; shown here to run the job.
             page.gbAmpsZero.Visible = True
-            Using b As New Boxes()
+            Using b As New MessageBoxes()
                 page.btnAmpsCal.PerformClick()
             End Using
             Assert.Contains("$A", inst.Commands())
@@ -86,7 +61,7 @@ Public Class CalibrationTests
         Assert.True(inst.Connect())
         EzCfgPrefs.Prefs.ComPort = "COM1"
         Dim page As ExpertCal = OpenCalPage()
-        Using b As New Boxes(Sub(f)
+        Using b As New MessageBoxes(Sub(f)
                                  Dim pc As PressureCal = CType(f, PressureCal)
                                  If TurbineMode() Then pc.TRQSetting.Value = value Else pc.MAPSetting.Value = value
                                  pc.btnCalibrate.PerformClick()
@@ -122,7 +97,7 @@ Public Class CalibrationTests
                 Dim page As ExpertCal = OpenCalPage()
                 Assert.True(page.btnSetSN.Visible)
                 page.tbSerialNo.Text = "1234"
-                Using b As New Boxes()
+                Using b As New MessageBoxes()
                     page.btnSetSN.PerformClick()
                 End Using
                 WizardForm.Close()

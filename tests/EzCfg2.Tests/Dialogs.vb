@@ -1,19 +1,23 @@
 ''' <summary>
-''' While it lives, answers each message box with Yes and keeps its caption and text, so that code
-''' which asks can run in a test.
+''' While it lives, answers each message box with Yes and keeps its caption, and runs onForm once
+''' on the first other modal dialog that opens, so that code which asks can run in a test.
 ''' </summary>
 Public Class MessageBoxes
     Implements IDisposable
 
-    Public ReadOnly Texts As New List(Of String)
+    Public ReadOnly Captions As New List(Of String)
     Private ReadOnly tick As New Timer With {.Interval = 100}
+    Private dialogDone As Boolean
 
-    Public Sub New()
+    Public Sub New(Optional onForm As Action(Of Form) = Nothing)
         AddHandler tick.Tick, Sub()
                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                       If f.GetType().Name = "MessageBoxForm" Then
-                                          Texts.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                          Captions.Add(f.Text)
                                           f.DialogResult = DialogResult.Yes
+                                      ElseIf f.Modal AndAlso onForm IsNot Nothing AndAlso Not dialogDone Then
+                                          dialogDone = True
+                                          onForm(f)
                                       End If
                                   Next
                               End Sub

@@ -43,7 +43,7 @@ Public Class FilesTests
         Dim rpm As String = EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX).ToString
         Using boxes As New MessageBoxes
             Assert.False(EDM.ReadDcfFile(dcf))
-            Assert.Equal(1, boxes.Texts.Count)
+            Assert.Equal(1, boxes.Captions.Count)
         End Using
         Assert.Equal(rpm, EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX).ToString)
     End Sub

@@ -4,29 +4,6 @@ Imports EzCfg2
 ' points, left readings 15.0-107.0 ohms for 0-2.0 gal, main tank 40 gal; $R reads 61.0 / 60.0.
 Public Class FuelTests
 
-    ' Answers each message box with Yes while it lives, and keeps their captions.
-    Private Class Boxes
-        Implements IDisposable
-        Public ReadOnly Captions As New List(Of String)
-        Private ReadOnly tick As New Timer With {.Interval = 100}
-
-        Public Sub New()
-            AddHandler tick.Tick, Sub()
-                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                          If f.GetType().Name = "MessageBoxForm" Then
-                                              Captions.Add(f.Text)
-                                              f.DialogResult = DialogResult.Yes
-                                          End If
-                                      Next
-                                  End Sub
-            tick.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tick.Dispose()
-        End Sub
-    End Class
-
     ' Connects, starts the program and walks to the fuel page, which loads on entering.
     Private Function OpenFuelPage(inst As Instrument) As WizFuel
         Assert.True(inst.Connect())
@@ -68,7 +45,7 @@ Public Class FuelTests
     Public Sub ReadQuarterTakesTheLevelFromR()
         Using inst As New Instrument()
             Dim page As WizFuel = OpenFuelPage(inst)
-            Using b As New Boxes()
+            Using b As New MessageBoxes()
                 page.ReadLvl2.PerformClick()
                 Assert.Empty(b.Captions)
             End Using
@@ -87,7 +64,7 @@ Public Class FuelTests
             page.cbRTank.Checked = False
             page.cbForwardTank.Checked = True
             Assert.True(EDM.Cfg.LVLL_Enable And EDM.Cfg.DisplayForeAftTanks)
-            Using b As New Boxes()
+            Using b As New MessageBoxes()
                 page.ReadLvl1.PerformClick()
                 Assert.Empty(b.Captions)
             End Using
@@ -101,7 +78,7 @@ Public Class FuelTests
     Public Sub UnitsChangeConvertsTankSizes()
         Using inst As New Instrument()
             Dim page As WizFuel = OpenFuelPage(inst)
-            Using b As New Boxes()
+            Using b As New MessageBoxes()
                 page.cboUnits.SelectedIndex = 2
             End Using
             ' 40 gal = 151 liters; the left table's top point 2.0 gal = 8 liters.
