@@ -23,4 +23,27 @@ Public Class StartTests
         w.Close()
     End Sub
 
+    <Fact>
+    Public Sub ExpertMenuAddsTheExpertPagesToTheWalk()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            Dim w As Wizard = Program.Start()
+            w.Show()
+            EzCfgPrefs.Prefs.ExpertMode = False
+            w.ShowPage(PageNames.AIRCRAFT_INFO)
+            w.btnNext.PerformClick()
+            Assert.Equal(PageNames.DISPLAY_CFG, CType(PageIndex, PageNames))
+            w.mnuExpert.PerformClick()
+            Try
+                Assert.True(EzCfgPrefs.Prefs.ExpertMode)
+                w.btnPrev.PerformClick()
+                Assert.Equal(PageNames.PROBE_CFG, CType(PageIndex, PageNames))
+            Finally
+                w.mnuExpert.PerformClick()
+            End Try
+            Assert.False(EzCfgPrefs.Prefs.ExpertMode)
+            w.Close()
+        End Using
+    End Sub
+
 End Class
