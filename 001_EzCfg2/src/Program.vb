@@ -7,6 +7,7 @@ Public Module Program
     Private ReadOnly Switches() As String = {"AutoLoad", "AutoMAPCal", "clDoReset", "clAutoSN", "clOAT", "clFuelPressureSensor", "clEngTempInC"}
 
     Public Sub Main(ByVal args() As String)
+        EzCfgPrefs.Load()
         ReadSwitches(args)
         Application.Run(Start())
     End Sub
@@ -28,8 +29,6 @@ Public Module Program
     ''' Everything before the message loop: returns the wizard, showing the welcome page.
     ''' </summary>
     Public Function Start() As Wizard
-        EzCfgPrefs.Load()
-
         Dim splash As New Splash()
         splash.Show()
         Application.DoEvents()

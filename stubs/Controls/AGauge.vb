@@ -12,8 +12,7 @@ Namespace Global.AxAGAUGELib
     ''' Radii are fractions of the dial radius.
     ''' </summary>
     Public Class AxAGauge
-        Inherits Control
-        Implements ISupportInitialize
+        Inherits AxStandIn
 
         Private Class AnnularData
             Public StartValue As Double = 0
@@ -45,7 +44,6 @@ Namespace Global.AxAGAUGELib
         Private m_AnnularID As Integer = 0
         Private m_NeedleID As Integer = 0
         Private m_TicID As Integer = 0
-        Private m_ContainingControl As ContainerControl
 
         Public Event DblClick As EventHandler
 
@@ -62,35 +60,6 @@ Namespace Global.AxAGAUGELib
             m_Tics.Add(t)
             m_Tics.Add(New TicData)
         End Sub
-
-#Region "Designer members"
-
-        Public Property ContainingControl() As ContainerControl
-            Get
-                Return m_ContainingControl
-            End Get
-            Set(ByVal Value As ContainerControl)
-                m_ContainingControl = Value
-            End Set
-        End Property
-
-        ''' <summary>The ActiveX state. There is none; the setter ignores the value.</summary>
-        Public Property OcxState() As AxHost.State
-            Get
-                Return Nothing
-            End Get
-            Set(ByVal Value As AxHost.State)
-            End Set
-        End Property
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-            Invalidate()
-        End Sub
-
-#End Region
 
 #Region "Scale"
 

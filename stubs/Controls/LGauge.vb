@@ -43,8 +43,7 @@ Namespace Global.AxLGAUGELib
     ''' Widths (Inner, Outer, positions) are fractions of the control width from the left.
     ''' </summary>
     Public Class AxLGauge
-        Inherits Control
-        Implements ISupportInitialize
+        Inherits AxStandIn
 
         Private Class BandData
             Public StartValue As Double = 0
@@ -92,7 +91,6 @@ Namespace Global.AxLGAUGELib
         Private m_PointerID As Integer = 0
         Private m_TicID As Integer = 0
         Private m_TicScaleID As Integer = 0
-        Private m_ContainingControl As ContainerControl
 
         ' Pointer being dragged, -1 when none.
         Private m_Drag As Integer = -1
@@ -119,35 +117,6 @@ Namespace Global.AxLGAUGELib
             m_Tics.Add(t)
             m_Tics.Add(New TicData)
         End Sub
-
-#Region "Designer members"
-
-        Public Property ContainingControl() As ContainerControl
-            Get
-                Return m_ContainingControl
-            End Get
-            Set(ByVal Value As ContainerControl)
-                m_ContainingControl = Value
-            End Set
-        End Property
-
-        ''' <summary>The ActiveX state. There is none; the setter ignores the value.</summary>
-        Public Property OcxState() As AxHost.State
-            Get
-                Return Nothing
-            End Get
-            Set(ByVal Value As AxHost.State)
-            End Set
-        End Property
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-            Invalidate()
-        End Sub
-
-#End Region
 
 #Region "Scale"
 

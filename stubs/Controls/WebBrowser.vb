@@ -5,8 +5,7 @@
 Namespace Global.AxSHDocVw
 
     Public Class AxWebBrowser
-        Inherits Control
-        Implements ISupportInitialize
+        Inherits Global.Controls.AxStandIn
 
         Private m_Text As TextBox
 
@@ -19,21 +18,6 @@ Namespace Global.AxSHDocVw
             m_Text.WordWrap = True
             m_Text.Dock = DockStyle.Fill
             Controls.Add(m_Text)
-        End Sub
-
-        ''' <summary>The ActiveX state. There is none; the setter ignores the value.</summary>
-        Public Property OcxState() As AxHost.State
-            Get
-                Return Nothing
-            End Get
-            Set(ByVal Value As AxHost.State)
-            End Set
-        End Property
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         ''' <summary>

@@ -96,7 +96,7 @@ Public Class CalibrationTests
             Try
                 Dim page As ExpertCal = OpenCalPage()
                 Assert.True(page.btnSetSN.Visible)
-                page.tbSerialNo.Text = "1234"
+                page.tbSerialNo.Text = "4321"
                 Using b As New MessageBoxes()
                     page.btnSetSN.PerformClick()
                 End Using
@@ -106,7 +106,7 @@ Public Class CalibrationTests
             End Try
             EDM.Close()
             Assert.True(inst.Connect())
-            Assert.Equal(1234, EDM.SerialNumber)
+            Assert.Equal(4321, EDM.SerialNumber)
         End Using
     End Sub
 
