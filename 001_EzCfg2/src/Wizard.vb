@@ -195,10 +195,10 @@ Public Class Wizard
         End Try
     End Sub
 
-    ' Help for the page shown: Help\<page name>.txt beside the program.
+    ' Help for the page shown: Help/<page name>.txt beside the program.
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelp.Click
         If Help.IsDisposed Then Help = New HelpForm()
-        Help.LoadFile("Help\" & CType(PageIndex, PageNames).ToString() & ".txt", "EzCfg2 Help")
+        Help.LoadFile(IO.Path.Combine("Help", CType(PageIndex, PageNames).ToString() & ".txt"), "EzCfg2 Help")
         Help.Show()
         Help.UpdateWindowPostion(Me)
     End Sub

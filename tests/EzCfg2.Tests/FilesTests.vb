@@ -49,6 +49,23 @@ Public Class FilesTests
     End Sub
 
     <Fact>
+    Public Sub HelpMenuShowsTheHelpOfThePageBesideTheWizard()
+        Dim cwd As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Try
+            Dim w As Wizard = Program.Start()
+            w.Show()
+            w.mnuHelp.PerformClick()
+            Assert.Contains("Click Start to begin", Help.HelpPage.Controls(0).Text)
+            Assert.Equal(w.Right, Help.Left)
+            Help.Close()
+            w.Close()
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HelpForAMissingFileSaysSo()
         Dim h As New HelpForm()
         h.LoadFile("Help\NO_SUCH_PAGE.txt", "Help")
