@@ -69,7 +69,7 @@ Partial Public Class WizDisplay
         Try
             Dim d As DisplayCfgData = Globals.EDM.GetGauge(disp_idx).DispCfg
             Dim l As LimitData = Globals.EDM.Limits(d.limit_idx)
-            Dim scale As Integer = IIf((d.dp_loc And 1) <> 0, 10, 1)
+            Dim scale As Integer = StoredPerShown(d)
             l.RangeCnt = p.Length
             For i As Integer = 0 To p.Length - 1
                 l(i) = CShort(Math.Round(p(i) * scale))

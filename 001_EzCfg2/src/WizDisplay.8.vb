@@ -103,6 +103,13 @@ Partial Public Class WizDisplay
     End Sub
 
     ''' <summary>
+    ''' Values shown with one decimal (dp_loc bit 0) are stored in tenths.
+    ''' </summary>
+    Private Shared Function StoredPerShown(ByVal g As DisplayCfgData) As Integer
+        Return IIf((g.dp_loc And 1) <> 0, 10, 1)
+    End Function
+
+    ''' <summary>
     ''' Loads a linear gauge from its display configuration and limits: caption and units, the
     ''' scale from the first to the last point, band i from point i in colour i. A label now on
     ''' display leaves the selection list. Nothing (a slot without a gauge) is skipped.
@@ -110,7 +117,7 @@ Partial Public Class WizDisplay
     Public Sub ConfigureGauge(ByVal ctl As AxLGAUGELib.AxLGauge, _
                 ByVal g As DisplayCfgData, _
                 ByVal l As LimitData)
-        Dim scale As Integer = IIf((g.dp_loc And 1) <> 0, 10, 1)
+        Dim scale As Integer = StoredPerShown(g)
         Dim lbl As String = g.label
 
         If ctl Is Nothing Then Exit Sub
@@ -135,7 +142,7 @@ Partial Public Class WizDisplay
     Private Function ConfigureAGauge(ByVal ctl As AxAGAUGELib.AxAGauge, _
                 ByVal g As DisplayCfgData, _
                 ByVal l As LimitData) As Integer
-        Dim scale As Integer = IIf((g.dp_loc And 1) <> 0, 10, 1)
+        Dim scale As Integer = StoredPerShown(g)
 
         ctl.ScaleMinValue = l(0) / scale
         ctl.ScaleMaxValue = l(l.RangeCnt - 1) / scale

@@ -343,7 +343,7 @@ Partial Public Class WizDisplay
         Dim p(l.RangeCnt - 1) As Double
 
         For i As Integer = 0 To l.RangeCnt - 1
-            p(i) = l(i) / IIf((d.dp_loc And 1) <> 0, 10, 1)
+            p(i) = l(i) / StoredPerShown(d)
         Next
         Max.Value = p(l.RangeCnt - 1)
         Cnt.Value = l.RangeCnt - 1

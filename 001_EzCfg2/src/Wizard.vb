@@ -126,7 +126,7 @@ Public Class Wizard
         btnFinish.Enabled = True
         Select Case idx
             Case PageNames.CABLE_UP
-                btnNext.Enabled = Not EDM.Offline Or Not EDM.Cfg Is Nothing
+                btnNext.Enabled = EDM.Cfg IsNot Nothing
             Case PageNames.AIRCRAFT_INFO
                 CType(Pages(idx), WizAircraft).LoadData()
             Case PageNames.PROBE_CFG
