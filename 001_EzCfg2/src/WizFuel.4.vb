@@ -937,6 +937,7 @@ Partial Public Class WizFuel
         ' calibration in EDM.Cfg through the value handlers.
         If cbLTank.Checked Then
             cbForwardTank.Checked = False
+            If cbAftTank.Checked Then cbRTank.Checked = True
         Else
             Try
                 LRdg1.Value = 0
@@ -970,6 +971,7 @@ Partial Public Class WizFuel
             LoadingForm = True
             cbLTank.Checked = False
             LoadingForm = False
+            If cbRTank.Checked Then cbAftTank.Checked = True
         End If
 
         EDM.Cfg.LVLL_Enable = cbLTank.Checked Or cbForwardTank.Checked
@@ -986,6 +988,7 @@ Partial Public Class WizFuel
             LoadingForm = True
             cbRTank.Checked = False
             LoadingForm = False
+            If cbLTank.Checked Then cbForwardTank.Checked = True
         End If
 
         EDM.Cfg.LVLR_Enable = cbRTank.Checked Or cbAftTank.Checked

@@ -173,7 +173,7 @@ Partial Public Class TELVERIA_UpDownCtl
         ' Commits typed text that has not yet reached Value; empty or non-numeric text makes CDbl
         ' throw.
         If CDbl(UpDownCtl.Text) <> CDbl(UpDownCtl.Value) Then
-            UpDownCtl.Value = CDec(UpDownCtl.Text)
+            Value = CDec(UpDownCtl.Text)
         End If
     End Sub
 End Class

@@ -13,6 +13,11 @@ Public Class FuelTests
         Return CType(Pages(PageNames.FUEL_CFG), WizFuel)
     End Function
 
+    ' Left, Forward, Right and Aft tank ticks as T/F.
+    Private Function Ticks(page As WizFuel) As String
+        Return String.Concat({page.cbLTank, page.cbForwardTank, page.cbRTank, page.cbAftTank}.Select(Function(c) If(c.Checked, "T", "F")))
+    End Function
+
     <Fact>
     Public Sub LoadShowsTheInstrumentsTable()
         Using inst As New Instrument()
@@ -70,6 +75,15 @@ Public Class FuelTests
             End Using
             Assert.Equal(610S, EDM.Cfg.lvl_lft(0).rdg)
             Assert.Equal(0S, EDM.Cfg.lvl_rht(0).rdg)
+            ' One display bit names both tanks: ticking Aft while Left is on turns Left into
+            ' Forward, and the instrument gives back what the page shows.
+            page.cbLTank.Checked = True
+            page.cbAftTank.Checked = True
+            Assert.Equal("FTFT", Ticks(page))
+            Assert.True(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
+            WizardForm.Close()
+            page = OpenFuelPage(inst)
+            Assert.Equal("FTFT", Ticks(page))
             WizardForm.Close()
         End Using
     End Sub

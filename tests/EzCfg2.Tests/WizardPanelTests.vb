@@ -113,6 +113,35 @@ Public Class WizardPanelTests
         End Using
     End Sub
 
+    ' Number of points: type 3, Tab, then 1, Tab. Mono leaves the second text unchecked when the
+    ' box loses focus, so the control itself must keep 1 out of the spinner. Mono hands an
+    ' exception thrown in a focus handler to Application.ThreadException.
+    <Fact>
+    Public Sub UpDown_TypedValueBelowTheMinimumIsKeptInRange()
+        Dim thrown As Exception = Nothing
+        Dim onError As ThreadExceptionEventHandler = Sub(o, e) thrown = e.Exception
+        AddHandler Application.ThreadException, onError
+        Using frm As New Form, ctl As New WizardPanel.TELVERIA_UpDownCtl, other As New Button
+            Dim box As TextBox = ctl.Controls("UpDownCtl").Controls.OfType(Of TextBox)().First()
+            other.Top = 40
+            frm.Controls.Add(ctl)
+            frm.Controls.Add(other)
+            ctl.Minimum = 3
+            ctl.Value = 5
+            frm.Show()
+            For Each typed As String In {"3", "1"}
+                box.Focus()
+                Pump(100)
+                box.Text = typed
+                other.Focus()
+                Pump(100)
+            Next
+            RemoveHandler Application.ThreadException, onError
+            Assert.Null(thrown)
+            Assert.Equal(3D, ctl.Value)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub UpDown_OnlyAWhiteBackgroundIsUnlocked()
         Using ctl As New WizardPanel.TELVERIA_UpDownCtl
