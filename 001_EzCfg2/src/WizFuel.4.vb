@@ -216,6 +216,7 @@ Partial Public Class WizFuel
         ' one.
         If cbRTank.Checked Then
             cbAftTank.Checked = False
+            If cbForwardTank.Checked Then cbLTank.Checked = True
         Else
             ' With LoadingForm False, each zero passes through its handler, so the right
             ' calibration in EDM.Cfg is cleared too.
