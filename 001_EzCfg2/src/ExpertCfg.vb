@@ -505,8 +505,8 @@ Public Class ExpertCfg
     End Sub
 
     ''' <summary>
-    ''' CRB and CDT share the CHT2 gauge slot. Only one box is checked at a time, and the slot label
-    ''' follows the choice.
+    ''' CRB and CDT share the CDT_MAP_IDX gauge. Only one box is checked at a time, and the gauge
+    ''' label follows the choice.
     ''' </summary>
     Private Sub SelectCRB()
         Try
@@ -559,12 +559,12 @@ Public Class ExpertCfg
 
             If cbCDT.Checked Then
                 SelectCDT()
-                ' The slot switches from CRB to CDT, so the CHT2 gauge gets its defaults reloaded.
+                ' The gauge switches from CRB to CDT, so CDT_MAP_IDX gets its defaults reloaded.
                 If iCRB Then
                     EDM.LoadGaugeDefaults(MFD_MAP_IDX.CDT_MAP_IDX)
                 End If
             Else
-                ' Unchecking only clears the flag. The CHT2 label keeps its last value.
+                ' Unchecking only clears the flag. The CDT_MAP_IDX gauge label keeps its last value.
                 EDM.Cfg.CDT_Enable = False
             End If
 
@@ -620,7 +620,7 @@ Public Class ExpertCfg
                 End If
             End If
 
-            ' Gauge defaults are reloaded only when the CHT2 slot changes between CDT and CRB.
+            ' Gauge defaults are reloaded only when the CDT_MAP_IDX gauge swaps CDT and CRB.
             If iCRB = True Then
                 EDM.LoadGaugeDefaults(MFD_MAP_IDX.CDT_MAP_IDX)
                 EDM.DisplayChanged = True

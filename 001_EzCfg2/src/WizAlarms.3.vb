@@ -7,7 +7,7 @@ Partial Public Class WizAlarms
 
     ''' <summary>
     ''' Locked means the field shows the device's built-in limit. Unlocked means the entered
-    ''' value is written into EDM.Cfg.
+    ''' value is written into EDM.Cfg and into the gauge limit that LoadAlarms shows.
     ''' </summary>
     Private Function CtlLocked(ByVal ctl As WizardPanel.TELVERIA_UpDownCtl) As Boolean
         Return ctl.Locked
@@ -34,6 +34,7 @@ Partial Public Class WizAlarms
                 LoadingForm = False
             Else
                 ' The amp limit is stored as entered, with no scaling.
+                EDM.SetHighLimit(IIf(TurbineMode(), TURB_DATA.AMPS1_IDX, MFD_MAP_IDX.AMPS_MAP_IDX), HiAmps.Value)
                 EDM.Cfg.amp_lim = HiAmps.Value
             End If
         Catch ex As Exception
@@ -58,6 +59,7 @@ Partial Public Class WizAlarms
             Else
                 ' Battery limits are held in tenths. An entry of 28 is stored as 280, and a
                 ' device limit of 280 is divided by 10 on the locked path to show 28.
+                EDM.SetHighLimit(IIf(TurbineMode(), TURB_DATA.BATT1_IDX, MFD_MAP_IDX.BAT_MAP_IDX), HiBatt.Value * 10)
                 EDM.Cfg.bat_hi = HiBatt.Value * 10
             End If
         Catch ex As Exception
@@ -82,6 +84,7 @@ Partial Public Class WizAlarms
             Else
                 ' This uses the same tenths scale as HiBatt, so the low and high battery
                 ' limits stay comparable in EDM.Cfg.
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.BATT1_IDX, MFD_MAP_IDX.BAT_MAP_IDX), LowBatt.Value * 10)
                 EDM.Cfg.bat_lo = LowBatt.Value * 10
             End If
         Catch ex As Exception
@@ -117,6 +120,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiCLD, EDM.GetHighLimit(MFD_MAP_IDX.CLD_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.CLD_MAP_IDX), EDM.Cfg.CLD_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(MFD_MAP_IDX.CLD_MAP_IDX, HiCLD.Value)
                 EDM.Cfg.hi_cld = HiCLD.Value
             End If
         Catch ex As Exception
@@ -133,6 +137,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiDif, EDM.GetHighLimit(MFD_MAP_IDX.DIF_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.DIF_MAP_IDX), EDM.Cfg.DIF_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(MFD_MAP_IDX.DIF_MAP_IDX, HiDif.Value)
                 EDM.Cfg.egt_dif = HiDif.Value
             End If
         Catch ex As Exception
@@ -164,6 +169,7 @@ Partial Public Class WizAlarms
                 LowEnd.Value = EDM.Cfg.low_end
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.FUEL_END_IDX, MFD_MAP_IDX.END_MAP_IDX), LowEnd.Value)
                 EDM.Cfg.low_end = LowEnd.Value
             End If
         Catch ex As Exception
@@ -191,6 +197,7 @@ Partial Public Class WizAlarms
                 End If
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.FUEL_REM_IDX, MFD_MAP_IDX.REM_MAP_IDX), LowRem.Value * sf)
                 EDM.Cfg.low_rem = LowRem.Value * sf
             End If
         Catch ex As Exception
@@ -224,6 +231,7 @@ Partial Public Class WizAlarms
                 End If
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(IIf(TurbineMode(), TURB_DATA.FUEL_PRES_IDX, MFD_MAP_IDX.FUELP_MAP_IDX), HiFP.Value * sf)
                 EDM.Cfg.fp_hi = HiFP.Value * sf
             End If
         Catch ex As Exception
@@ -255,6 +263,7 @@ Partial Public Class WizAlarms
                 End If
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.FUEL_PRES_IDX, MFD_MAP_IDX.FUELP_MAP_IDX), LowFP.Value * sf)
                 EDM.Cfg.fp_lo = LowFP.Value * sf
             End If
         Catch ex As Exception
@@ -283,6 +292,7 @@ Partial Public Class WizAlarms
                 End If
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.FUEL_FLOW_IDX, MFD_MAP_IDX.FF_MAP_IDX), LowFF.Value * sf)
                 EDM.Cfg.ff_lo = LowFF.Value * sf
             End If
         Catch ex As Exception
@@ -302,6 +312,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiCDT, EDM.GetHighLimit(MFD_MAP_IDX.CDT_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.CDT_MAP_IDX), EDM.Cfg.CDT_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(MFD_MAP_IDX.CDT_MAP_IDX, HiCDT.Value)
                 EDM.Cfg.cdt_limit = HiCDT.Value
             End If
         Catch ex As Exception
@@ -320,6 +331,7 @@ Partial Public Class WizAlarms
             Else
                 ' Manifold pressure limits are held in tenths. An entry of 30 is stored as
                 ' 300, matching the divide by 10 on the locked path.
+                EDM.SetHighLimit(MFD_MAP_IDX.MAP_MAP_IDX, HiMAP.Value * 10)
                 EDM.Cfg.map_lim = HiMAP.Value * 10
             End If
         Catch ex As Exception
@@ -337,6 +349,7 @@ Partial Public Class WizAlarms
                 LoadingForm = False
             Else
                 ' This uses the same tenths scale as HiMAP.
+                EDM.SetLowLimit(MFD_MAP_IDX.MAP_MAP_IDX, LowMAP.Value * 10)
                 EDM.Cfg.map_low_lim = LowMAP.Value * 10
             End If
         Catch ex As Exception
@@ -352,8 +365,8 @@ Partial Public Class WizAlarms
             If CtlLocked(HiOilT) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' Turbine mode uses oil temperature sensor 1 with the LTL display slot.
-                    ' Piston mode uses sensor 2 with the OIL display slot.
+                    ' Turbine mode uses the OILT_IDX limit with the LTL display slot. Piston
+                    ' mode uses OIL_MAP_IDX for both.
                     LoadAlarmCtl(HiOilT, EDM.GetHighLimit(TURB_DATA.OILT_IDX), Not OnDisplay(MFD_MAP_IDX.LTL_MAP_IDX), EDM.Cfg.OILT_Hi_Primary)
                 Else
                     LoadAlarmCtl(HiOilT, EDM.GetHighLimit(MFD_MAP_IDX.OIL_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.OIL_MAP_IDX), EDM.Cfg.OILT_Hi_Primary)
@@ -363,6 +376,7 @@ Partial Public Class WizAlarms
                 HiOilT.Value = EDM.Cfg.oilt_hi
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(IIf(TurbineMode(), TURB_DATA.OILT_IDX, MFD_MAP_IDX.OIL_MAP_IDX), HiOilT.Value)
                 EDM.Cfg.oilt_hi = HiOilT.Value
             End If
         Catch ex As Exception
@@ -384,6 +398,7 @@ Partial Public Class WizAlarms
                 End If
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.OILT_IDX, MFD_MAP_IDX.OIL_MAP_IDX), LowOilT.Value)
                 EDM.Cfg.oilt_lo = LowOilT.Value
             End If
         Catch ex As Exception
@@ -401,14 +416,15 @@ Partial Public Class WizAlarms
             If CtlLocked(HiOilP) Then
                 LoadingForm = True
                 If TurbineMode() Then
-                    ' Turbine mode uses the RTO oil pressure limit and RTL display slot.
-                    ' Piston mode uses the plain oil pressure sensor.
+                    ' Turbine mode uses the OILP_IDX limit and RTL display slot. Piston mode
+                    ' uses OILP_MAP_IDX for both.
                     LoadAlarmCtl(HiOilP, EDM.GetHighLimit(TURB_DATA.OILP_IDX), Not OnDisplay(MFD_MAP_IDX.RTL_MAP_IDX), EDM.Cfg.OILP_Hi_Primary)
                 Else
                     LoadAlarmCtl(HiOilP, EDM.GetHighLimit(MFD_MAP_IDX.OILP_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.OILP_MAP_IDX), EDM.Cfg.OILP_Hi_Primary)
                 End If
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(IIf(TurbineMode(), TURB_DATA.OILP_IDX, MFD_MAP_IDX.OILP_MAP_IDX), HiOilP.Value)
                 EDM.Cfg.oilp_hi = HiOilP.Value
             End If
         Catch ex As Exception
@@ -430,6 +446,7 @@ Partial Public Class WizAlarms
                 End If
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(IIf(TurbineMode(), TURB_DATA.OILP_IDX, MFD_MAP_IDX.OILP_MAP_IDX), LowOilP.Value)
                 EDM.Cfg.oilp_lo = LowOilP.Value
             End If
         Catch ex As Exception
@@ -448,6 +465,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiRPM, EDM.GetHighLimit(MFD_MAP_IDX.RPM_MAP_IDX), Not OnDisplay(MFD_MAP_IDX.RPM_MAP_IDX), EDM.Cfg.RPM_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(MFD_MAP_IDX.RPM_MAP_IDX, HiRPM.Value)
                 EDM.Cfg.rpm_lim = HiRPM.Value
             End If
         Catch ex As Exception
@@ -485,6 +503,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiITT, EDM.GetHighLimit(TURB_DATA.ITT_IDX), Not OnDisplay(MFD_MAP_IDX.DIF_MAP_IDX), EDM.Cfg.ITT_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(TURB_DATA.ITT_IDX, HiITT.Value)
                 EDM.Cfg.ITT_lim = HiITT.Value
             End If
         Catch ex As Exception
@@ -504,6 +523,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiTorque, EDM.GetHighLimit(TURB_DATA.TORQUE_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.REM_MAP_IDX), EDM.Cfg.TORQ_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(TURB_DATA.TORQUE_IDX, HiTorque.Value * 10)
                 EDM.Cfg.Torque_lim = HiTorque.Value * 10
             End If
         Catch ex As Exception
@@ -523,6 +543,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiNg, EDM.GetHighLimit(TURB_DATA.Ng_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.Cfg.Ng_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(TURB_DATA.Ng_IDX, HiNg.Value * 10)
                 EDM.Cfg.Ng_hi_lim = HiNg.Value * 10
             End If
         Catch ex As Exception
@@ -539,6 +560,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(LowNg, EDM.GetLowLimit(TURB_DATA.Ng_IDX) / 10, Not OnDisplay(MFD_MAP_IDX.HCHT_MAP_IDX), EDM.Cfg.Ng_Primary)
                 LoadingForm = False
             Else
+                EDM.SetLowLimit(TURB_DATA.Ng_IDX, LowNg.Value * 10)
                 EDM.Cfg.Ng_lo_lim = LowNg.Value * 10
             End If
         Catch ex As Exception
@@ -556,6 +578,7 @@ Partial Public Class WizAlarms
                 LoadAlarmCtl(HiNp, EDM.GetHighLimit(TURB_DATA.Np_IDX), Not OnDisplay(MFD_MAP_IDX.HP_MAP_IDX), EDM.Cfg.Np_Primary)
                 LoadingForm = False
             Else
+                EDM.SetHighLimit(TURB_DATA.Np_IDX, HiNp.Value)
                 EDM.Cfg.Np_lim = HiNp.Value
             End If
         Catch ex As Exception

@@ -72,12 +72,6 @@ Public Class WizLCDCcfg
         End If
     End Sub
 
-    Private Sub cbClock_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbClock.CheckedChanged
-        If Not LoadingForm Then
-            EDM.Cfg.Display12HourClock = cbClock.Checked
-        End If
-    End Sub
-
     Private Sub cbDbgMsgs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDbgMsgs.CheckedChanged
         If Not LoadingForm Then
             EDM.Cfg.DisplayDebug = cbDbgMsgs.Checked

@@ -596,10 +596,10 @@ Module Program
         If turbine Then
             W(&HB4, 1970)           ' trq_lim
             W(&HB6, 4200)           ' Ng_constant
-            W(&HB8, 104)            ' Ng_lim
+            W(&HB8, 1040)           ' Ng_lim, tenths of % as the NG gauge holds it (104.0)
             W(&HBA, 2000)           ' n2_lim
             W(&HBC, 800)            ' itt_lim
-            W(&HD4, 50)             ' Ng_low_lim
+            W(&HD4, 1000)           ' Ng_low_lim, tenths (100.0)
             W(&HD8, 2000)           ' np_100pct
         End If
         W(&HD0, 60)                 ' cdt_lim x5 = 300

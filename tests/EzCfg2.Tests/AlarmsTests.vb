@@ -20,67 +20,85 @@ Public Class AlarmsTests
         Return CType(Pages(PageNames.ALARM_INFO), WizAlarms)
     End Function
 
-    ' Sets each control to its shown value and checks the Cfg field it lands in (instrument units).
-    Private Sub Edit(ByVal ParamArray edits As (ctl As TELVERIA_UpDownCtl, shown As Decimal, raw As Integer, cfg As Func(Of Integer))())
-        For Each e In edits
-            e.ctl.Value = e.shown
-            Assert.Equal(e.ctl.Name & "=" & e.raw, e.ctl.Name & "=" & e.cfg())
+    ' Types each alarm (control name, value shown) and checks the Cfg field it lands in (instrument
+    ' units); the page must show them all again after Next and Back, and after a second Open.
+    Private Sub RoundTrip(ByVal inst As Instrument, ByVal prepare As Action, ByVal ParamArray alarms As (name As String, shown As Decimal, raw As Integer, cfg As Func(Of Integer))())
+        Assert.True(inst.Connect())
+        prepare()
+        Dim page As WizAlarms = OpenAlarms()
+        For Each a In alarms
+            Ctl(page, a.name).Value = a.shown
+            Assert.Equal(a.name & "=" & a.raw, a.name & "=" & a.cfg())
+        Next
+        WizardForm.btnNext.PerformClick()
+        WizardForm.btnPrev.PerformClick()
+        Shows(page, alarms)
+        ' Only the block is written, so its gauge records keep the old alarms: the second Open
+        ' must copy each saved alarm into its gauge.
+        EDM.DisplayChanged = False
+        Assert.True(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
+        WizardForm.Close()
+
+        Assert.True(inst.Connect())
+        prepare()
+        Shows(OpenAlarms(), alarms)
+        WizardForm.Close()
+    End Sub
+
+    Private Function Ctl(ByVal page As WizAlarms, ByVal name As String) As TELVERIA_UpDownCtl
+        Return CType(page.Controls.Find(name, True)(0), TELVERIA_UpDownCtl)
+    End Function
+
+    Private Sub Shows(ByVal page As WizAlarms, ByVal alarms As (name As String, shown As Decimal, raw As Integer, cfg As Func(Of Integer))())
+        For Each a In alarms
+            Assert.Equal(a.name & "=" & a.shown, a.name & "=" & Ctl(page, a.name).Value)
         Next
     End Sub
 
     <Fact>
     Public Sub PistonAlarmsLandInCfgAndReadBackAfterSave()
         Using inst As New Instrument()
-            Assert.True(inst.Connect())
-            ClearDisplay(MFD_MAP_IDX.HP_MAP_IDX)
-            Dim page As WizAlarms = OpenAlarms()
-            ' Read back from the instrument: Open copies these Cfg fields into the gauge limits
-            ' that LoadAlarms shows.
-            Dim readBack As (ctl As TELVERIA_UpDownCtl, shown As Decimal, raw As Integer, cfg As Func(Of Integer))() = {
-                (page.HiAmps, 30D, 30, Function() EDM.Cfg.amp_lim),
-                (page.HiBatt, 29.5D, 295, Function() EDM.Cfg.bat_hi),
-                (page.LowBatt, 23.5D, 235, Function() EDM.Cfg.bat_lo),
-                (page.HiCLD, 50D, 50, Function() EDM.Cfg.hi_cld),
-                (page.HiDif, 400D, 400, Function() EDM.Cfg.egt_dif),
-                (page.LowEnd, 15D, 15, Function() EDM.Cfg.low_end),
-                (page.LowRem, 12.5D, 125, Function() EDM.Cfg.low_rem),
-                (page.HiFP, 7.5D, 75, Function() EDM.Cfg.fp_hi),
-                (page.LowFP, 0.8D, 8, Function() EDM.Cfg.fp_lo),
-                (page.HiMAP, 30.5D, 305, Function() EDM.Cfg.map_lim),
-                (page.HiOilT, 220D, 220, Function() EDM.Cfg.oilt_hi),
-                (page.LowOilT, 90D, 90, Function() EDM.Cfg.oilt_lo),
-                (page.HiOilP, 95D, 95, Function() EDM.Cfg.oilp_hi),
-                (page.LowOilP, 15D, 15, Function() EDM.Cfg.oilp_lo),
-                (page.HiRPM, 2600D, 2600, Function() EDM.Cfg.rpm_lim)}
-            Edit(readBack)
-            Edit((page.LowFF, 1.5D, 15, Function() EDM.Cfg.ff_lo))
-            Assert.True(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
-            WizardForm.Close()
-
-            Assert.True(inst.Connect())
-            ClearDisplay(MFD_MAP_IDX.HP_MAP_IDX)
-            page = OpenAlarms()
-            For Each e In readBack
-                Assert.Equal(e.ctl.Name & "=" & e.shown, e.ctl.Name & "=" & e.ctl.Value)
-            Next
-            WizardForm.Close()
+            ' The CDT alarm shows with its probe on.
+            RoundTrip(inst, Sub()
+                                ClearDisplay(MFD_MAP_IDX.HP_MAP_IDX)
+                                EDM.Cfg.CDT_Enable = True
+                            End Sub,
+                ("HiAmps", 30D, 30, Function() EDM.Cfg.amp_lim),
+                ("HiBatt", 29.5D, 295, Function() EDM.Cfg.bat_hi),
+                ("LowBatt", 23.5D, 235, Function() EDM.Cfg.bat_lo),
+                ("HiCLD", 70D, 70, Function() EDM.Cfg.hi_cld),
+                ("HiDif", 450D, 450, Function() EDM.Cfg.egt_dif),
+                ("HiCDT", 320D, 320, Function() EDM.Cfg.cdt_limit),
+                ("LowEnd", 15D, 15, Function() EDM.Cfg.low_end),
+                ("LowRem", 12D, 120, Function() EDM.Cfg.low_rem),
+                ("LowFF", 1.5D, 15, Function() EDM.Cfg.ff_lo),
+                ("HiFP", 7.5D, 75, Function() EDM.Cfg.fp_hi),
+                ("LowFP", 1D, 10, Function() EDM.Cfg.fp_lo),
+                ("HiMAP", 30.5D, 305, Function() EDM.Cfg.map_lim),
+                ("HiOilT", 220D, 220, Function() EDM.Cfg.oilt_hi),
+                ("LowOilT", 90D, 90, Function() EDM.Cfg.oilt_lo),
+                ("HiOilP", 95D, 95, Function() EDM.Cfg.oilp_hi),
+                ("LowOilP", 15D, 15, Function() EDM.Cfg.oilp_lo),
+                ("HiRPM", 2600D, 2600, Function() EDM.Cfg.rpm_lim))
         End Using
     End Sub
 
     <Fact>
     Public Sub TurbineAlarmsLandInCfgInInstrumentUnits()
         Using inst As New Instrument(turbine:=True)
-            Assert.True(inst.Connect())
-            ClearDisplay(TURB_DATA.MPG_IDX)
-            Dim page As WizAlarms = OpenAlarms()
-            ' Torque and Ng are held in tenths, fuel flow in tenths of gallons.
-            Edit((page.HiTorque, 150D, 1500, Function() EDM.Cfg.Torque_lim),
-                 (page.HiNg, 102D, 1020, Function() EDM.Cfg.Ng_hi_lim),
-                 (page.LowNg, 95D, 950, Function() EDM.Cfg.Ng_lo_lim),
-                 (page.HiNp, 2100D, 2100, Function() EDM.Cfg.Np_lim),
-                 (page.HiITT, 750D, 750, Function() EDM.Cfg.ITT_lim),
-                 (page.LowFF, 4.5D, 45, Function() EDM.Cfg.ff_lo))
-            WizardForm.Close()
+            ' Torque, Ng, fuel flow, fuel remaining and volts are held in tenths.
+            RoundTrip(inst, Sub() ClearDisplay(TURB_DATA.MPG_IDX),
+                ("HiTorque", 190D, 1900, Function() EDM.Cfg.Torque_lim),
+                ("HiNg", 102D, 1020, Function() EDM.Cfg.Ng_hi_lim),
+                ("LowNg", 95D, 950, Function() EDM.Cfg.Ng_lo_lim),
+                ("HiNp", 2100D, 2100, Function() EDM.Cfg.Np_lim),
+                ("HiITT", 750D, 750, Function() EDM.Cfg.ITT_lim),
+                ("LowFF", 4.5D, 45, Function() EDM.Cfg.ff_lo),
+                ("HiBatt", 29.5D, 295, Function() EDM.Cfg.bat_hi),
+                ("LowEnd", 15D, 15, Function() EDM.Cfg.low_end),
+                ("LowRem", 12D, 120, Function() EDM.Cfg.low_rem),
+                ("HiOilT", 220D, 220, Function() EDM.Cfg.oilt_hi),
+                ("LowOilP", 15D, 15, Function() EDM.Cfg.oilp_lo))
         End Using
     End Sub
 

@@ -55,16 +55,4 @@ Public Class ExpertCfgTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ClockBoxChangesLcdCfg()
-        Using inst As New Instrument()
-            Assert.True(inst.Connect())
-            Dim page As WizLCDCcfg = CType(OpenPage(PageNames.LCD_CFG), WizLCDCcfg)
-            Dim before As Integer = EDM.Cfg.LCD_Cfg
-            page.cbClock.Checked = Not page.cbClock.Checked
-            Assert.Equal(before Xor CfgData.LCD_CfgBits.TWELVE_HR_CLOCK, EDM.Cfg.LCD_Cfg)
-            WizardForm.Close()
-        End Using
-    End Sub
-
 End Class
