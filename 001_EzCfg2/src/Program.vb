@@ -7,13 +7,13 @@ Public Module Program
     Private ReadOnly Switches() As String = {"AutoLoad", "AutoMAPCal", "clDoReset", "clAutoSN", "clOAT", "clFuelPressureSensor", "clEngTempInC"}
 
     Public Sub Main(ByVal args() As String)
-        EzCfgPrefs.Load()
         ReadSwitches(args)
         Application.Run(Start())
     End Sub
 
     ''' <summary>
-    ''' A switch without a value sets its global True. Unknown switches are ignored.
+    ''' A switch without a value sets its global True. Unknown switches, and values that don't fit
+    ''' their global, are ignored.
     ''' </summary>
     Public Sub ReadSwitches(ByVal args() As String)
         For Each arg As String In args
@@ -21,7 +21,10 @@ Public Module Program
             Dim name As String = Array.Find(Switches, Function(n) n.Equals(parts(0), StringComparison.OrdinalIgnoreCase))
             If name Is Nothing Then Continue For
             Dim field As Reflection.FieldInfo = GetType(Globals).GetField(name)
-            field.SetValue(Nothing, Convert.ChangeType(IIf(parts.Length > 1, parts(parts.Length - 1), "True"), field.FieldType))
+            Try
+                field.SetValue(Nothing, Convert.ChangeType(IIf(parts.Length > 1, parts(parts.Length - 1), "True"), field.FieldType))
+            Catch
+            End Try
         Next
     End Sub
 

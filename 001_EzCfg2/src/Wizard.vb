@@ -203,6 +203,37 @@ Public Class Wizard
         Help.UpdateWindowPostion(Me)
     End Sub
 
+    ' Opens where it was closed (while that is on the desktop), kept on top if preferred.
+    Private Sub Wizard_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        TopMost = EzCfgPrefs.Prefs.AlwaysOnTop
+        If Not OnDesktop(EzCfgPrefs.Prefs.StartXPosition, EzCfgPrefs.Prefs.StartYPosition) Then Return
+        StartPosition = FormStartPosition.Manual
+        Location = New System.Drawing.Point(EzCfgPrefs.Prefs.StartXPosition, EzCfgPrefs.Prefs.StartYPosition)
+    End Sub
+
+    Private Sub Wizard_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        EzCfgPrefs.Prefs.StartXPosition = Location.X
+        EzCfgPrefs.Prefs.StartYPosition = Location.Y
+        EzCfgPrefs.Save()
+    End Sub
+
+    ' AutoLoad runs by itself: connect as the Connect button does, load the pages whose AutoLoad
+    ' branches set the configuration, write with the Save page, then calibrate the OAT (a
+    ' calibration makes SaveAll refuse, so it comes after the write).
+    Private Sub Wizard_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        If Not AutoLoad Then Return
+        ShowPage(PageNames.CABLE_UP)
+        CType(Pages(PageNames.CABLE_UP), WizConnect).btnConnect.PerformClick()
+        If EDM.Offline Then UpdateStatus("AutoLoad: no EDM read") : Return
+        ShowPage(PageNames.AIRCRAFT_INFO)
+        ShowPage(PageNames.PROBE_CFG)
+        ShowPage(PageNames.FINISH_UP)
+        If Not CType(Pages(PageNames.FINISH_UP), WizSave).Save() Then UpdateStatus("AutoLoad: writing the configuration failed") : Return
+        If clOAT <> 0 AndAlso Not CType(Pages(PageNames.CAL_INFO), ExpertCal).DoOATAutoCal(clOAT) Then UpdateStatus("AutoLoad: OAT calibration failed") : Return
+        UpdateStatus("AutoLoad complete")
+        If EzCfgPrefs.Prefs.ExitWhenDone Then Close()
+    End Sub
+
     Private Sub Wizard_Move(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Move
         If Help.Visible Then Help.UpdateWindowPostion(Me)
     End Sub

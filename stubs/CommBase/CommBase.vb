@@ -160,6 +160,8 @@ Public MustInherit Class CommBase
                     OnRxChar(buf(i))
                 Next
             End While
+        Catch ex As ThreadAbortException
+            ' Mono aborts the thread when the program ends with the port open: no read failure.
         Catch ex As Exception
             If Not s.Stopping Then OnRxException(ex)
         End Try
