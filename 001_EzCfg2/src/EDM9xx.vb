@@ -1803,18 +1803,18 @@ Partial Public Class EDM9xx
             Dim fs As New System.IO.FileStream(fname, IO.FileMode.Open, IO.FileAccess.Read)
             Dim tmp As New CfgData
 
-            ' Data is merged into the existing Cfg object rather than replacing it, so its
-            ' CfgChanged handler stays connected.
-            If m_Cfg Is Nothing Then m_Cfg = New CfgData ' offline
-
             tmp = CType(x.Deserialize(fs), CfgData)
             fs.Close()
             If tmp Is Nothing Then
                 MessageBox.Show("File not loaded")
             End If
+            ' Data is merged into the existing Cfg object rather than replacing it, so its
+            ' CfgChanged handler stays connected.
+            If m_Cfg Is Nothing Then m_Cfg = New CfgData ' offline
             m_Cfg.LoadOfflineData(tmp)
             ' When no EDM has been read, the file supplies the version.
             If m_offline And Globals.EDM.Version = 0 Then ' opening from Design panel
+                m_Cfg.EDM_Version = tmp.EDM_Version
                 m_Version = m_Cfg.EDM_Version
             End If
         Catch ex As Exception

@@ -101,7 +101,7 @@ Partial Public Class WizAircraft
 		Me.NumberOfCyls.BackColor = System.Drawing.SystemColors.Control
 		Me.NumberOfCyls.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
 		Me.NumberOfCyls.Enabled = False
-		Me.NumberOfCyls.Items.AddRange(New Object() {"4", "5", "6", "7", "8", "9"})
+		Me.NumberOfCyls.Items.AddRange(New Object() {"4", "6", "7", "8", "9"})
 		Me.NumberOfCyls.Location = New System.Drawing.Point(360, 74)
 		Me.NumberOfCyls.Name = "NumberOfCyls"
 		Me.NumberOfCyls.Size = New System.Drawing.Size(56, 21)

@@ -33,6 +33,14 @@ Public Class FilesTests
         Assert.Equal(hp, EDM.Cfg.hp_c)
         Assert.False(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
         w.Close()
+        ' A program started without an instrument saves the file again with its version and display.
+        EDM = New EDM9xx()
+        Dim again As String = Path.ChangeExtension(cfg, "2.cfg")
+        Assert.True(Program.Start().OpenConfiguration(cfg))
+        Assert.True(WizardForm.SaveConfiguration(again))
+        WizardForm.Close()
+        Assert.Contains("<EDM_Version>107</EDM_Version>", File.ReadAllText(again))
+        Assert.Equal(File.ReadAllBytes(Path.ChangeExtension(cfg, "dcf")), File.ReadAllBytes(Path.ChangeExtension(again, "dcf")))
     End Sub
 
     <Fact>
