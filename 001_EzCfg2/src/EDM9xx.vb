@@ -2016,16 +2016,16 @@ Partial Public Class EDM9xx
 
             MyStatus = "Calibrating MAP and setting Fuel-P to zero"
             If (FullVersion > 107854) Then
-                ' Newer firmware takes the value and is checked by reading it back: characters 7
-                ' to 9 of the 11-byte reply must equal map_val, so "295" matches 295. There are 20
-                ' tries, 500 ms apart.
+                ' Newer firmware takes the value and is checked by reading it back: the number from
+                ' character 7 of the 11-byte reply on must equal map_val, so "295" matches 295 and
+                ' "1400" matches 1400. There are 20 tries, 500 ms apart.
                 For ndx = 1 To 20
                     If EDMReady() Then
                         If SendCommand("$P" & map_val, 0) Then
                             System.Threading.Thread.Sleep(5000)
                             If SendCommand("$P?", 11) Then
                                 Dim data As String = Me.GetStringResponse
-                                If data.Substring(7, 3) = map_val Then
+                                If Val(data.Substring(7)) = map_val Then
                                     MyStatus = "Calibration complete"
                                     m_Cal.Changed = True
                                     Return True

@@ -264,7 +264,7 @@ Public Class ExpertCal
         If EDM.SetSN(CStr(tbSerialNo.Text)) Then
             EDM.Cal.SetSN(CShort(tbSerialNo.Text))
         Else
-            MsgBox("Failed to set serial number.  SN must be a number < 65536")
+            MsgBox("Failed to set serial number.  SN must be a number up to 32767")
         End If
     End Sub
 
@@ -360,7 +360,7 @@ Public Class ExpertCal
             EnableNavigation(True)
             Try
                 EDM.Cfg.AC_Type = ""
-                EDM.SetSN("0")
+                If EDM.SetSN("0") Then EDM.Cal.SetSN(0)
                 EDM.Cfg.tail_no = ""
                 EDM.LoadDfltDisplay()
                 EDM.SaveAll()

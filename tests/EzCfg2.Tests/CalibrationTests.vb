@@ -84,7 +84,8 @@ Public Class CalibrationTests
     <Fact>
     Public Sub TorqueCalibrationSendsTheTorqueValue()
         Using inst As New Instrument(turbine:=True)
-            Assert.Contains("$P500", CalibratePressure(inst, 50D))
+            ' Sent once: the four-digit read-back confirms it at the first try.
+            Assert.Single(CalibratePressure(inst, 140D).FindAll(Function(c) c = "$P1400"))
         End Using
     End Sub
 
