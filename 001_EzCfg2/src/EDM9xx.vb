@@ -2018,7 +2018,7 @@ Partial Public Class EDM9xx
             If (FullVersion > 107854) Then
                 ' Newer firmware takes the value and is checked by reading it back: the number from
                 ' character 7 of the 11-byte reply on must equal map_val, so "295" matches 295 and
-                ' "1400" matches 1400. There are 20 tries, 500 ms apart.
+                ' "1400" matches 1400. There are 20 tries, about 5.5 s apart.
                 For ndx = 1 To 20
                     If EDMReady() Then
                         If SendCommand("$P" & map_val, 0) Then
