@@ -491,8 +491,8 @@
 
 #Region "Private methods"
     ''' <summary>
-    ''' The flag is never cleared here. Data indexes not listed keep the current value, and turbines
-    ''' leave it untouched.
+    ''' The flag is never cleared here. Data indexes that Globals.HighLimitRequired does not list keep
+    ''' the current value, and turbines leave it untouched.
     ''' </summary>
     Private Sub SetHiLimitReqd()
 

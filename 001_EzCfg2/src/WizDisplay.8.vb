@@ -281,6 +281,7 @@ Partial Public Class WizDisplay
         ' button. Both calls can find the newly picked button checked, so the default load may run
         ' twice per click.
         Dim DispCfg As DisplayCfgData
+        If InitDetail Then Exit Sub
         Try
 
             DispCfg = EDM.GetGauge(LastCtlUsed.Tag).DispCfg
@@ -462,6 +463,7 @@ Partial Public Class WizDisplay
         ' both when it gains the check and when it loses the check to rbOAT_In_F. So picking F
         ' arrives here too and takes the F branch below.
         Dim DispCfg As DisplayCfgData
+        If InitDetail Then Exit Sub
         Try
 
             DispCfg = EDM.GetGauge(LastCtlUsed.Tag).DispCfg
@@ -504,6 +506,7 @@ Partial Public Class WizDisplay
     ''' -----------------------------------------------------------------------
     Private Sub Voltage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rb12Volt.CheckedChanged, rb24Volt.CheckedChanged
         Dim DispCfg As DisplayCfgData
+        If InitDetail Then Exit Sub
         Try
 
             ' Both radio buttons share this handler, and btnGaugeDefaults_Click also calls it

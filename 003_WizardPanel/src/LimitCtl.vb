@@ -31,7 +31,7 @@ Public Class LimitCtl
         End Get
         Set(ByVal Value As Byte)
             m_Color = Value
-            Color.BackColor = SelectColor(Value)
+            SelectColor(Value)
             ' Only the low three bits pick the entry, and they must be 0 to 5, one for each of the
             ' six list items.
             Color.SelectedIndex = Value And 7

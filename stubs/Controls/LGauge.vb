@@ -248,7 +248,6 @@ Namespace Global.AxLGAUGELib
             End Get
             Set(ByVal Value As Integer)
                 GaugeUtil.Resize(m_Pointers, Value)
-                m_Drag = -1
                 Invalidate()
             End Set
         End Property

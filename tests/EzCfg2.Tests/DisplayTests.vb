@@ -14,6 +14,16 @@ Public Class DisplayTests
         GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {EventArgs.Empty})
     End Sub
 
+    ' A left-button mouse event at height y on the control, as the user gives it.
+    Private Shared Sub Mouse(ctl As Control, onName As String, y As Integer)
+        GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 20, y, 0)})
+    End Sub
+
+    ' The height of value v on a linear gauge (its scale runs from 18 px below the top to 6 px above the bottom).
+    Private Shared Function RowOf(g As AxLGAUGELib.AxLGauge, v As Double) As Integer
+        Return CInt(g.Height - 6 - (v - g.ScaleMin) / (g.ScaleMax - g.ScaleMin) * (g.Height - 24))
+    End Function
+
     ' The wizard on the display page of a connected instrument.
     Private Shared Function OpenPage(unit As Instrument, ByRef w As Wizard) As WizDisplay
         w = Program.Start()
@@ -77,7 +87,12 @@ Public Class DisplayTests
             Dim page As WizDisplay = OpenPage(unit, w)
             DoubleClick(page.Gauge0)
             Assert.True(page.HighAlarm.Visible)
-            page.HighAlarm.Value = 240
+            ' The 230 pointer dragged to 240 in two moves sets the high alarm.
+            Mouse(page.Gauge, "OnMouseDown", RowOf(page.Gauge, 230))
+            Mouse(page.Gauge, "OnMouseMove", RowOf(page.Gauge, 235))
+            Mouse(page.Gauge, "OnMouseMove", RowOf(page.Gauge, 240))
+            Mouse(page.Gauge, "OnMouseUp", RowOf(page.Gauge, 240))
+            Assert.Equal(240D, page.HighAlarm.Value)
             page.Band2.SelectedColor = 4
             page.btnPreview.PerformClick()
             page.Unzoom.PerformClick()
@@ -86,6 +101,11 @@ Public Class DisplayTests
             Assert.Equal(CByte(&HC4), EDM.Gauges(16).DispCfg.colors(1))
             Assert.Equal(240, EDM.Cfg.oilt_hi)
             Assert.True(EDM.DisplayChanged)
+            ' Opening the VOLTS editor (slot 3) leaves OIL-T's scale alone, also when the page is shown again.
+            DoubleClick(page.Gauge3)
+            page.btnCancel.PerformClick()
+            w.btnNext.PerformClick()
+            w.btnPrev.PerformClick()
             page.Gauge0.BandID = 2
             Assert.Equal(240.0, page.Gauge0.BandStart)
             Assert.Same(page.GaugeArray, page.GetChildAtPoint(New Point(10, 10)))
