@@ -1,15 +1,14 @@
 ' Stand-in for the ActiveX control AGauge (AxAGAUGELib.AxAGauge, the round dial used for RPM
 ' and MAP on the WizDisplay page). A plain WinForms control with only the members the code
 ' uses; it draws a black dial with a 240 degree sweep, the coloured rings (annulars), white
-' ticks with labels and the needle. Control.Text is drawn as the caption.
+' ticks with labels and the needle.
 
 Namespace Global.AxAGAUGELib
 
     ''' <summary>
-    ''' Round dial. Rings, needles and tick sets are addressed through a selector (AnnularID,
-    ''' NeedleID, TicID) and scalar properties; writing Annulars resizes the ring list. A
-    ''' selector out of range never throws: writes are ignored, reads give the nearest item.
-    ''' Radii are fractions of the dial radius.
+    ''' Round dial. Rings and tick sets are addressed through a selector (AnnularID, TicID) and
+    ''' scalar properties; writing Annulars resizes the ring list. Radii are fractions of the
+    ''' dial radius.
     ''' </summary>
     Public Class AxAGauge
         Inherits AxStandIn
@@ -22,14 +21,6 @@ Namespace Global.AxAGAUGELib
             Public OuterRadius As Double = 1.0
         End Class
 
-        Private Class NeedleData
-            Public Value As Double = 0
-        End Class
-
-        Private Class TicData
-            Public Delta As Double = 5
-        End Class
-
         ' The sweep starts at the lower left (150 degrees, clockwise from 3 o'clock) and runs
         ' clockwise for 240 degrees to the lower right.
         Private Const StartAngle As Single = 150
@@ -39,10 +30,12 @@ Namespace Global.AxAGAUGELib
         Private m_Min As Double = 0
         Private m_Max As Double = 100
         Private m_Annulars As New List(Of AnnularData)
-        Private m_Needles As New List(Of NeedleData)
-        Private m_Tics As New List(Of TicData)
         Private m_AnnularID As Integer = 0
         Private m_NeedleID As Integer = 0
+        Private m_Needle As Double = 0
+        ' What the lost OcxState held is unknown: no rings, one needle, two tick sets (set 0
+        ' labelled major ticks, set 1 minor ticks).
+        Private m_TicDelta() As Double = {10, 5}
         Private m_TicID As Integer = 0
 
         Public Event DblClick As EventHandler
@@ -51,14 +44,6 @@ Namespace Global.AxAGAUGELib
             MyBase.New()
             SetStyle(ControlStyles.ResizeRedraw, True)
             DoubleBuffered = True
-
-            ' What the lost OcxState held is unknown: no rings, one needle, two tick sets
-            ' (set 0 labelled major ticks, set 1 minor ticks).
-            m_Needles.Add(New NeedleData)
-            Dim t As New TicData
-            t.Delta = 10
-            m_Tics.Add(t)
-            m_Tics.Add(New TicData)
         End Sub
 
 #Region "Scale"
@@ -116,66 +101,60 @@ Namespace Global.AxAGAUGELib
             End Set
         End Property
 
-        Private Function Annular(ByVal forWrite As Boolean) As AnnularData
-            Return GaugeUtil.Pick(m_Annulars, m_AnnularID, forWrite)
-        End Function
+        ' An ID past the end gives the last ring: after a change of the band count the page sets
+        ' the radii of as many rings on the overview dial as its zoomed copy has.
+        Private ReadOnly Property Annular() As AnnularData
+            Get
+                Return m_Annulars(Math.Min(m_AnnularID, m_Annulars.Count - 1))
+            End Get
+        End Property
 
         Public Property AnnularStartValue() As Double
             Get
-                Return Annular(False).StartValue
+                Return Annular.StartValue
             End Get
             Set(ByVal Value As Double)
-                Dim a As AnnularData = Annular(True)
-                If a Is Nothing Then Return
-                a.StartValue = Value
+                Annular.StartValue = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property AnnularStopValue() As Double
             Get
-                Return Annular(False).StopValue
+                Return Annular.StopValue
             End Get
             Set(ByVal Value As Double)
-                Dim a As AnnularData = Annular(True)
-                If a Is Nothing Then Return
-                a.StopValue = Value
+                Annular.StopValue = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property AnnularColor() As Color
             Get
-                Return Annular(False).Color
+                Return Annular.Color
             End Get
             Set(ByVal Value As Color)
-                Dim a As AnnularData = Annular(True)
-                If a Is Nothing Then Return
-                a.Color = Value
+                Annular.Color = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property AnnularInnerRadius() As Double
             Get
-                Return Annular(False).InnerRadius
+                Return Annular.InnerRadius
             End Get
             Set(ByVal Value As Double)
-                Dim a As AnnularData = Annular(True)
-                If a Is Nothing Then Return
-                a.InnerRadius = Value
+                Annular.InnerRadius = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property AnnularOuterRadius() As Double
             Get
-                Return Annular(False).OuterRadius
+                Return Annular.OuterRadius
             End Get
             Set(ByVal Value As Double)
-                Dim a As AnnularData = Annular(True)
-                If a Is Nothing Then Return
-                a.OuterRadius = Value
+                Annular.OuterRadius = Value
                 Invalidate()
             End Set
         End Property
@@ -184,6 +163,7 @@ Namespace Global.AxAGAUGELib
 
 #Region "Needle and ticks"
 
+        ''' <summary>Stored only; the dial has one needle.</summary>
         Public Property NeedleID() As Integer
             Get
                 Return m_NeedleID
@@ -195,12 +175,10 @@ Namespace Global.AxAGAUGELib
 
         Public Property NeedleValue() As Double
             Get
-                Return GaugeUtil.Pick(m_Needles, m_NeedleID, False).Value
+                Return m_Needle
             End Get
             Set(ByVal Value As Double)
-                Dim n As NeedleData = GaugeUtil.Pick(m_Needles, m_NeedleID, True)
-                If n Is Nothing Then Return
-                n.Value = Value
+                m_Needle = Value
                 Invalidate()
             End Set
         End Property
@@ -214,15 +192,13 @@ Namespace Global.AxAGAUGELib
             End Set
         End Property
 
-        ''' <summary>Tick spacing of the selected set. Its size is used; 0 draws no ticks.</summary>
+        ''' <summary>Tick spacing of the selected set.</summary>
         Public Property TicDelta() As Double
             Get
-                Return GaugeUtil.Pick(m_Tics, m_TicID, False).Delta
+                Return m_TicDelta(m_TicID)
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = GaugeUtil.Pick(m_Tics, m_TicID, True)
-                If t Is Nothing Then Return
-                t.Delta = Value
+                m_TicDelta(m_TicID) = Value
                 Invalidate()
             End Set
         End Property
@@ -231,15 +207,12 @@ Namespace Global.AxAGAUGELib
 
 #Region "Drawing"
 
-        Private m_Lo As Double
-        Private m_Hi As Double
         Private m_Centre As PointF
         Private m_Radius As Single
 
         ' Angle of a value in degrees, clockwise from 3 o'clock.
         Private Function AngleOf(ByVal v As Double) As Single
-            v = Math.Max(m_Lo, Math.Min(v, m_Hi))
-            Return CSng(StartAngle + Sweep * (v - m_Lo) / (m_Hi - m_Lo))
+            Return CSng(StartAngle + Sweep * (v - m_Min) / (m_Max - m_Min))
         End Function
 
         Private Function PointAt(ByVal angle As Single, ByVal fraction As Double) As PointF
@@ -247,82 +220,40 @@ Namespace Global.AxAGAUGELib
             Return New PointF(CSng(m_Centre.X + fraction * m_Radius * Math.Cos(a)), CSng(m_Centre.Y + fraction * m_Radius * Math.Sin(a)))
         End Function
 
-        Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
-            MyBase.OnTextChanged(e)
-            Invalidate()
-        End Sub
-
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
-            Try
-                GaugeUtil.DrawRange(m_Min, m_Max, m_Lo, m_Hi)
-                m_Centre = New PointF(Width / 2.0F, Height / 2.0F)
-                m_Radius = Math.Max(Math.Min(Width, Height) / 2.0F - 3, 4)
-                Dim g As Graphics = e.Graphics
-                g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-                g.FillEllipse(Brushes.Black, m_Centre.X - m_Radius, m_Centre.Y - m_Radius, 2 * m_Radius, 2 * m_Radius)
-                DrawAnnulars(g)
-                DrawTics(g)
-                DrawCaption(g)
-                DrawNeedle(g)
-            Catch ex As Exception
-                ' A drawing error must not take the page down.
-            End Try
-        End Sub
-
-        Private Sub DrawAnnulars(ByVal g As Graphics)
+            m_Centre = New PointF(Width / 2.0F, Height / 2.0F)
+            m_Radius = Math.Min(Width, Height) / 2.0F - 3
+            Dim g As Graphics = e.Graphics
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            g.FillEllipse(Brushes.Black, m_Centre.X - m_Radius, m_Centre.Y - m_Radius, 2 * m_Radius, 2 * m_Radius)
+            ' Rings: arcs drawn with a pen as wide as the ring, clipped to the scale.
             For Each a As AnnularData In m_Annulars
-                Dim s As Double = Math.Max(Math.Min(a.StartValue, a.StopValue), m_Lo)
-                Dim t As Double = Math.Min(Math.Max(a.StartValue, a.StopValue), m_Hi)
-                Dim r1 As Double = Math.Min(a.InnerRadius, a.OuterRadius)
-                Dim r2 As Double = Math.Max(a.InnerRadius, a.OuterRadius)
-                If GaugeUtil.Finite(s) AndAlso GaugeUtil.Finite(t) AndAlso t > s AndAlso GaugeUtil.Finite(r1) AndAlso GaugeUtil.Finite(r2) Then
-                    ' A ring drawn as an arc with a pen as wide as the ring.
-                    Dim rm As Single = CSng((r1 + r2) / 2 * m_Radius)
-                    Using pen As New Pen(a.Color, Math.Max(CSng((r2 - r1) * m_Radius), 1))
-                        If rm > 0 Then g.DrawArc(pen, m_Centre.X - rm, m_Centre.Y - rm, 2 * rm, 2 * rm, AngleOf(s), AngleOf(t) - AngleOf(s))
+                Dim s As Double = Math.Max(Math.Min(a.StartValue, a.StopValue), m_Min)
+                Dim t As Double = Math.Min(Math.Max(a.StartValue, a.StopValue), m_Max)
+                Dim rm As Single = CSng((a.InnerRadius + a.OuterRadius) / 2 * m_Radius)
+                If t > s Then
+                    Using pen As New Pen(a.Color, CSng(Math.Abs(a.OuterRadius - a.InnerRadius) * m_Radius))
+                        g.DrawArc(pen, m_Centre.X - rm, m_Centre.Y - rm, 2 * rm, 2 * rm, AngleOf(s), AngleOf(t) - AngleOf(s))
                     End Using
                 End If
             Next
-        End Sub
-
-        ' Set 0: long ticks with labels; other sets: short ticks.
-        Private Sub DrawTics(ByVal g As Graphics)
-            Using f As New Font(FontFamily.GenericSansSerif, Math.Max(5.5F, m_Radius / 8.5F)), sf As New StringFormat
+            ' Set 0: long ticks with labels; set 1: short ticks.
+            Using f As New Font(FontFamily.GenericSansSerif, m_Radius / 8.5F), sf As New StringFormat
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
-                For i As Integer = m_Tics.Count - 1 To 0 Step -1
-                    Dim d As Double = Math.Abs(m_Tics(i).Delta)
-                    If GaugeUtil.Finite(d) AndAlso d > 0 AndAlso (m_Hi - m_Lo) / d <= GaugeUtil.MaxTicks Then
-                        Dim n As Integer = CInt(Math.Floor((m_Hi - m_Lo) / d + 0.000001))
-                        Dim inner As Double = IIf(i = 0, 0.78, 0.84)
-                        Using pen As New Pen(Color.White, IIf(i = 0, 2, 1))
-                            For k As Integer = 0 To n
-                                Dim v As Double = m_Lo + k * d
-                                Dim a As Single = AngleOf(v)
-                                g.DrawLine(pen, PointAt(a, inner), PointAt(a, 0.9))
-                                If i = 0 Then g.DrawString(GaugeUtil.TickText(v, d), f, Brushes.White, PointAt(a, 0.6), sf)
-                            Next
-                        End Using
-                    End If
+                For i As Integer = 1 To 0 Step -1
+                    Using pen As New Pen(Color.White, IIf(i = 0, 2, 1))
+                        For k As Integer = 0 To CInt(Math.Floor((m_Max - m_Min) / m_TicDelta(i) + 0.000001))
+                            Dim v As Double = m_Min + k * m_TicDelta(i)
+                            g.DrawLine(pen, PointAt(AngleOf(v), IIf(i = 0, 0.78, 0.84)), PointAt(AngleOf(v), 0.9))
+                            If i = 0 Then g.DrawString(Math.Round(v, 2).ToString(), f, Brushes.White, PointAt(AngleOf(v), 0.6), sf)
+                        Next
+                    End Using
                 Next
             End Using
-        End Sub
-
-        Private Sub DrawCaption(ByVal g As Graphics)
-            If String.IsNullOrEmpty(Text) Then Return
-            Using f As New Font(FontFamily.GenericSansSerif, Math.Max(5.5F, m_Radius / 8.0F), FontStyle.Bold), sf As New StringFormat
-                sf.Alignment = StringAlignment.Center
-                sf.LineAlignment = StringAlignment.Center
-                g.DrawString(Text, f, Brushes.White, PointAt(90, 0.6), sf)
-            End Using
-        End Sub
-
-        Private Sub DrawNeedle(ByVal g As Graphics)
-            Using pen As New Pen(Color.Red, Math.Max(2, m_Radius / 30))
-                For Each n As NeedleData In m_Needles
-                    If GaugeUtil.Finite(n.Value) Then g.DrawLine(pen, m_Centre, PointAt(AngleOf(n.Value), 0.85))
-                Next
+            Using pen As New Pen(Color.Red, 2)
+                g.DrawLine(pen, m_Centre, PointAt(AngleOf(m_Needle), 0.85))
             End Using
             g.FillEllipse(Brushes.White, m_Centre.X - 3, m_Centre.Y - 3, 6, 6)
         End Sub

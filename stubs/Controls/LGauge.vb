@@ -25,13 +25,6 @@ Namespace Global.AxLGAUGELib
         Public shift As Short
         Public x As Integer
         Public y As Integer
-
-        Public Sub New(ByVal button As Short, ByVal shift As Short, ByVal x As Integer, ByVal y As Integer)
-            Me.button = button
-            Me.shift = shift
-            Me.x = x
-            Me.y = y
-        End Sub
     End Class
 
     Public Delegate Sub _DLGaugeEvents_MouseDownEventHandler(ByVal sender As Object, ByVal e As _DLGaugeEvents_MouseDownEvent)
@@ -39,7 +32,6 @@ Namespace Global.AxLGAUGELib
     ''' <summary>
     ''' Linear vertical gauge. Bands, pointers and tick sets are addressed through a selector
     ''' (BandID, PointerID, TicID) and scalar properties; writing a count resizes the list.
-    ''' A selector out of range never throws: writes are ignored, reads give the nearest item.
     ''' Widths (Inner, Outer, positions) are fractions of the control width from the left.
     ''' </summary>
     Public Class AxLGauge
@@ -72,8 +64,8 @@ Namespace Global.AxLGAUGELib
         End Class
 
         Private Class TicData
-            Public StartValue As Double = Double.NaN
-            Public StopValue As Double = Double.NaN
+            Public StartValue As Double = 0
+            Public StopValue As Double = 0
             Public Delta As Double = 5
             Public Inner As Double = 0.75
             Public Outer As Double = 0.6
@@ -97,6 +89,7 @@ Namespace Global.AxLGAUGELib
 
         Public Event DblClick As EventHandler
         Public Event Change As EventHandler
+        ''' <summary>Never raised; the page's handler is empty.</summary>
         Public Event MouseDownEvent As _DLGaugeEvents_MouseDownEventHandler
 
         Public Sub New()
@@ -125,7 +118,6 @@ Namespace Global.AxLGAUGELib
                 Return m_Caption
             End Get
             Set(ByVal Value As String)
-                If Value Is Nothing Then Value = ""
                 m_Caption = Value
                 Invalidate()
             End Set
@@ -174,66 +166,58 @@ Namespace Global.AxLGAUGELib
             End Set
         End Property
 
-        Private Function Band(ByVal forWrite As Boolean) As BandData
-            Return GaugeUtil.Pick(m_Bands, m_BandID, forWrite)
-        End Function
+        Private ReadOnly Property Band() As BandData
+            Get
+                Return m_Bands(m_BandID)
+            End Get
+        End Property
 
         Public Property BandStart() As Double
             Get
-                Return Band(False).StartValue
+                Return Band.StartValue
             End Get
             Set(ByVal Value As Double)
-                Dim b As BandData = Band(True)
-                If b Is Nothing Then Return
-                b.StartValue = Value
+                Band.StartValue = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property BandStop() As Double
             Get
-                Return Band(False).StopValue
+                Return Band.StopValue
             End Get
             Set(ByVal Value As Double)
-                Dim b As BandData = Band(True)
-                If b Is Nothing Then Return
-                b.StopValue = Value
+                Band.StopValue = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property BandColor() As Color
             Get
-                Return Band(False).Color
+                Return Band.Color
             End Get
             Set(ByVal Value As Color)
-                Dim b As BandData = Band(True)
-                If b Is Nothing Then Return
-                b.Color = Value
+                Band.Color = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property BandInner() As Double
             Get
-                Return Band(False).Inner
+                Return Band.Inner
             End Get
             Set(ByVal Value As Double)
-                Dim b As BandData = Band(True)
-                If b Is Nothing Then Return
-                b.Inner = Value
+                Band.Inner = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property BandOuter() As Double
             Get
-                Return Band(False).Outer
+                Return Band.Outer
             End Get
             Set(ByVal Value As Double)
-                Dim b As BandData = Band(True)
-                If b Is Nothing Then Return
-                b.Outer = Value
+                Band.Outer = Value
                 Invalidate()
             End Set
         End Property
@@ -261,31 +245,31 @@ Namespace Global.AxLGAUGELib
             End Set
         End Property
 
-        Private Function Pointer(ByVal forWrite As Boolean) As PointerData
-            Return GaugeUtil.Pick(m_Pointers, m_PointerID, forWrite)
-        End Function
+        ' An ID past the end gives the last pointer: the page's Change handler reads pointers 1 to
+        ' Pointers, one past the end, and takes that one as the high alarm.
+        Private ReadOnly Property Pointer() As PointerData
+            Get
+                Return m_Pointers(Math.Min(m_PointerID, m_Pointers.Count - 1))
+            End Get
+        End Property
 
         ''' <summary>Setting the value from code never raises Change.</summary>
         Public Property PointerValue() As Double
             Get
-                Return Pointer(False).Value
+                Return Pointer.Value
             End Get
             Set(ByVal Value As Double)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Value = Value
+                Pointer.Value = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerType() As LGAUGELib.enumPointerType
             Get
-                Return Pointer(False).Type
+                Return Pointer.Type
             End Get
             Set(ByVal Value As LGAUGELib.enumPointerType)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Type = Value
+                Pointer.Type = Value
                 Invalidate()
             End Set
         End Property
@@ -293,35 +277,29 @@ Namespace Global.AxLGAUGELib
         ''' <summary>Stored only; its meaning is unknown.</summary>
         Public Property PointerShape() As Integer
             Get
-                Return Pointer(False).Shape
+                Return Pointer.Shape
             End Get
             Set(ByVal Value As Integer)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Shape = Value
+                Pointer.Shape = Value
             End Set
         End Property
 
         Public Property PointerInner() As Double
             Get
-                Return Pointer(False).Inner
+                Return Pointer.Inner
             End Get
             Set(ByVal Value As Double)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Inner = Value
+                Pointer.Inner = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerOuter() As Double
             Get
-                Return Pointer(False).Outer
+                Return Pointer.Outer
             End Get
             Set(ByVal Value As Double)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Outer = Value
+                Pointer.Outer = Value
                 Invalidate()
             End Set
         End Property
@@ -329,119 +307,99 @@ Namespace Global.AxLGAUGELib
         ''' <summary>Line thickness, as a fraction of the control width.</summary>
         Public Property PointerWidth() As Double
             Get
-                Return Pointer(False).Width
+                Return Pointer.Width
             End Get
             Set(ByVal Value As Double)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Width = Value
+                Pointer.Width = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerColor() As Color
             Get
-                Return Pointer(False).Color
+                Return Pointer.Color
             End Get
             Set(ByVal Value As Color)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Color = Value
+                Pointer.Color = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerDigital() As Boolean
             Get
-                Return Pointer(False).Digital
+                Return Pointer.Digital
             End Get
             Set(ByVal Value As Boolean)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Digital = Value
+                Pointer.Digital = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerDigitalAttach() As Boolean
             Get
-                Return Pointer(False).DigitalAttach
+                Return Pointer.DigitalAttach
             End Get
             Set(ByVal Value As Boolean)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.DigitalAttach = Value
+                Pointer.DigitalAttach = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerDigitalX() As Double
             Get
-                Return Pointer(False).DigitalX
+                Return Pointer.DigitalX
             End Get
             Set(ByVal Value As Double)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.DigitalX = Value
+                Pointer.DigitalX = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerDigitalColor() As Color
             Get
-                Return Pointer(False).DigitalColor
+                Return Pointer.DigitalColor
             End Get
             Set(ByVal Value As Color)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.DigitalColor = Value
+                Pointer.DigitalColor = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerDigitalDecimals() As Short
             Get
-                Return Pointer(False).DigitalDecimals
+                Return Pointer.DigitalDecimals
             End Get
             Set(ByVal Value As Short)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.DigitalDecimals = Value
+                Pointer.DigitalDecimals = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property PointerSnap() As Boolean
             Get
-                Return Pointer(False).Snap
+                Return Pointer.Snap
             End Get
             Set(ByVal Value As Boolean)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.Snap = Value
+                Pointer.Snap = Value
             End Set
         End Property
 
-        ''' <summary>Dragged values snap to multiples of this; 0 means no snapping.</summary>
+        ''' <summary>Dragged values snap to multiples of this; 0 (a spare turbine gauge's step) means no snapping.</summary>
         Public Property PointerSnapIncrement() As Double
             Get
-                Return Pointer(False).SnapIncrement
+                Return Pointer.SnapIncrement
             End Get
             Set(ByVal Value As Double)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.SnapIncrement = Value
+                Pointer.SnapIncrement = Value
             End Set
         End Property
 
         Public Property PointerMouseControl() As LGAUGELib.enumMouseMode
             Get
-                Return Pointer(False).MouseControl
+                Return Pointer.MouseControl
             End Get
             Set(ByVal Value As LGAUGELib.enumMouseMode)
-                Dim p As PointerData = Pointer(True)
-                If p Is Nothing Then Return
-                p.MouseControl = Value
+                Pointer.MouseControl = Value
             End Set
         End Property
 
@@ -478,81 +436,68 @@ Namespace Global.AxLGAUGELib
             End Set
         End Property
 
-        Private Function Tic(ByVal forWrite As Boolean) As TicData
-            Return GaugeUtil.Pick(m_Tics, m_TicID, forWrite)
-        End Function
+        Private ReadOnly Property Tic() As TicData
+            Get
+                Return m_Tics(m_TicID)
+            End Get
+        End Property
 
-        ''' <summary>NaN (the default) means the tick set starts at ScaleMin.</summary>
+        ''' <summary>Stored only; ticks run over the whole scale.</summary>
         Public Property TicStart() As Double
             Get
-                Return Tic(False).StartValue
+                Return Tic.StartValue
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.StartValue = Value
-                Invalidate()
+                Tic.StartValue = Value
             End Set
         End Property
 
-        ''' <summary>NaN (the default) means the tick set stops at ScaleMax.</summary>
+        ''' <summary>Stored only; ticks run over the whole scale.</summary>
         Public Property TicStop() As Double
             Get
-                Return Tic(False).StopValue
+                Return Tic.StopValue
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.StopValue = Value
-                Invalidate()
+                Tic.StopValue = Value
             End Set
         End Property
 
-        ''' <summary>Tick spacing. Its size is used; 0 draws no ticks.</summary>
         Public Property TicDelta() As Double
             Get
-                Return Tic(False).Delta
+                Return Tic.Delta
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.Delta = Value
+                Tic.Delta = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property TicInner() As Double
             Get
-                Return Tic(False).Inner
+                Return Tic.Inner
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.Inner = Value
+                Tic.Inner = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property TicOuter() As Double
             Get
-                Return Tic(False).Outer
+                Return Tic.Outer
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.Outer = Value
+                Tic.Outer = Value
                 Invalidate()
             End Set
         End Property
 
         Public Property TicLabelOn() As Boolean
             Get
-                Return Tic(False).LabelOn
+                Return Tic.LabelOn
             End Get
             Set(ByVal Value As Boolean)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.LabelOn = Value
+                Tic.LabelOn = Value
                 Invalidate()
             End Set
         End Property
@@ -560,87 +505,31 @@ Namespace Global.AxLGAUGELib
         ''' <summary>Centre of the tick labels, as a fraction of the width.</summary>
         Public Property TicLabelPosition() As Double
             Get
-                Return Tic(False).LabelPosition
+                Return Tic.LabelPosition
             End Get
             Set(ByVal Value As Double)
-                Dim t As TicData = Tic(True)
-                If t Is Nothing Then Return
-                t.LabelPosition = Value
+                Tic.LabelPosition = Value
                 Invalidate()
             End Set
         End Property
 
 #End Region
 
-#Region "Geometry"
+#Region "Drawing"
 
-        ' The value axis runs from m_Bottom (the minimum) up to m_Top (the maximum).
-        Private m_Top As Single
-        Private m_Bottom As Single
-        Private m_Lo As Double
-        Private m_Hi As Double
-
-        Private Sub ComputeLayout()
-            GaugeUtil.DrawRange(m_Min, m_Max, m_Lo, m_Hi)
-            ' The caption takes the top strip; half a label height is kept free at each end.
-            m_Top = 18
-            m_Bottom = Height - 6
-            If m_Bottom < m_Top + 1 Then m_Bottom = m_Top + 1
-        End Sub
-
+        ' The caption takes the top 18 pixels; the scale runs from there down to 6 pixels above
+        ' the bottom.
         Private Function YOf(ByVal v As Double) As Single
-            Return CSng(m_Bottom - (v - m_Lo) / (m_Hi - m_Lo) * (m_Bottom - m_Top))
+            Return CSng(Height - 6 - (v - m_Min) / (m_Max - m_Min) * (Height - 24))
         End Function
 
         Private Function ValueAt(ByVal y As Single) As Double
-            Return m_Lo + (m_Bottom - y) / (m_Bottom - m_Top) * (m_Hi - m_Lo)
+            Return m_Min + (Height - 6 - y) / (Height - 24) * (m_Max - m_Min)
         End Function
 
         Private Function XOf(ByVal fraction As Double) As Single
-            If Not GaugeUtil.Finite(fraction) Then Return 0
             Return CSng(fraction * Width)
         End Function
-
-        Private Function InScale(ByVal v As Double) As Boolean
-            Return GaugeUtil.Finite(v) AndAlso v >= m_Lo AndAlso v <= m_Hi
-        End Function
-
-#End Region
-
-#Region "Drawing"
-
-        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-            MyBase.OnPaint(e)
-            Try
-                ComputeLayout()
-                DrawBands(e.Graphics)
-                DrawTics(e.Graphics)
-                DrawPointers(e.Graphics)
-                DrawCaption(e.Graphics)
-            Catch ex As Exception
-                ' A drawing error must not take the page down.
-            End Try
-        End Sub
-
-        Private Sub DrawCaption(ByVal g As Graphics)
-            If m_Caption.Length = 0 Then Return
-            Dim size As Single = 7.5F
-            Dim f As New Font(FontFamily.GenericSansSerif, size, FontStyle.Bold)
-            ' Shrink the font until the caption fits the width.
-            While g.MeasureString(m_Caption, f).Width > Width AndAlso size > 5
-                f.Dispose()
-                size = size - 0.5F
-                f = New Font(FontFamily.GenericSansSerif, size, FontStyle.Bold)
-            End While
-            Using sf As New StringFormat
-                sf.Alignment = StringAlignment.Center
-                sf.LineAlignment = StringAlignment.Center
-                Using br As New SolidBrush(Ink)
-                    g.DrawString(m_Caption, f, br, New RectangleF(0, 0, Width, 14), sf)
-                End Using
-            End Using
-            f.Dispose()
-        End Sub
 
         ' Caption, ticks and labels contrast with the background (the lost OcxState set their colours).
         Private ReadOnly Property Ink() As Color
@@ -649,86 +538,52 @@ Namespace Global.AxLGAUGELib
             End Get
         End Property
 
-        Private Sub DrawBands(ByVal g As Graphics)
-            For Each b As BandData In m_Bands
-                Dim s As Double = Math.Max(Math.Min(b.StartValue, b.StopValue), m_Lo)
-                Dim t As Double = Math.Min(Math.Max(b.StartValue, b.StopValue), m_Hi)
-                If GaugeUtil.Finite(s) AndAlso GaugeUtil.Finite(t) AndAlso t > s Then
-                    Dim x1 As Single = XOf(Math.Min(b.Inner, b.Outer))
-                    Dim x2 As Single = XOf(Math.Max(b.Inner, b.Outer))
-                    Using br As New SolidBrush(b.Color)
-                        g.FillRectangle(br, x1, YOf(t), Math.Max(x2 - x1, 1), Math.Max(YOf(s) - YOf(t), 1))
-                    End Using
-                End If
-            Next
-        End Sub
-
-        Private Sub DrawTics(ByVal g As Graphics)
-            Using f As New Font(FontFamily.GenericSansSerif, 6.5F), pen As New Pen(Ink), br As New SolidBrush(Ink)
-                Dim h As Single = f.GetHeight(g)
-                For Each t As TicData In m_Tics
-                    Dim d As Double = Math.Abs(t.Delta)
-                    Dim s As Double = IIf(GaugeUtil.Finite(t.StartValue), Math.Max(t.StartValue, m_Lo), m_Lo)
-                    Dim e As Double = IIf(GaugeUtil.Finite(t.StopValue), Math.Min(t.StopValue, m_Hi), m_Hi)
-                    If GaugeUtil.Finite(d) AndAlso d > 0 AndAlso e >= s AndAlso (e - s) / d <= GaugeUtil.MaxTicks Then
-                        Dim n As Integer = CInt(Math.Floor((e - s) / d + 0.000001))
-                        Dim x1 As Single = XOf(Math.Min(t.Inner, t.Outer))
-                        Dim x2 As Single = XOf(Math.Max(t.Inner, t.Outer))
-                        Dim lastLabel As Single = Single.MaxValue
-                        For k As Integer = 0 To n
-                            Dim v As Double = s + k * d
-                            Dim y As Single = YOf(v)
-                            g.DrawLine(pen, x1, y, x2, y)
-                            ' Labels closer than a text height to the last one are left out.
-                            If t.LabelOn AndAlso lastLabel - y >= h Then
-                                DrawLabel(g, GaugeUtil.TickText(v, d), f, br, XOf(t.LabelPosition), y, x1)
-                                lastLabel = y
-                            End If
-                        Next
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim g As Graphics = e.Graphics
+            Using f As New Font(FontFamily.GenericSansSerif, 6.5F), bold As New Font(FontFamily.GenericSansSerif, 6.0F, FontStyle.Bold), inkBr As New SolidBrush(Ink), pen As New Pen(Ink), sf As New StringFormat
+                sf.Alignment = StringAlignment.Center
+                sf.LineAlignment = StringAlignment.Center
+                sf.FormatFlags = StringFormatFlags.NoWrap
+                ' Bands, clipped to the scale.
+                For Each b As BandData In m_Bands
+                    Dim s As Double = Math.Max(Math.Min(b.StartValue, b.StopValue), m_Min)
+                    Dim t As Double = Math.Min(Math.Max(b.StartValue, b.StopValue), m_Max)
+                    If t > s Then
+                        Using br As New SolidBrush(b.Color)
+                            g.FillRectangle(br, XOf(Math.Min(b.Inner, b.Outer)), YOf(t), XOf(Math.Abs(b.Outer - b.Inner)), YOf(s) - YOf(t))
+                        End Using
                     End If
                 Next
-            End Using
-        End Sub
-
-        ' A tick label centred on x and kept inside the control; a label left of the ticks is
-        ' moved left to keep clear of them.
-        Private Sub DrawLabel(ByVal g As Graphics, ByVal text As String, ByVal f As Font, ByVal br As Brush, ByVal x As Single, ByVal y As Single, ByVal ticLeft As Single)
-            Dim size As SizeF = g.MeasureString(text, f)
-            Dim left As Single = x - size.Width / 2
-            If x < ticLeft Then left = Math.Min(left, ticLeft - size.Width)
-            left = Math.Max(Math.Min(left, Width - size.Width), 0)
-            g.DrawString(text, f, br, left, y - size.Height / 2 + 1)
-        End Sub
-
-        Private Sub DrawPointers(ByVal g As Graphics)
-            For Each p As PointerData In m_Pointers
-                If InScale(p.Value) Then
-                    Dim y As Single = YOf(p.Value)
-                    Dim x1 As Single = XOf(Math.Min(p.Inner, p.Outer))
-                    Dim x2 As Single = XOf(Math.Max(p.Inner, p.Outer))
-                    Using br As New SolidBrush(p.Color)
-                        If p.Type = LGAUGELib.enumPointerType.gmPointerLine Then
-                            Dim w As Single = Math.Max(XOf(p.Width), 1)
-                            g.FillRectangle(br, x1, y - w / 2, Math.Max(x2 - x1, 1), w)
-                        Else
-                            ' A triangle pointing left at the value.
-                            g.FillPolygon(br, New PointF() {New PointF(x1, y), New PointF(x2, y - 4), New PointF(x2, y + 4)})
+                ' Ticks every Delta from ScaleMin, with their labels.
+                For Each t As TicData In m_Tics
+                    For k As Integer = 0 To CInt(Math.Floor((m_Max - m_Min) / t.Delta + 0.000001))
+                        Dim v As Double = m_Min + k * t.Delta
+                        g.DrawLine(pen, XOf(t.Inner), YOf(v), XOf(t.Outer), YOf(v))
+                        If t.LabelOn Then g.DrawString(Math.Round(v, 2).ToString(), f, inkBr, XOf(t.LabelPosition), YOf(v), sf)
+                    Next
+                Next
+                ' Pointers on the scale: a line, or a triangle pointing left; the digital value rides above.
+                For Each p As PointerData In m_Pointers
+                    If p.Value >= m_Min And p.Value <= m_Max Then
+                        Dim y As Single = YOf(p.Value)
+                        Dim x1 As Single = XOf(Math.Min(p.Inner, p.Outer))
+                        Dim x2 As Single = XOf(Math.Max(p.Inner, p.Outer))
+                        Using br As New SolidBrush(p.Color)
+                            If p.Type = LGAUGELib.enumPointerType.gmPointerLine Then
+                                g.FillRectangle(br, x1, y - XOf(p.Width) / 2, x2 - x1, XOf(p.Width))
+                            Else
+                                g.FillPolygon(br, New PointF() {New PointF(x1, y), New PointF(x2, y - 4), New PointF(x2, y + 4)})
+                            End If
+                        End Using
+                        If p.Digital Then
+                            Using br As New SolidBrush(p.DigitalColor)
+                                g.DrawString(p.Value.ToString("F" & p.DigitalDecimals), f, br, XOf(p.DigitalX), y - XOf(p.Width) / 2 - f.GetHeight(g))
+                            End Using
                         End If
-                    End Using
-                    If p.Digital Then DrawDigital(g, p, y)
-                End If
-            Next
-        End Sub
-
-        ' The pointer's value as text, riding just above the pointer.
-        Private Sub DrawDigital(ByVal g As Graphics, ByVal p As PointerData, ByVal y As Single)
-            Dim dec As Integer = Math.Max(0, Math.Min(CInt(p.DigitalDecimals), 6))
-            Dim text As String = Math.Round(p.Value, dec).ToString("F" & dec)
-            Using f As New Font(FontFamily.GenericSansSerif, 6.5F), br As New SolidBrush(p.DigitalColor)
-                Dim h As Single = f.GetHeight(g)
-                Dim ty As Single = y - Math.Max(XOf(p.Width), 1) / 2 - h
-                If ty < 0 Then ty = y + Math.Max(XOf(p.Width), 1) / 2
-                g.DrawString(text, f, br, XOf(p.DigitalX), ty)
+                    End If
+                Next
+                g.DrawString(m_Caption, bold, inkBr, New RectangleF(0, 0, Width, 14), sf)
             End Using
         End Sub
 
@@ -744,11 +599,13 @@ Namespace Global.AxLGAUGELib
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             ' Taking the focus makes Enter fire when a slot is clicked.
-            If e.Button = MouseButtons.Left And Not Focused Then Focus()
-            RaiseEvent MouseDownEvent(Me, New _DLGaugeEvents_MouseDownEvent(ButtonCode(e.Button), ShiftCode(), e.X, e.Y))
-            If e.Button = MouseButtons.Left Then m_Drag = PointerAt(e.Y)
+            If e.Button = MouseButtons.Left Then
+                Focus()
+                m_Drag = PointerAt(e.Y)
+            End If
         End Sub
 
+        ' A drag lasts while its pointer exists; the page's Change handler rewrites the pointers.
         Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
             MyBase.OnMouseMove(e)
             If m_Drag >= 0 AndAlso m_Drag < m_Pointers.Count Then
@@ -763,60 +620,26 @@ Namespace Global.AxLGAUGELib
             m_Drag = -1
         End Sub
 
-        ' The draggable pointer nearest to y, within a few pixels; -1 if none.
+        ' The draggable pointer within 4 pixels of y; -1 if none.
         Private Function PointerAt(ByVal y As Integer) As Integer
-            Dim best As Integer = -1
-            Dim bestDist As Single = Single.MaxValue
-            ComputeLayout()
             For i As Integer = 0 To m_Pointers.Count - 1
                 Dim p As PointerData = m_Pointers(i)
-                If p.MouseControl = LGAUGELib.enumMouseMode.gmMouseModeDrag AndAlso InScale(p.Value) Then
-                    Dim dist As Single = Math.Abs(YOf(p.Value) - y)
-                    If dist <= Math.Max(4, XOf(p.Width) / 2 + 2) AndAlso dist < bestDist Then
-                        best = i
-                        bestDist = dist
-                    End If
-                End If
+                If p.MouseControl = LGAUGELib.enumMouseMode.gmMouseModeDrag AndAlso Math.Abs(YOf(p.Value) - y) <= 4 Then Return i
             Next
-            Return best
+            Return -1
         End Function
 
         ' Moves a pointer to the value under y, snapped and kept on the scale; raises Change.
         Private Sub DragTo(ByVal p As PointerData, ByVal y As Integer)
-            ComputeLayout()
             Dim v As Double = ValueAt(y)
-            If p.Snap AndAlso GaugeUtil.Finite(p.SnapIncrement) AndAlso p.SnapIncrement > 0 Then
-                v = Math.Round(Math.Round(v / p.SnapIncrement) * p.SnapIncrement, 10)
-                If v > m_Hi Then v = v - p.SnapIncrement
-                If v < m_Lo Then v = v + p.SnapIncrement
-            End If
-            v = Math.Max(m_Lo, Math.Min(v, m_Hi))
+            If p.Snap And p.SnapIncrement > 0 Then v = Math.Round(v / p.SnapIncrement) * p.SnapIncrement
+            v = Math.Max(m_Min, Math.Min(v, m_Max))
             If v <> p.Value Then
                 p.Value = v
                 Invalidate()
                 RaiseEvent Change(Me, EventArgs.Empty)
             End If
         End Sub
-
-        Private Shared Function ButtonCode(ByVal b As MouseButtons) As Short
-            Select Case b
-                Case MouseButtons.Left
-                    Return 1
-                Case MouseButtons.Right
-                    Return 2
-                Case MouseButtons.Middle
-                    Return 4
-            End Select
-            Return 0
-        End Function
-
-        Private Shared Function ShiftCode() As Short
-            Dim s As Short = 0
-            If (ModifierKeys And Keys.Shift) = Keys.Shift Then s = s Or 1
-            If (ModifierKeys And Keys.Control) = Keys.Control Then s = s Or 2
-            If (ModifierKeys And Keys.Alt) = Keys.Alt Then s = s Or 4
-            Return s
-        End Function
 
 #End Region
 
