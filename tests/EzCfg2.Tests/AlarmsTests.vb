@@ -14,10 +14,7 @@ Public Class AlarmsTests
 
     ' Starts the program and shows the alarms page, which loads on entering.
     Private Function OpenAlarms() As WizAlarms
-        Dim w As Wizard = Program.Start()
-        w.Show()
-        w.ShowPage(PageNames.ALARM_INFO)
-        Return CType(Pages(PageNames.ALARM_INFO), WizAlarms)
+        Return CType(OpenPage(PageNames.ALARM_INFO), WizAlarms)
     End Function
 
     ' Types each alarm (control name, value shown) and checks the Cfg field it lands in (instrument

@@ -5,10 +5,7 @@ Public Class CalibrationTests
 
     ' Starts the program and shows the calibration page, which loads on entering.
     Private Function OpenCalPage() As ExpertCal
-        Dim w As Wizard = Program.Start()
-        w.Show()
-        w.ShowPage(PageNames.CAL_INFO)
-        Return CType(Pages(PageNames.CAL_INFO), ExpertCal)
+        Return CType(OpenPage(PageNames.CAL_INFO), ExpertCal)
     End Function
 
     <Fact>

@@ -1,3 +1,15 @@
+Imports EzCfg2
+
+Friend Module Wizards
+    ''' <summary>Starts the program and shows page idx, which loads on entering.</summary>
+    Public Function OpenPage(ByVal idx As PageNames) As UserControl
+        Dim w As Wizard = Program.Start()
+        w.Show()
+        w.ShowPage(idx)
+        Return Pages(idx)
+    End Function
+End Module
+
 ''' <summary>
 ''' While it lives, answers each message box with Yes and keeps its caption, and runs onForm once
 ''' on the first other modal dialog that opens, so that code which asks can run in a test.

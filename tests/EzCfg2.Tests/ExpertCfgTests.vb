@@ -3,14 +3,6 @@ Imports EzCfg2
 ' The expert pages Probes & options (PROBE_CFG) and LCD options (LCD_CFG), against the stand-in.
 Public Class ExpertCfgTests
 
-    ' Starts the program and shows page idx, which loads on entering.
-    Private Function OpenPage(ByVal idx As PageNames) As UserControl
-        Dim w As Wizard = Program.Start()
-        w.Show()
-        w.ShowPage(idx)
-        Return Pages(idx)
-    End Function
-
     <Fact>
     Public Sub FuelPressureBoxOffAndOnChangesCfgAndItsGauge()
         Using inst As New Instrument()

@@ -7,10 +7,7 @@ Public Class FuelTests
     ' Connects, starts the program and walks to the fuel page, which loads on entering.
     Private Function OpenFuelPage(inst As Instrument) As WizFuel
         Assert.True(inst.Connect())
-        Dim w As Wizard = Program.Start()
-        w.Show()
-        w.ShowPage(PageNames.FUEL_CFG)
-        Return CType(Pages(PageNames.FUEL_CFG), WizFuel)
+        Return CType(OpenPage(PageNames.FUEL_CFG), WizFuel)
     End Function
 
     ' Left, Forward, Right and Aft tank ticks as T/F.
