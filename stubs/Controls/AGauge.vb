@@ -38,8 +38,6 @@ Namespace Global.AxAGAUGELib
         Private m_TicDelta() As Double = {10, 5}
         Private m_TicID As Integer = 0
 
-        Public Event DblClick As EventHandler
-
         Public Sub New()
             MyBase.New()
             SetStyle(ControlStyles.ResizeRedraw, True)
@@ -256,11 +254,6 @@ Namespace Global.AxAGAUGELib
                 g.DrawLine(pen, m_Centre, PointAt(AngleOf(m_Needle), 0.85))
             End Using
             g.FillEllipse(Brushes.White, m_Centre.X - 3, m_Centre.Y - 3, 6, 6)
-        End Sub
-
-        Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
-            MyBase.OnDoubleClick(e)
-            RaiseEvent DblClick(Me, e)
         End Sub
 
 #End Region

@@ -1,5 +1,5 @@
 ' Base of the stand-ins for the ActiveX controls: the members that designer code sets on an
-' ActiveX host, with no ActiveX control behind them.
+' ActiveX host, with no ActiveX control behind them, and the DblClick event the gauges raise.
 
 Public Class AxStandIn
     Inherits Control
@@ -30,6 +30,13 @@ Public Class AxStandIn
 
     Public Sub EndInit() Implements ISupportInitialize.EndInit
         Invalidate()
+    End Sub
+
+    Public Event DblClick As EventHandler
+
+    Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
+        MyBase.OnDoubleClick(e)
+        RaiseEvent DblClick(Me, e)
     End Sub
 
 End Class

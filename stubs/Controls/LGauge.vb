@@ -87,7 +87,6 @@ Namespace Global.AxLGAUGELib
         ' Pointer being dragged, -1 when none.
         Private m_Drag As Integer = -1
 
-        Public Event DblClick As EventHandler
         Public Event Change As EventHandler
         ''' <summary>Never raised; the page's handler is empty.</summary>
         Public Event MouseDownEvent As _DLGaugeEvents_MouseDownEventHandler
@@ -590,11 +589,6 @@ Namespace Global.AxLGAUGELib
 #End Region
 
 #Region "Mouse"
-
-        Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
-            MyBase.OnDoubleClick(e)
-            RaiseEvent DblClick(Me, e)
-        End Sub
 
         Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
             MyBase.OnMouseDown(e)
