@@ -2729,13 +2729,6 @@ Partial Public Class EDM9xx
                         Me.SetLowLimit(15, m_Cfg.low_rem)
                         Me.SetLowLimit(3, m_Cfg.ff_lo)
 
-                        ' Torque, ITT, Ng and Np: a field of 0 keeps the gauge's own alarm
-                        Me.SetHighLimit(18, Me.GetHighLimitValue(m_Cfg.Torque_lim, 18))
-                        Me.SetHighLimit(5, Me.GetHighLimitValue(m_Cfg.ITT_lim, 5))
-                        Me.SetHighLimit(9, Me.GetHighLimitValue(m_Cfg.Ng_hi_lim, 9))
-                        Me.SetLowLimit(9, m_Cfg.Ng_lo_lim)
-                        Me.SetHighLimit(10, Me.GetHighLimitValue(m_Cfg.Np_lim, 10))
-
                         ' Low CDT
                         Me.SetLowLimit(2, m_Cfg.low_end)
 
@@ -2833,7 +2826,6 @@ Partial Public Class EDM9xx
                         Me.SetHighLimit(5, Me.GetHighLimitValue(m_Cfg.egt_dif, Globals.MFD_MAP_IDX.DIF_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.TIT_MAP_IDX, Me.GetHighLimitValue(m_Cfg.hi_tit, Globals.MFD_MAP_IDX.TIT_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.CLD_MAP_IDX, Me.GetHighLimitValue(m_Cfg.hi_cld, Globals.MFD_MAP_IDX.CLD_MAP_IDX))
-                        Me.SetHighLimit(Globals.MFD_MAP_IDX.CDT_MAP_IDX, Me.GetHighLimitValue(m_Cfg.cdt_limit, Globals.MFD_MAP_IDX.CDT_MAP_IDX))
                         Me.SetHighLimit(Globals.MFD_MAP_IDX.MAP_MAP_IDX, Me.GetHighLimitValue(m_Cfg.map_lim, Globals.MFD_MAP_IDX.MAP_MAP_IDX))
                         If Globals.LowLimitRequired(24) Then
                             Me.SetLowLimit(Globals.MFD_MAP_IDX.MAP_MAP_IDX, Me.GetLowLimitValue(m_Cfg.map_low_lim, Globals.MFD_MAP_IDX.MAP_MAP_IDX))

@@ -241,6 +241,7 @@ Namespace Global.AxAGAUGELib
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
                 For i As Integer = 1 To 0 Step -1
+                    If Not m_TicDelta(i) > 0 Then Continue For
                     Using pen As New Pen(Color.White, IIf(i = 0, 2, 1))
                         For k As Integer = 0 To CInt(Math.Floor((m_Max - m_Min) / m_TicDelta(i) + 0.000001))
                             Dim v As Double = m_Min + k * m_TicDelta(i)

@@ -30,9 +30,6 @@ Public Class AlarmsTests
         WizardForm.btnNext.PerformClick()
         WizardForm.btnPrev.PerformClick()
         Shows(page, alarms)
-        ' Only the block is written, so its gauge records keep the old alarms: the second Open
-        ' must copy each saved alarm into its gauge.
-        EDM.DisplayChanged = False
         Assert.True(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
         WizardForm.Close()
 

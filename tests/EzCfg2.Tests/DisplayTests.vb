@@ -19,6 +19,13 @@ Public Class DisplayTests
         GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 20, y, 0)})
     End Sub
 
+    ' The control paints itself, as on the screen.
+    Private Shared Sub Draw(ctl As Control)
+        Using b As New Bitmap(ctl.Width, ctl.Height)
+            ctl.DrawToBitmap(b, New Rectangle(Point.Empty, b.Size))
+        End Using
+    End Sub
+
     ' The height of value v on a linear gauge (its scale runs from 18 px below the top to 6 px above the bottom).
     Private Shared Function RowOf(g As AxLGAUGELib.AxLGauge, v As Double) As Integer
         Return CInt(g.Height - 6 - (v - g.ScaleMin) / (g.ScaleMax - g.ScaleMin) * (g.Height - 24))
@@ -101,8 +108,12 @@ Public Class DisplayTests
             Assert.Equal(CByte(&HC4), EDM.Gauges(16).DispCfg.colors(1))
             Assert.Equal(240, EDM.Cfg.oilt_hi)
             Assert.True(EDM.DisplayChanged)
-            ' Opening the VOLTS editor (slot 3) leaves OIL-T's scale alone, also when the page is shown again.
+            ' Opening the VOLTS editor (slot 3) leaves OIL-T's scale alone, also when the page is shown again;
+            ' a minimum typed above the maximum previews a scale with no span.
             DoubleClick(page.Gauge3)
+            page.GaugeMin.Value = page.GaugeMax.Value + 2
+            page.btnPreview.PerformClick()
+            Draw(page.Gauge)
             page.btnCancel.PerformClick()
             w.btnNext.PerformClick()
             w.btnPrev.PerformClick()
@@ -115,6 +126,27 @@ Public Class DisplayTests
             EDM.Close()
             Assert.True(unit.Connect())
             Assert.Equal(240S, EDM.Limits(16)(2))
+            w.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TurbineGaugeEditSurvivesReconnect()
+        Using unit As New Instrument(turbine:=True)
+            Dim w As Wizard = Nothing
+            Dim page As WizDisplay = OpenPage(unit, w)
+            ' ITT (limit 5): 100 to 1000, red band from 850.
+            DoubleClick(page.TG05)
+            page.GaugeMax.Value = 1000
+            page.GaugeMin.Value = 100
+            page.Band3.Value = 850
+            page.btnPreview.PerformClick()
+            page.Unzoom.PerformClick()
+            Assert.True(CType(Pages(PageNames.FINISH_UP), WizSave).Save())
+            EDM.Close()
+            Assert.True(unit.Connect())
+            Dim l As LimitData = EDM.Limits(5)
+            Assert.Equal(850S, l(l.RangeCnt - 2))
             w.Close()
         End Using
     End Sub
@@ -195,6 +227,10 @@ Public Class DisplayTests
             page.MapBandCnt.Value = 5
             page.MAPBand5.Value = 45
             Assert.Equal(45D, page.MapMax.Value)
+            ' A minimum typed above the maximum previews a dial with no span.
+            page.MapMin.Value = 50
+            page.btnPreviewMAP.PerformClick()
+            Draw(page.MapGauge)
             w.Close()
         End Using
     End Sub
