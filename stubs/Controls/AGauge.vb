@@ -241,9 +241,8 @@ Namespace Global.AxAGAUGELib
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
                 For i As Integer = 1 To 0 Step -1
-                    If Not m_TicDelta(i) > 0 Then Continue For
                     Using pen As New Pen(Color.White, IIf(i = 0, 2, 1))
-                        For k As Integer = 0 To CInt(Math.Floor((m_Max - m_Min) / m_TicDelta(i) + 0.000001))
+                        For k As Integer = 0 To GaugeUtil.LastTick(m_Max - m_Min, m_TicDelta(i))
                             Dim v As Double = m_Min + k * m_TicDelta(i)
                             g.DrawLine(pen, PointAt(AngleOf(v), IIf(i = 0, 0.78, 0.84)), PointAt(AngleOf(v), 0.9))
                             If i = 0 Then g.DrawString(Math.Round(v, 2).ToString(), f, Brushes.White, PointAt(AngleOf(v), 0.6), sf)

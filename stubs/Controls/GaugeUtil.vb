@@ -1,5 +1,5 @@
 ' Stand-in helper for the ActiveX gauge stand-ins (AxLGauge, AxAGauge): the resizing of the
-' selector collections they share.
+' selector collections they share, and where their ticks end.
 
 ''' <summary>
 ''' Helpers shared by the gauge stand-ins.
@@ -15,5 +15,14 @@ Friend Module GaugeUtil
         End While
         If list.Count > n Then list.RemoveRange(n, list.Count - n)
     End Sub
+
+    ''' <summary>
+    ''' The number of the last tick on a scale of the given span, ticks every delta from its
+    ''' start; -1 (no ticks) when delta is 0 or not a number, as when the scale has no span.
+    ''' </summary>
+    Public Function LastTick(ByVal span As Double, ByVal delta As Double) As Integer
+        If Not delta > 0 Then Return -1
+        Return CInt(Math.Floor(span / delta + 0.000001))
+    End Function
 
 End Module

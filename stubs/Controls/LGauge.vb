@@ -556,8 +556,7 @@ Namespace Global.AxLGAUGELib
                 Next
                 ' Ticks every Delta from ScaleMin, with their labels.
                 For Each t As TicData In m_Tics
-                    If Not t.Delta > 0 Then Continue For
-                    For k As Integer = 0 To CInt(Math.Floor((m_Max - m_Min) / t.Delta + 0.000001))
+                    For k As Integer = 0 To GaugeUtil.LastTick(m_Max - m_Min, t.Delta)
                         Dim v As Double = m_Min + k * t.Delta
                         g.DrawLine(pen, XOf(t.Inner), YOf(v), XOf(t.Outer), YOf(v))
                         If t.LabelOn Then g.DrawString(Math.Round(v, 2).ToString(), f, inkBr, XOf(t.LabelPosition), YOf(v), sf)
