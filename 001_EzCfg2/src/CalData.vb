@@ -93,7 +93,7 @@ Option Explicit On
     End Sub
     Public Sub ToBytes(ByRef data() As Byte)
         'copy ze shit
-        Array.Copy(m_Data, data, CalArgs.MAX_IDX)
+        Array.Copy(m_Data, data, CalArgs.MAX_IDX * 2)
     End Sub
 
     Public Overrides Function ToString() As String
