@@ -118,16 +118,19 @@ Public Class LimitData
 		'this is necessary for backward compatibility
 		Try
 			Dim a As Integer
-			' One pass swaps neighbours only when the earlier value exceeds the later by more
+			Dim b As Integer
+			' Repeated passes swap neighbours only when the earlier value exceeds the later by more
 			' than 1; 30,10,20 becomes 10,20,30. A count above 6 throws and resets to 0 and
 			' 100.
-			For a = 1 To Me.RangeCnt - 1
-				If Me(a - 1) - 1 > Me(a) Then
-					'swap values
-					Dim t As Short = Me(a)
-					Me(a) = Me(a - 1)
-					Me(a - 1) = t
-				End If
+			For b = 1 To Me.RangeCnt - 1
+				For a = 1 To Me.RangeCnt - 1
+					If Me(a - 1) - 1 > Me(a) Then
+						'swap values
+						Dim t As Short = Me(a)
+						Me(a) = Me(a - 1)
+						Me(a - 1) = t
+					End If
+				Next
 			Next
 		Catch
 			Me.RangeCnt = 2
@@ -194,9 +197,9 @@ Public Class EzCfgPrefs
 			'Create an XmlSerializer for type Preferences
 			Dim xs As New System.Xml.Serialization.XmlSerializer(GetType(Preferences))
 
-			Dim fs As System.IO.FileStream = New System.IO.FileStream(path & "EzCfg.xml", IO.FileMode.Open)
-			_Prefs = CType(xs.Deserialize(fs), Preferences)
-			fs.Close()
+			Using fs As System.IO.FileStream = New System.IO.FileStream(path & "EzCfg.xml", IO.FileMode.Open)
+				_Prefs = CType(xs.Deserialize(fs), Preferences)
+			End Using
 
 			' FullPath is public, so it is also written to and read from the XML; this
 			' overrides the stored value.
