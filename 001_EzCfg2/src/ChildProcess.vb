@@ -41,6 +41,8 @@ Module ChildProcess
             If (WaitForExit) Then p.WaitForExit()
         Catch ex As Exception
             Return False
+        Finally
+            p.Dispose()
         End Try
         Return True
     End Function
