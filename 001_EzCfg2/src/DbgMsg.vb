@@ -78,6 +78,10 @@ Public Class DbgMsg
 
     Private Sub DbgMsg_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' A log not moved by CloseLog is deleted here.
+        If Not DbgLog Is Nothing Then
+            DbgLog.Close()
+            DbgLog = Nothing
+        End If
         If File.Exists(DbgLogName) Then File.Delete(DbgLogName)
     End Sub
 
