@@ -35,7 +35,7 @@ Public Class FuelData
     Public Sub New(ByVal Data() As Byte)
         ' EZ1c data block is longer (larger Limits structure)
         If Data.Length = 210 Then
-            FUEL_DATA_OFFSET = 210
+            FUEL_DATA_OFFSET = CShort(Data.Length - FUEL_DATA_SIZE)
         End If
         fuel_rem = GetValue(Data, FuelArgs.remaining)
         trip_ttl = GetValue(Data, FuelArgs.total)
