@@ -84,7 +84,7 @@ Option Explicit On
             Limits(5) = New LimitData(3, 0, 500, 700, 0, 0, 0)
             Limits(9) = New LimitData(4, 250, 450, 475, 500, 0, 0)
             Limits(16) = New LimitData(4, 100, 100, 230, 250, 0, 0)
-            Limits(6) = New LimitData(4, 825, 1550, 1650, 1700, 0, 0)
+            Limits(6) = New LimitData(4, 850, 1550, 1650, 1700, 0, 0)
             Limits(20) = New LimitData(4, 850, 1550, 1650, 1700, 0, 0)
         End Try
 
