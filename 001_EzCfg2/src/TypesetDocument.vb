@@ -27,7 +27,7 @@ Public Class TypesetDocument
     Const POINTS_PER_INCH As Single = 72.27F
     Const CM_PER_INCH As Single = 2.54F
     Const MM_PER_INCH As Single = 25.4F
-    Const TWIPS_PER_INCH As Single = 1445
+    Const TWIPS_PER_INCH As Single = 1440
 
     Dim Prt As PrinterSettings		 ' the printer object 
     Dim PrintFont As New MyFont
@@ -151,6 +151,7 @@ Public Class TypesetDocument
     Protected Overrides Sub OnBeginPrint(ByVal e As System.Drawing.Printing.PrintEventArgs)
         MyBase.OnBeginPrint(e)
         PrintFont.Font = New Font("Verdana", 10)
+        PrintFont.Family = New FontFamily("Verdana")
         m_BreakChr = ";"
         m_WordBreaks = " ,)!]"
 
@@ -445,9 +446,9 @@ Public Class TypesetDocument
         End Get
         Set(ByVal Value As Boolean)
             m_Abort = Value
-            ' Uses the current page's event args, so it must be set while a page is printing.
+            ' Uses the current page's event args once a page has started.
             ' Drawing calls check m_Abort and return early.
-            m_PrintPageEventArgs.Cancel = True
+            If Not IsNothing(m_PrintPageEventArgs) Then m_PrintPageEventArgs.Cancel = Value
         End Set
     End Property
 
@@ -461,13 +462,13 @@ Public Class TypesetDocument
     End Property
     ReadOnly Property PageImageHeight() As Single
         Get
-            Return (ToUnits(m_PageBounds.Height - TopMargin - BottomMargin))
+            Return (ToUnits(m_PageBounds.Height - m_TMargin - m_BMargin))
         End Get
     End Property
 
     ReadOnly Property PageImageWidth() As Single
         Get
-            Return (ToUnits(m_PageBounds.Width - RightMargin - LeftMargin))
+            Return (ToUnits(m_PageBounds.Width - m_RMargin - m_LMargin))
         End Get
     End Property
 
@@ -753,9 +754,9 @@ Public Class TypesetDocument
         End If
 
         FitText = TempStr                            ' All the text we can fit within the width
-        ' The unfitted part and the text after the line feed are joined by one space and trimmed,
-        ' so the two pieces run together on the next call.
-        cString = Trim(cString & " " & RetStr)      ' remainder of string
+        ' The unfitted part and the text after the line feed are joined by the line feed and
+        ' trimmed, so the text after it still starts a new line on a later call.
+        cString = Trim(cString & IIf(Len(RetStr) > 0 And Len(Trim(cString)) > 0, vbLf, " ") & RetStr)      ' remainder of string
 
     End Function
 
@@ -903,10 +904,10 @@ Public Class TypesetDocument
         If LM < 0 Then
             ' Left-justified text starts at the current X, and the other modes start at the left
             ' margin.
-            LM = IIf(Mode = JUST_MODE.LEFT, GetCurrentX, ToUnits(m_LMargin))
+            LM = IIf(Mode = JUST_MODE.LEFT, GetCurrentX, 0)
         End If
 
-        If RM < 0 Then RM = ToUnits(REdge)
+        If RM < 0 Then RM = PageRight
 
         If lFontSize < 0 Then lFontSize = Me.FontSize
         If IsNothing(cFont) Then cFont = Me.FontName
@@ -949,9 +950,8 @@ Public Class TypesetDocument
 
                 Case JUST_MODE.CENTER
                     W = GetTextWid(RTrim(s))
-                    ' \ rounds both sides to whole numbers before dividing. With Wid 6.5 and W 2.3
-                    ' in INCHES, the offset is 4 \ 2 = 2, not 2.1.
-                    MoveA(, LM + (Wid - W) \ 2)   'Center line in field
+                    ' With Wid 6.5 and W 2.3 in INCHES, the offset is 2.1.
+                    MoveA(, LM + (Wid - W) / 2)   'Center line in field
                     SaveX = m_C.X
                     m_gdiPage.DrawString(RTrim(s), PrintFont.Font, brush, m_C.X, m_C.Y)
 
@@ -970,7 +970,7 @@ Public Class TypesetDocument
             End Select
             ' get the vertical/horizontal pos of last printed char
             m_C.Y = SaveY : m_C.X = SaveX
-            m_C.X = SaveX + W
+            m_C.X = SaveX + ToPrtUnits(W)
             data_set = True
         End If
         Font(SaveFont)                                  ' Reset font name & size
@@ -1036,8 +1036,8 @@ Public Class TypesetDocument
 
         m_LMargin = e.MarginBounds.Left
         m_TMargin = e.MarginBounds.Top
-        m_RMargin = e.MarginBounds.Right - e.MarginBounds.Size.Width
-        m_BMargin = e.MarginBounds.Bottom - e.MarginBounds.Size.Height
+        m_RMargin = e.PageBounds.Width - e.MarginBounds.Right
+        m_BMargin = e.PageBounds.Height - e.MarginBounds.Bottom
         m_PageBounds = e.PageBounds
 
         m_PageSettngs = e.PageSettings
@@ -1062,6 +1062,7 @@ Public Class TypesetDocument
         REdge = e.PageBounds.Width - m_RMargin
         BEdge = e.PageBounds.Height - m_BMargin
         PagesSet = PagesSet + 1
+        MyBase.OnPrintPage(e)
 
     End Sub
 
@@ -1076,16 +1077,16 @@ Public Class TypesetDocument
         ' On any failure it returns False and the cursor does not move.
         Try
             'Use default settings if param not specified
-            If x < 0 Then x = m_C.X
-            If y < 0 Then y = m_C.Y
+            If x < 0 Then x = ToUnits(m_C.X)
+            If y < 0 Then y = ToUnits(m_C.Y)
             If x_size < 0 Then x_size = img.Width
             If y_size < 0 Then y_size = img.Height
             m_gdiPage.DrawImage(img, ToPrtUnits(x), ToPrtUnits(y), ToPrtUnits(x_size), ToPrtUnits(y_size))
         Catch ex As Exception
             Return (False)
         End Try
-        m_C.X = m_C.X + x_size
-        m_C.Y = m_C.Y + y_size
+        m_C.X = m_C.X + ToPrtUnits(x_size)
+        m_C.Y = m_C.Y + ToPrtUnits(y_size)
         Return (True)
     End Function
 
@@ -1098,6 +1099,7 @@ Public Class TypesetDocument
             ' A file that cannot be loaded returns False.
             img = Drawing.Image.FromFile(filename)
             DrawImage(img, x, y, x_size, y_size)
+            img.Dispose()
         Catch ex As Exception
             Return (False)
         End Try
@@ -1233,7 +1235,9 @@ Public Class TypesetDocument
                     End If
                     Font = m_Font
                 Catch ex As Exception
-                    Font = m_DfltFont
+                    m_Font = New Font(m_DfltFont, m_DfltFont.Style)
+                    m_NeedNewFont = False
+                    Font = m_Font
                 End Try
             End Get
             Set(ByVal Value As Font)
