@@ -161,9 +161,10 @@ Partial Public Class WizAircraft
                 Try
                     EDM.Cfg.EGT_Is_F = True
                     EDM.Cfg.OAT_Is_F = True
-                    ' Only the OAT unit can switch to Celsius here. EGT is always set to
-                    ' Fahrenheit.
+                    ' Both the EGT and OAT units switch to Celsius here when engine temperatures
+                    ' are in Celsius.
                     If ac_data.EngTempInC Or clEngTempInC Then
+                        EDM.Cfg.EGT_Is_F = False
                         EDM.Cfg.OAT_Is_F = False
                     End If
                 Catch ex As Exception
@@ -173,8 +174,8 @@ Partial Public Class WizAircraft
                 Catch ex As Exception
                 End Try
             End If
-            ' Shows ac_name, which only LoadPrimaryData sets, not the Model argument.
-            tbModel.Text = ac_name
+            ' Shows the Model argument that was loaded.
+            tbModel.Text = Model
             tbModel.Visible = True
 
             Return True
@@ -362,7 +363,7 @@ Partial Public Class WizAircraft
                 If PrimaryCfgLocked() Then
                     PrimaryPanel.Visible = True
                     Try
-                        If Not AutoLoad And (EDM.Cfg.AC_Type = EXPERIMENTAL_STR) Or (EDM.Cfg.AC_Type = "") Then
+                        If Not AutoLoad And ((EDM.Cfg.AC_Type = EXPERIMENTAL_STR) Or (EDM.Cfg.AC_Type = "")) Then
                             If (Prefs.DebugLevel And 0) Then
                                 MessageBox.Show("Invalid Primary Configuration Key Detected", _
                                 "Fatal Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
