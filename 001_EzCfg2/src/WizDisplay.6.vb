@@ -262,10 +262,11 @@ Partial Public Class WizDisplay
             BandCnt.Minimum = 1
             If HighLimit Then BandCnt.Minimum = BandCnt.Minimum + 1
             If LowLimit Then BandCnt.Minimum = BandCnt.Minimum + 1
-            ' Grow the gauge until it has BandCnt.Minimum bands. Each pass adds a red band at the
-            ' top for a required high limit and at the bottom for a required low limit, unless
-            ' that end band is already red.
+            ' Grow the gauge until it has BandCnt.Minimum bands or a pass adds none. Each pass adds
+            ' a red band at the top for a required high limit and at the bottom for a required low
+            ' limit, unless that end band is already red.
             While BandCnt.Minimum > ctl.Bands
+                Dim BandsBefore As Integer = ctl.Bands
                 If HighLimit Then
                     ctl.BandID = ctl.Bands - 1
                     c = ctl.BandColor()
@@ -307,6 +308,7 @@ Partial Public Class WizDisplay
                         ctl.BandColor = Color.Red
                     End If
                 End If
+                If ctl.Bands = BandsBefore Then Exit While
             End While
 
             If Globals.TurbineMode = True Then
