@@ -530,10 +530,10 @@ Partial Public Class WizDisplay
             ' When the count grows, each band start is raised to at least the start below it. For
             ' example, Band1 40 and Band2 30 gives Band2 40.
             If BandCnt.Value > Gauge.Bands Then
-                If Band5.Value < Band4.Value Then Band5.Value = Band4.Value
-                If Band4.Value < Band3.Value Then Band4.Value = Band3.Value
-                If Band3.Value < Band2.Value Then Band3.Value = Band2.Value
                 If Band2.Value < Band1.Value Then Band2.Value = Band1.Value
+                If Band3.Value < Band2.Value Then Band3.Value = Band2.Value
+                If Band4.Value < Band3.Value Then Band4.Value = Band3.Value
+                If Band5.Value < Band4.Value Then Band5.Value = Band4.Value
             End If
             'this fixes the "low alarm - high alarm recursive sync"  
             LockAlarmColors(dcfg, Hi, Lo)
@@ -640,7 +640,7 @@ Partial Public Class WizDisplay
 
         Try
             ' Pointer IDs start at 1 because pointer 0 is the needle and holds no band boundary.
-            For i = 1 To Gauge.Pointers
+            For i = 1 To Gauge.Pointers - 1
                 Gauge.PointerID = i
                 Bands(i) = Gauge.PointerValue
             Next i
@@ -649,7 +649,7 @@ Partial Public Class WizDisplay
             pointer_fixup()
 
             If LowAlarm.Visible Then LowAlarm.Value = Bands(1)
-            If HighAlarm.Visible Then HighAlarm.Value = Bands(Gauge.Pointers)
+            If HighAlarm.Visible Then HighAlarm.Value = Bands(Gauge.Pointers - 1)
 
             ' The band fields are reloaded from the dragged and reordered pointers so the numbers
             ' match the preview.
