@@ -230,6 +230,10 @@ Partial Public Class WizDisplay
             End If
         End If
 
+        ' Gauges that were not given new limits above keep their existing tics.
+        If (tics = 0) Then
+            Exit Sub
+        End If
         ' Recomputed after create_integral_limits so the spacing follows the scale as it now
         ' stands. tics counts the marks including both ends: a 0 to 100 scale with 5 tics gives
         ' ticsep 25, with marks at 0, 25, 50, 75 and 100.
@@ -445,6 +449,7 @@ Partial Public Class WizDisplay
                         "---------------------" & crlf & _
                         gg.ToString())
         Catch ex As Exception
+            DbgOut(ex.ToString)
         End Try
         InitDetail = False
     End Sub
@@ -543,6 +548,7 @@ Partial Public Class WizDisplay
                 Band4.Value = 30
             End If
         Catch ex As Exception
+            DbgOut(ex.ToString)
         End Try
     End Sub
 
@@ -600,11 +606,11 @@ Partial Public Class WizDisplay
                     Me.RPMBand5.ColorValue = GaugeColors(4)
                     Me.RPMBand5.Value = RPM.AnnularStartValue
                 Catch ex As System.Exception
-                    If (RPM.AnnularStartValue > Double.MaxValue) Then
-                        Me.RPMBand5.Value = Double.MaxValue
+                    If (RPM.AnnularStartValue > Me.RPMBand5.Maximum) Then
+                        Me.RPMBand5.Value = Me.RPMBand5.Maximum
                     End If
-                    If (RPM.AnnularStartValue < Double.MinValue) Then
-                        Me.RPMBand5.Value = Double.MinValue
+                    If (RPM.AnnularStartValue < Me.RPMBand5.Minimum) Then
+                        Me.RPMBand5.Value = Me.RPMBand5.Minimum
                     End If
                 End Try
             End If
@@ -614,11 +620,11 @@ Partial Public Class WizDisplay
                     Me.RPMBand4.ColorValue = GaugeColors(3)
                     Me.RPMBand4.Value = RPM.AnnularStartValue
                 Catch ex As System.Exception
-                    If (RPM.AnnularStartValue > Double.MaxValue) Then
-                        Me.RPMBand4.Value = Double.MaxValue
+                    If (RPM.AnnularStartValue > Me.RPMBand4.Maximum) Then
+                        Me.RPMBand4.Value = Me.RPMBand4.Maximum
                     End If
-                    If (RPM.AnnularStartValue < Double.MinValue) Then
-                        Me.RPMBand4.Value = Double.MinValue
+                    If (RPM.AnnularStartValue < Me.RPMBand4.Minimum) Then
+                        Me.RPMBand4.Value = Me.RPMBand4.Minimum
                     End If
                 End Try
             End If
@@ -628,11 +634,11 @@ Partial Public Class WizDisplay
                     Me.RPMBand3.ColorValue = GaugeColors(2)
                     Me.RPMBand3.Value = RPM.AnnularStartValue
                 Catch ex As System.Exception
-                    If (RPM.AnnularStartValue > Double.MaxValue) Then
-                        Me.RPMBand3.Value = Double.MaxValue
+                    If (RPM.AnnularStartValue > Me.RPMBand3.Maximum) Then
+                        Me.RPMBand3.Value = Me.RPMBand3.Maximum
                     End If
-                    If (RPM.AnnularStartValue < Double.MinValue) Then
-                        Me.RPMBand3.Value = Double.MinValue
+                    If (RPM.AnnularStartValue < Me.RPMBand3.Minimum) Then
+                        Me.RPMBand3.Value = Me.RPMBand3.Minimum
                     End If
                 End Try
             End If
@@ -642,11 +648,11 @@ Partial Public Class WizDisplay
                     Me.RPMBand2.ColorValue = GaugeColors(1)
                     Me.RPMBand2.Value = RPM.AnnularStartValue
                 Catch ex As System.Exception
-                    If (RPM.AnnularStartValue > Double.MaxValue) Then
-                        Me.RPMBand2.Value = Double.MaxValue
+                    If (RPM.AnnularStartValue > Me.RPMBand2.Maximum) Then
+                        Me.RPMBand2.Value = Me.RPMBand2.Maximum
                     End If
-                    If (RPM.AnnularStartValue < Double.MinValue) Then
-                        Me.RPMBand2.Value = Double.MinValue
+                    If (RPM.AnnularStartValue < Me.RPMBand2.Minimum) Then
+                        Me.RPMBand2.Value = Me.RPMBand2.Minimum
                     End If
                 End Try
             End If
@@ -655,11 +661,11 @@ Partial Public Class WizDisplay
                 RPM.AnnularID = 0
                 Me.RPMBand1.Value = RPM.AnnularStartValue
             Catch ex As System.Exception
-                If (RPM.AnnularStartValue > Double.MaxValue) Then
-                    Me.RPMBand1.Value = Double.MaxValue
+                If (RPM.AnnularStartValue > Me.RPMBand1.Maximum) Then
+                    Me.RPMBand1.Value = Me.RPMBand1.Maximum
                 End If
-                If (RPM.AnnularStartValue < Double.MinValue) Then
-                    Me.RPMBand1.Value = Double.MinValue
+                If (RPM.AnnularStartValue < Me.RPMBand1.Minimum) Then
+                    Me.RPMBand1.Value = Me.RPMBand1.Minimum
                 End If
             End Try
 
