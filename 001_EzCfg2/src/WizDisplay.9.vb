@@ -264,7 +264,8 @@ Partial Public Class WizDisplay
     Private Sub RPMMax_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RPMMax.LostFocus
         ' Text can hold typed digits not yet committed to Value; a difference marks the preview as
         ' stale.
-        If CDbl(Me.RPMMax.Text) <> Me.RPMMax.Value Then
+        Dim typed As Double
+        If Double.TryParse(Me.RPMMax.Text, typed) AndAlso typed <> Me.RPMMax.Value Then
             GaugeChanged = True
             NeedPreview = True
         End If
@@ -282,7 +283,8 @@ Partial Public Class WizDisplay
     End Sub
 
     Private Sub RPMHiAlarm_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RPMHiAlarm.LostFocus
-        If CDbl(Me.RPMHiAlarm.Text) <> Me.RPMHiAlarm.Value Then
+        Dim typed As Double
+        If Double.TryParse(Me.RPMHiAlarm.Text, typed) AndAlso typed <> Me.RPMHiAlarm.Value Then
             GaugeChanged = True
             NeedPreview = True
         End If
