@@ -46,6 +46,7 @@ Public Class ComPort
             End If
             Return Opened
         Catch ex As Exception
+            RaiseEvent StatusOut(Name + " open failed: " & ex.Message)
             Return False
         End Try
     End Function
@@ -168,11 +169,10 @@ Public Class ComPort
 
     Public Function Read_NVDATA(ByVal len As Integer) As Boolean
         Try
-            SendCommand("$NR", 0)
+            If Not SendCommand("$NR", 0) Then Return False
             Sleep(100)
             ' True only means the commands were sent; the data arrives later through NewPacket.
-            SendCommand("$BR", len, True)
-            Return True
+            Return SendCommand("$BR", len, True)
         Catch ex As Exception
             Return False
         End Try
@@ -181,7 +181,7 @@ Public Class ComPort
     Public Function Write_NVDATA(ByRef data As Byte()) As Boolean
         Try
             Sleep(500)
-            SendCommand("$BW", 0)
+            If Not SendCommand("$BW", 0) Then Return False
             SendData(data, 200)
             Sleep(1000)
             ' Reads back the same length so the written bytes can be compared in NewPacket.
@@ -266,6 +266,7 @@ Public Class ComPort
                     End If
             End Select
         Catch ex As Exception
+            RaiseEvent StatusOut("OnRxChar: " & ex.ToString)
         End Try
 
 
