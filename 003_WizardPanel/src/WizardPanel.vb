@@ -22,7 +22,9 @@ Public Class WizardPanel
         Set(ByVal Value As String)
             ' The file is read when this is set, so a missing path or a non-image file throws
             ' here.
+            Dim oldImage As Image = Picture.Image
             Picture.Image = Image.FromFile(Value)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End Set
     End Property
 
