@@ -220,7 +220,7 @@ Partial Public Class WizDisplay
     Private Sub MapMax_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapMax.LostFocus
         ' Text the user has typed but not yet committed differs from Value. Leaving the field in
         ' that state still marks the gauge changed.
-        If MapMax.Text <> MapMax.Value Then
+        If Val(MapMax.Text) <> MapMax.Value Then
             GaugeChanged = True
             NeedPreview = True
         End If
@@ -236,7 +236,7 @@ Partial Public Class WizDisplay
 
 
     Private Sub MapHiAlarm_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapHiAlarm.LostFocus
-        If MapHiAlarm.Text <> MapHiAlarm.Value Then
+        If Val(MapHiAlarm.Text) <> MapHiAlarm.Value Then
             GaugeChanged = True
             NeedPreview = True
         End If
@@ -250,7 +250,7 @@ Partial Public Class WizDisplay
     End Sub
 
     Private Sub MapMin_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapMin.LostFocus
-        If MapMin.Text <> MapMin.Value Then
+        If Val(MapMin.Text) <> MapMin.Value Then
             GaugeChanged = True
             NeedPreview = True
         End If
@@ -264,7 +264,7 @@ Partial Public Class WizDisplay
     End Sub
 
     Private Sub MapLoAlarm_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MapLoAlarm.LostFocus
-        If Me.MapLoAlarm.Text <> Me.MapLoAlarm.Value Then
+        If Val(Me.MapLoAlarm.Text) <> Me.MapLoAlarm.Value Then
             GaugeChanged = True
             NeedPreview = True
         End If
