@@ -108,10 +108,12 @@ Public Class AircraftTests
             Dim page As New WizAircraft
             EDM.Cfg.AC_Type = "G115"
             AutoLoad = True
+            clEngTempInC = True
             Try
                 page.LoadData()
             Finally
                 AutoLoad = False
+                clEngTempInC = False
             End Try
             Assert.Equal({100, 300, 500, 700, 900}, EDM.Cfg.lvl_lft.Select(Function(p) CInt(p.rdg)))
             Assert.Equal({0, 5, 10, 15, 21}, EDM.Cfg.lvl_lft.Select(Function(p) CInt(p.val)))
@@ -119,6 +121,9 @@ Public Class AircraftTests
             Assert.Equal(42, EDM.MainTankSize)
             Assert.Equal(120, EDM.Cfg.hp_c)
             Assert.Equal(1495, EDM.Cfg.eng_constant)
+            ' -clEngTempInC: engine and outside air temperatures in Celsius.
+            Assert.False(EDM.Cfg.EGT_Is_F)
+            Assert.False(EDM.Cfg.OAT_Is_F)
             Assert.Equal("GROB AIRCRAFT", page.tbManufacturer.Text)
             Assert.Equal("LYCOMING AEIO-360 (4 cyls. injected)", page.tbEngine.Text)
         End Using

@@ -19,6 +19,11 @@ Public Class DisplayTests
         GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 20, y, 0)})
     End Sub
 
+    ' Text typed into a spin box's edit field, not yet taken into its value.
+    Private Shared Sub Type(box As UpDownBase, text As String)
+        box.Controls.OfType(Of TextBox)().Single().Text = text
+    End Sub
+
     ' The control paints itself, as on the screen.
     Private Shared Sub Draw(ctl As Control)
         Using b As New Bitmap(ctl.Width, ctl.Height)
@@ -126,6 +131,12 @@ Public Class DisplayTests
             EDM.Close()
             Assert.True(unit.Connect())
             Assert.Equal(240S, EDM.Limits(16)(2))
+            ' The low pointer dragged above the high one: the high alarm is the top pointer.
+            DoubleClick(page.Gauge0)
+            Mouse(page.Gauge, "OnMouseDown", RowOf(page.Gauge, 100))
+            Mouse(page.Gauge, "OnMouseMove", RowOf(page.Gauge, 245))
+            Mouse(page.Gauge, "OnMouseUp", RowOf(page.Gauge, 245))
+            Assert.Equal(245D, page.HighAlarm.Value)
             w.Close()
         End Using
     End Sub
@@ -158,6 +169,11 @@ Public Class DisplayTests
             Dim page As WizDisplay = OpenPage(unit, w)
             DoubleClick(page.RPM)
             page.RPMHiAlarm.Value = 2600
+            ' Fields the user cleared and left.
+            Type(page.RPMMax, "")
+            Raise(page.RPMMax, "OnLostFocus")
+            Type(page.RPMHiAlarm, "")
+            Raise(page.RPMHiAlarm, "OnLostFocus")
             page.btnPreviewRPM.PerformClick()
             page.RPMUnzoom.PerformClick()
             Dim l As LimitData = EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX)
@@ -178,6 +194,8 @@ Public Class DisplayTests
             ' MAP needs a high alarm, so its top band is the locked red one.
             Assert.True(page.MAPBand2.HighOrLowLimit)
             page.MapHiAlarm.Value = 30.5D
+            Type(page.MapMax, "")
+            Raise(page.MapMax, "OnLostFocus")
             page.btnPreviewMAP.PerformClick()
             page.MapUnzoom.PerformClick()
             Dim l As LimitData = EDM.Limits(MFD_MAP_IDX.MAP_MAP_IDX)
