@@ -615,16 +615,19 @@ Partial Public Class WizDisplay
     Private Sub pointer_fixup()
         Dim i As Integer
         Dim j As Double
+        Dim k As Integer
 
         Try
-            ' This is one pass over the neighbouring pairs from Bands(1) up. Bands(0) is never
-            ' moved. With BandCnt 4 it checks the pairs (1,2) and (2,3).
-            For i = 1 To CType(BandCnt.Value - 2, Integer)
-                If Bands(i) > Bands(i + 1) Then
-                    j = Bands(i + 1)
-                    Bands(i + 1) = Bands(i)
-                    Bands(i) = j
-                End If
+            ' Repeated passes over the neighbouring pairs from Bands(1) up sort them. Bands(0) is
+            ' never moved. With BandCnt 4 each pass checks the pairs (1,2) and (2,3).
+            For k = 1 To CType(BandCnt.Value - 2, Integer)
+                For i = 1 To CType(BandCnt.Value - 2, Integer)
+                    If Bands(i) > Bands(i + 1) Then
+                        j = Bands(i + 1)
+                        Bands(i + 1) = Bands(i)
+                        Bands(i) = j
+                    End If
+                Next
             Next
 
         Catch ex As Exception

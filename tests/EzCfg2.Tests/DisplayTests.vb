@@ -137,6 +137,13 @@ Public Class DisplayTests
             Mouse(page.Gauge, "OnMouseMove", RowOf(page.Gauge, 245))
             Mouse(page.Gauge, "OnMouseUp", RowOf(page.Gauge, 245))
             Assert.Equal(245D, page.HighAlarm.Value)
+            page.btnCancel.PerformClick()
+            ' OIL-P's 80 pointer dragged below its 10 one: the low alarm is the bottom pointer.
+            DoubleClick(page.Gauge1)
+            Mouse(page.Gauge, "OnMouseDown", RowOf(page.Gauge, 80))
+            Mouse(page.Gauge, "OnMouseMove", RowOf(page.Gauge, 5))
+            Mouse(page.Gauge, "OnMouseUp", RowOf(page.Gauge, 5))
+            Assert.Equal(5D, page.LowAlarm.Value)
             w.Close()
         End Using
     End Sub
