@@ -244,11 +244,9 @@ Namespace Global.AxLGAUGELib
             End Set
         End Property
 
-        ' An ID past the end gives the last pointer: the page's Change handler reads pointers 1 to
-        ' Pointers, one past the end, and takes that one as the high alarm.
         Private ReadOnly Property Pointer() As PointerData
             Get
-                Return m_Pointers(Math.Min(m_PointerID, m_Pointers.Count - 1))
+                Return m_Pointers(m_PointerID)
             End Get
         End Property
 
