@@ -188,6 +188,11 @@ Public Class ComPortTests
                      Assert.False(port.SendCommand("$NR", 0))
                      Thread.Sleep(200)
                      Assert.False(edm.Saw("$NR"))
+                     ' Nor does a block go out to it.
+                     Assert.False(port.Write_NVDATA(Ascii("ABC")))
+                     SyncLock edm.Chunks
+                         Assert.DoesNotContain(edm.Chunks, Function(c) c.Value.Contains(CByte(65)))
+                     End SyncLock
                  End Sub)
     End Sub
 
