@@ -1,4 +1,0 @@
-Partial Public Class WizDisplay
-    Inherits WizardPanel.WizardPanel
-
-End Class
