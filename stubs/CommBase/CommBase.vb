@@ -1,4 +1,4 @@
-' Stand-in for the serial library that ComPort (002_EDMComm/src/ComPort.vb) inherits from.
+' Stand-in for the serial library that ComPort (EDMComm/src/ComPort.vb) inherits from.
 ' The original is not served by any registry. This file holds only the members ComPort calls
 ' (notes/serial.md section 1): 8N1 serial I/O, no flow control, with its own receive thread.
 ' A pseudo-terminal goes through libc open/poll/read/write, because Mono's SerialPort cannot
