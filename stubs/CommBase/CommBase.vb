@@ -1,6 +1,6 @@
 ' Stand-in for the serial library that ComPort (EDMComm/src/ComPort.vb) inherits from.
-' The original is not served by any registry. This file holds only the members ComPort calls
-' (notes/serial.md section 1): 8N1 serial I/O, no flow control, with its own receive thread.
+' The original is not served by any registry. This file holds only the members ComPort calls:
+' 8N1 serial I/O, no flow control, with its own receive thread.
 ' A pseudo-terminal goes through libc open/poll/read/write, because Mono's SerialPort cannot
 ' open one; any other device goes through System.IO.Ports.SerialPort.
 ' A port name COMn (any case, trailing ':' ignored) maps to the path in the environment

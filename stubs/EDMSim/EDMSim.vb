@@ -1,8 +1,7 @@
 ' EDMSim - stand-in for the EDM engine monitor itself (the instrument at the far end of the
 ' serial cable). The instrument is a device, not software of this project: this program does not
-' rebuild its firmware. It only answers the serial protocol as EzCfg2 uses it
-' (shared/notes/serial.md section 2), from state it keeps in memory, so that EzCfg2 and the tests
-' can talk to "an EDM" on a machine without one.
+' rebuild its firmware. It only answers the serial protocol as EzCfg2 uses it, from state it
+' keeps in memory, so that EzCfg2 and the tests can talk to "an EDM" on a machine without one.
 '
 ' What it does:
 ' - Opens a pseudo-terminal through libc (posix_openpt/grantpt/unlockpt/ptsname), puts the slave
