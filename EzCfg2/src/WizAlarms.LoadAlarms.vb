@@ -31,9 +31,7 @@ Partial Public Class WizAlarms
             If Globals.EDM.Cfg.units_idx > 0 Then num_decimals = 1
 
             If Globals.TurbineMode Then
-                ' This local hides the LowITT control inside this block, so the control is reached
-                ' as Me.LowITT further down.
-                Dim LowITT As Object = Globals.EDM.GetLowLimit(2)
+                Dim LowEndLimit As Object = Globals.EDM.GetLowLimit(2)
 
                 Globals.LoadAlarmCtl(HiAmps, Globals.EDM.GetHighLimit(0), Not Globals.OnDisplay(Globals.MFD_MAP_IDX.AMPS_MAP_IDX), Globals.EDM.Cfg.AMP1_Primary)
                 ' Bus voltage limits are stored in tenths, e.g. 285 shows as 28.5.
@@ -72,7 +70,7 @@ Partial Public Class WizAlarms
 
                 ' IIf evaluates both arguments every time. A low limit of zero or less falls back
                 ' to Cfg.low_end, e.g. 0 gives low_end and 350 gives 350.
-                Globals.LoadAlarmCtl(LowEnd, CDec(IIf((LowITT > 0), LowITT, Globals.EDM.Cfg.low_end)), Not Globals.OnDisplay(Globals.MFD_MAP_IDX.CDT_MAP_IDX), Globals.EDM.Cfg.MIN_Primary)
+                Globals.LoadAlarmCtl(LowEnd, CDec(IIf((LowEndLimit > 0), LowEndLimit, Globals.EDM.Cfg.low_end)), Not Globals.OnDisplay(Globals.MFD_MAP_IDX.CDT_MAP_IDX), Globals.EDM.Cfg.MIN_Primary)
                 Globals.LoadAlarmCtl(LowFF, Globals.EDM.GetLowLimit(3) / num_decimals, Not Globals.OnDisplay(Globals.MFD_MAP_IDX.CHT_MAP_IDX), Globals.EDM.Cfg.FFLW_Primary)
                 Globals.LoadAlarmCtl(HiITT, Globals.EDM.GetHighLimit(5), Not Globals.OnDisplay(Globals.MFD_MAP_IDX.DIF_MAP_IDX), Globals.EDM.Cfg.ITT_Primary)
                 Globals.HideAlarmCtl(Globals.EDM.Cfg.ITT_Enable, Me.lblITT, Me.HiITT, Me.LowITT, Me.ITTUnits)
