@@ -2721,13 +2721,13 @@
         ' size: 180 - 34 = 146 (&H92, V105_SIZE), 210 - 40 = 170 (&HAA, V106_SIZE), 268 - 40 = 228
         ' (&HE4, V107_SIZE). Any other length throws before any field is read.
         Select Case Data.Length
-            Case 180
+            Case EDM9xx.V105_NVDATA_SIZE
                 CFG_DATA_OFFSET = 34
                 EDM_Version = 105
-            Case 210
+            Case EDM9xx.V106_NVDATA_SIZE
                 CFG_DATA_OFFSET = 40
                 EDM_Version = 106
-            Case 268
+            Case EDM9xx.V107_NVDATA_SIZE
                 CFG_DATA_OFFSET = 40
                 EDM_Version = 107
 
@@ -2740,7 +2740,7 @@
         cfg1 = GetValue(Data, CfgArgs.cfg1)
         cfg2 = GetValue(Data, CfgArgs.cfg2)
         cfg3 = GetValue(Data, CfgArgs.cfg3)
-        If Data.Length > 180 Then
+        If Data.Length > EDM9xx.V105_NVDATA_SIZE Then
             ' These literals equal CfgArgs.cfg4-cfg7 (&H92-&H98). Only the 210- and 268-byte
             ' layouts contain these words.
             cfg4 = GetValue(Data, 146)
@@ -2853,7 +2853,7 @@
         kf2 = GetValue(Data, CfgArgs.kf2)
         ' Also true for 210-byte buffers, where the V107 fields below lie past the end and read as
         ' 0.
-        If Data.Length > 180 Then
+        If Data.Length > EDM9xx.V105_NVDATA_SIZE Then
             m_AC_TYPE = GetString(Data, CfgArgs.aircraft_type, 20)
             m_fuel_cfg_bits = GetByte(Data, CfgArgs.fuel_cfg_n_bal)                             ' Fuel Configuration bits
             m_fuel_bal_lim = GetByte(Data, CfgArgs.fuel_cfg_n_bal + 1)                          ' Fuel balance limit
@@ -3226,7 +3226,7 @@
             ' offsets equal CfgArgs entries: 146-152 cfg4-cfg7, 154 aircraft_type, 174
             ' fuel_cfg_n_bal, 176 ff_lo_n_hi, 178 amps_shunt, 180 trq_lim, 182 Ng_constant, 184
             ' Ng_lim, 186 n2_lim, 188 itt_lim_data. Keep them in step with the enum.
-            If data.Length > 180 Then
+            If data.Length > EDM9xx.V105_NVDATA_SIZE Then
                 PutValue(cfg4, data, 146)
                 PutValue(cfg5, data, 148)
                 PutValue(cfg6, data, 150)

@@ -689,7 +689,7 @@ Public Class CfgReport
         Dim CH As Integer = TextHeight("A", Nothing, 0) * 0.85
         Dim yy As Integer = GetCurrentY
         ' Defaults to DocHeight when no column depth is given.
-        Dim bottom As Integer = 742
+        Dim bottom As Integer = DocHeight
 
         If col_depth > 0 Then bottom = col_depth
 

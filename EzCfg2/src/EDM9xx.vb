@@ -1514,7 +1514,7 @@ Partial Public Class EDM9xx
                             ' is divided by 10.
                             If Globals.EDM.FullVersion > 107827 Then
                                 ' Versions after this one convert the FP scale to PSI in the EDM
-                                If (Globals.EDM.Gauges(Globals.MFD_MAP_IDX.FUELP_MAP_IDX).DispCfg.dp_loc And &H1) > 0 Then
+                                If (Globals.EDM.Gauges(Globals.MFD_MAP_IDX.FUELP_MAP_IDX).DispCfg.dp_loc And DP_Flags.DP_BIT) > 0 Then
                                     Globals.EDM.Cfg.fp_hi = value / 10 ' Convert displayed value back to PSI
                                 Else
                                     Globals.EDM.Cfg.fp_hi = value
@@ -1675,7 +1675,7 @@ Partial Public Class EDM9xx
                         Else
                             If Globals.EDM.FullVersion > 107827 Then
                                 ' Version after this convert the FP scale to PSI in the EDM
-                                If (Globals.EDM.Gauges(Globals.MFD_MAP_IDX.FUELP_MAP_IDX).DispCfg.dp_loc And &H1) > 0 Then
+                                If (Globals.EDM.Gauges(Globals.MFD_MAP_IDX.FUELP_MAP_IDX).DispCfg.dp_loc And DP_Flags.DP_BIT) > 0 Then
                                     Globals.EDM.Cfg.fp_lo = value / 10
                                 Else
                                     Globals.EDM.Cfg.fp_lo = value
@@ -2170,7 +2170,7 @@ Partial Public Class EDM9xx
 
     Public Function ReadCal() As Byte()
         Try
-            Dim data_len As Integer = IIf(Globals.EDM.Version > 105, 40, 34)
+            Dim data_len As Integer = IIf(Globals.EDM.Version > 105, CalData.CAL_106_DATA_SIZE, CalData.CAL_105_DATA_SIZE)
             Dim resp1() As Byte
             Dim resp2() As Byte
             Dim nvsz As Integer = NVDATA.Length
@@ -2662,7 +2662,7 @@ Partial Public Class EDM9xx
                         LoadDfltDisplay()
                     Else
                         Try
-                            For ndx = 0 To 27
+                            For ndx = 0 To GaugeMax - 1
                                 m_Limits(ndx) = ReadLimitData(ndx)
                                 ' Sort the rangecheck values
                                 m_Limits(ndx).Sort()
@@ -2672,7 +2672,7 @@ Partial Public Class EDM9xx
                         End Try
 
                         Try
-                            For ndx = 0 To 27
+                            For ndx = 0 To GaugeMax - 1
                                 dspCfg = ReadDisplayCfgData(ndx)
                                 Try
                                     If Not dspCfg Is Nothing Then
@@ -2768,7 +2768,7 @@ Partial Public Class EDM9xx
                     Else
 
                         Try
-                            For ndx = 0 To 27
+                            For ndx = 0 To GaugeMax - 1
 
                                 m_Limits(ndx) = ReadLimitData(ndx)
                                 ' Sort the rangecheck values
@@ -3318,7 +3318,7 @@ Partial Public Class EDM9xx
             If DisplayChanged Then
 
                 MyStatus = "Writing display configuration"
-                For ndx = 0 To 27
+                For ndx = 0 To GaugeMax - 1
                     err = False
                     Try
                         limit = m_Limits(ndx)
@@ -3362,7 +3362,7 @@ Partial Public Class EDM9xx
                 End Try
 
                 ProgressBarValue = 10
-                For ndx = 0 To 27
+                For ndx = 0 To GaugeMax - 1
                     Try
 
                         ' Name
@@ -3379,7 +3379,7 @@ Partial Public Class EDM9xx
                 Next
                 ProgressBarValue = ProgressBarValue + 9
 
-                For ndx = 0 To 27
+                For ndx = 0 To GaugeMax - 1
                     Try
                         limit = m_Limits(ndx)
                         StatusOut("Saving " & GetLabel(ndx) & " " & limit.ToString())

@@ -79,7 +79,7 @@
     Private Sub SetFlags(ByVal dp As Integer)
         ' Only the one-decimal bit of the stored value is kept. Cases 7 and 8 add flag bits to it;
         ' every other case replaces it.
-        Dim dp_loc As Integer = m_DispCfg.dp_loc And 1
+        Dim dp_loc As Integer = m_DispCfg.dp_loc And DP_Flags.DP_BIT
 
         Try
             ' m_Turbine must be set before the two calls below, which do nothing for turbines.
@@ -235,7 +235,7 @@
             End If
             ret_str &= vbCrLf & "Data Index =  " & m_DispCfg.data_idx & " | "
             ret_str &= "Limit Index =  " & m_DispCfg.limit_idx & " | "
-            ret_str &= "Decimal Places =  " & (m_DispCfg.dp_loc And 1)
+            ret_str &= "Decimal Places =  " & (m_DispCfg.dp_loc And DP_Flags.DP_BIT)
             If (m_DispCfg.dp_loc And &H80) Then
                 ret_str &= vbCrLf & "AIRTEMP flag set"
             End If
@@ -293,7 +293,7 @@
             ret_str &= "Limits & Color Bands: "
             For idx = 0 To m_limit.RangeCnt - 1
                 ' With the decimal bit set, stored values are tenths: 1234 prints as 123.4.
-                If (m_DispCfg.dp_loc And &H1) > 0 Then
+                If (m_DispCfg.dp_loc And DP_Flags.DP_BIT) > 0 Then
                     ret_str &= (m_limit.RangeData(idx) / 10).ToString
                 Else
                     ret_str &= m_limit.RangeData(idx).ToString
@@ -464,7 +464,7 @@
                             ' below.
                             temp = F_to_C(temp)
                         End If
-                        If (m_DispCfg.dp_loc And &H1) > 0 Then
+                        If (m_DispCfg.dp_loc And DP_Flags.DP_BIT) > 0 Then
                             ret_str &= (temp / 10).ToString
                         Else
                             ret_str &= temp.ToString
@@ -631,7 +631,7 @@ End Class
         msg(1) = limit_idx
         ' Below version 107 only the decimal bit is sent and the flag bits are dropped.
         If EDM.Version < 107 Then
-            msg(2) = CByte(dp_loc And &H1)
+            msg(2) = CByte(dp_loc And DP_Flags.DP_BIT)
             ' Convert old V1.03 dp_loc to newer EDM comms version
         Else
             msg(2) = dp_loc
@@ -660,7 +660,7 @@ End Class
         End If
         s &= "Data Index =  " & data_idx & "|"
         s &= "Limit Index =  " & limit_idx & "|"
-        s &= "Decimal Places =  " & (dp_loc And 1) & "|"
+        s &= "Decimal Places =  " & (dp_loc And DP_Flags.DP_BIT) & "|"
 
         s &= ControlChars.Cr
         For idx = 0 To 5

@@ -121,7 +121,7 @@ Partial Public Class WizAlarms
                 If (Globals.EDM.Cfg.FPTransducer > 2 And Globals.EDM.FullVersion > 107827) Then
                     ' enhanced low word usage
                     Dim n As Integer = 1
-                    If ((Globals.EDM.Gauges(8).DispCfg.dp_loc And 1) > 0) Then
+                    If ((Globals.EDM.Gauges(8).DispCfg.dp_loc And DP_Flags.DP_BIT) > 0) Then
                         n = 10
                     End If
                     HiFP.DecimalPlaces = 0

@@ -254,7 +254,7 @@ Partial Public Class WizDisplay
 			LowLimit = LowLimitRequired(d.data_idx)
             step_size = GetLimitStep(d.limit_idx)
 			' Only bit 0 of dp_loc is used, so DecPlaces is always 0 or 1.
-			DecPlaces = d.dp_loc And 1
+			DecPlaces = d.dp_loc And DP_Flags.DP_BIT
 			'UPGRADE_WARNING: Couldn't resolve default property of object LimitIdx. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             LimitIdx = d.limit_idx
             ' The minimum band count is one, plus one for each required alarm limit. With both a

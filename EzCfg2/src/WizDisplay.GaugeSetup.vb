@@ -106,7 +106,7 @@ Partial Public Class WizDisplay
     ''' Values shown with one decimal (dp_loc bit 0) are stored in tenths.
     ''' </summary>
     Private Shared Function StoredPerShown(ByVal g As DisplayCfgData) As Integer
-        Return IIf((g.dp_loc And 1) <> 0, 10, 1)
+        Return IIf((g.dp_loc And DP_Flags.DP_BIT) <> 0, 10, 1)
     End Function
 
     ''' <summary>
@@ -354,7 +354,7 @@ Partial Public Class WizDisplay
             ' Bit 0 of dp_loc marks values held at ten times their display. With it set, a stored
             ' alarm of 145 shows as 14.5. Voltage_CheckedChanged sets dp_loc to 1, which sets this
             ' bit; the values 20, 24 and 128 used elsewhere on this page leave it clear.
-            If ((gg.DispCfg.dp_loc And &H1) <> 0) Then
+            If ((gg.DispCfg.dp_loc And DP_Flags.DP_BIT) <> 0) Then
                 scale = 10
             End If
             L = EDM.Limits(gg.DispCfg.limit_idx)

@@ -433,7 +433,7 @@ Partial Public Class WizDisplay
                         ctl.PointerDigitalColor = Color.Black
                         ' Bit 0 of dp_loc gives one decimal place, otherwise none. ValueStr uses
                         ' the same bit.
-                        ctl.PointerDigitalDecimals = CType(dcfg.dp_loc And 1, Short)
+                        ctl.PointerDigitalDecimals = CType(dcfg.dp_loc And DP_Flags.DP_BIT, Short)
                         ctl.PointerSnap = True
                         ' Dragged values snap to the limit step, so they land on the same grid as
                         ' the numeric fields.
@@ -674,7 +674,7 @@ Partial Public Class WizDisplay
     Private Function ValueStr(ByVal g As DisplayCfgData) As String
         ' Only bit 0 of dp_loc is tested. The result is a digit template, with or without one
         ' decimal place.
-        If (g.dp_loc And 1) > 0 Then
+        If (g.dp_loc And DP_Flags.DP_BIT) > 0 Then
             Return "00.0"
         End If
 
