@@ -194,11 +194,8 @@ Public Class ComPort
     End Function
 
     Private Sub NotifyCallerOfResponse()
-        Dim Temp As Integer = PacketIndex
-        Dim Pkt() As Byte
-        Dim I As Integer = 0
-        Pkt = CType(Array.CreateInstance(GetType(Byte), Temp), Byte())
-        Array.Copy(Packet, I, Pkt, 0, Temp)
+        Dim Pkt(PacketIndex - 1) As Byte
+        Array.Copy(Packet, 0, Pkt, 0, PacketIndex)
         RaiseEvent NewPacket(Pkt)
         ' After delivery, unrequested bytes fall into Case Else and are reported.
         RxState = COM_STATE.RxIdle

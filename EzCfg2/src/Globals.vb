@@ -788,7 +788,7 @@ Module Globals
                 End Select
             Else
                 Select Case LimitIdx
-                    Case CType(MFD_MAP_IDX.MPG_MAP_IDX, Integer)
+                    Case MFD_MAP_IDX.MPG_MAP_IDX
                         Try
                             GetLabel = MPG_Strs(EDM.FuelUnitsIndex)
                         Catch ex As Exception

@@ -659,9 +659,9 @@ Public Class TypesetDocument
     Private Function CheckYLimits(ByVal Y) As Single
 
         If Y < m_TMargin Then
-            Return (CType(m_TMargin, Single))
+            Return (m_TMargin)
         ElseIf Y > BEdge Then
-            Return (CType(BEdge, Single))
+            Return (BEdge)
         Else
             Return (CType(Y, Single))
         End If
@@ -673,9 +673,9 @@ Public Class TypesetDocument
     Private Function CheckXLimits(ByVal X) As Single
 
         If X < m_LMargin Then
-            Return (CType(m_LMargin, Single))
+            Return (m_LMargin)
         ElseIf X > REdge Then
-            Return (CType(REdge, Single))
+            Return (REdge)
         Else
             Return (CType(X, Single))
         End If
