@@ -2729,7 +2729,7 @@ Partial Public Class EDM9xx
                         Me.SetLowLimit(15, m_Cfg.low_rem)
                         Me.SetLowLimit(3, m_Cfg.ff_lo)
 
-                        ' Low CDT
+                        ' Low endurance
                         Me.SetLowLimit(2, m_Cfg.low_end)
 
                     Catch ex As Exception
