@@ -591,6 +591,8 @@ Public Class ExpertCfg
                 End If
             Else
                 EDM.Cfg.CRB_Enable = False
+                ' Older firmware holds CRB in the CDT bit (see SelectCRB).
+                If EDM.FullVersion < 107858 Then EDM.Cfg.CDT_Enable = False
             End If
 
             EDM.DisplayChanged = True

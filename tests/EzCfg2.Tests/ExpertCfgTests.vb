@@ -47,4 +47,19 @@ Public Class ExpertCfgTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CrbOffOnOlderFirmwareClearsTheCdtBitThatHoldsIt()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            ' Firmware before 107858 stores CRB as CDT with IAT off.
+            GetType(EDM9xx).GetField("m_Build", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(EDM, 850)
+            Dim page As ExpertCfg = CType(OpenPage(PageNames.PROBE_CFG), ExpertCfg)
+            page.cbCRB.Checked = True
+            Assert.True(EDM.Cfg.CDT_Enable And Not EDM.Cfg.IAT_Enable)
+            page.cbCRB.Checked = False
+            Assert.False(EDM.Cfg.CDT_Enable)
+            WizardForm.Close()
+        End Using
+    End Sub
+
 End Class
