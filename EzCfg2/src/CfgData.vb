@@ -3032,6 +3032,7 @@
             LoadOfflineValue(m_Ng_constant, from.m_Ng_constant)
             LoadOfflineValue(m_Ng_hi_lim, from.m_Ng_hi_lim)
             LoadOfflineValue(m_n2_lim, from.m_n2_lim)
+            LoadOfflineValue(m_itt_lim, from.m_itt_lim)
             LoadOfflineValue(m_map_val, from.m_map_val)
             LoadOfflineValue(m_cdt_lim, from.m_cdt_lim)
             LoadOfflineValue(m_map_low_lim, from.m_map_low_lim)
@@ -3110,9 +3111,10 @@
             ' Steps of 10 with ties to even: egt_dif 25 is sent as 2 (reads back 20), 35 is sent
             ' as 4 (reads back 40).
             PutByte(egt_dif / 10, data, CfgArgs.cht_n_dif + 1)
-            ' Selectors above 2 use the same per-count scale as the constructor: 10 before 107828
-            ' on non-turbine units, otherwise 1. Selectors 1 and 2 use 5 per count.
-            If FPTransducer > 2 Then
+            ' Selectors other than 1 and 2 (0 with fuel pressure off) use the same per-count scale
+            ' as the constructor: 10 before 107828 on non-turbine units, otherwise 1. Selectors 1
+            ' and 2 use 5 per count.
+            If FPTransducer > 2 Or FPTransducer = 0 Then
                 If FullVersion < 107828 And (cfg2 And Cfg2Bits.Turbine_EDM) = 0 Then
                     PutByte(fp_lo / 10, data, CfgArgs.fp_lo_n_hi)
                     PutByte(fp_hi / 10, data, CfgArgs.fp_lo_n_hi + 1)

@@ -20,11 +20,14 @@ Public Class FilesTests
             Assert.True(w.SaveConfiguration(cfg))
             Assert.Equal(868, New FileInfo(Path.ChangeExtension(cfg, "dcf")).Length)
             EDM.Cfg.hp_c = hp + 9
+            Dim itt As Integer = EDM.Cfg.ITT_lim
+            EDM.Cfg.ITT_lim = itt + 10
             EDM.Cfg.LCD_Cfg = 0
             EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX)(1) = 1111
             Assert.True(w.OpenConfiguration(cfg))
             Assert.Equal(hp, EDM.Cfg.hp_c)
             Assert.Equal(&H21, EDM.Cfg.LCD_Cfg)
+            Assert.Equal(itt, EDM.Cfg.ITT_lim)
             Assert.Equal(rpm, EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX).ToString)
         End Using
         ' Offline the file is edited, and the Save page refuses to write.

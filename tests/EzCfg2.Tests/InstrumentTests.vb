@@ -13,12 +13,16 @@ Public Class InstrumentTests
             EDM.TailNumber = "N4711"
             EDM.Cfg.hp_c = EDM.Cfg.hp_c + 7
             Dim hp As Integer = EDM.Cfg.hp_c
+            ' Fuel pressure off: its alarms are stored as they are read with no transducer.
+            EDM.Cfg.FuelP_Enable = False
+            Dim fp As Integer = EDM.Cfg.fp_hi
             Assert.True(EDM.SaveAll())
             Assert.True(inst.Received("$NW"))
             EDM.Close()
             Assert.True(inst.Connect())
             Assert.Equal("N4711___", EDM.TailNumber)
             Assert.Equal(hp, CInt(EDM.Cfg.hp_c))
+            Assert.Equal(fp, EDM.Cfg.fp_hi)
         End Using
     End Sub
 
