@@ -1330,9 +1330,10 @@ Partial Public Class EDM9xx
         If Not m_offline Then
             SendCommand("$O?", 3)
             bytes = GetResponse()
+            If bytes Is Nothing Then Return 0
 
-            ' The reply is read as exactly 3 ASCII bytes and parsed with Val. When offline, the
-            ' result is 0.
+            ' The reply is read as exactly 3 ASCII bytes and parsed with Val. When offline, or
+            ' with no reply, the result is 0.
             For ndx = 0 To 2
                 response &= Chr(bytes(ndx))
             Next
@@ -1365,6 +1366,7 @@ Partial Public Class EDM9xx
                 SendCommand("$O-", 0)
                 m_Cal.reft_val -= 1
                 DbgOut("REFT = " & m_Cal.reft_val)
+                m_Cal.Changed = True
             End If
         Catch ex As Exception
             If (EzCfgPrefs.Prefs.DebugLevel And -1) <> 0 Then DbgOut(ex.ToString)

@@ -443,6 +443,7 @@ Public Class ExpertCal
     Public Function DoOATAutoCal(ByVal CurTemp As Integer) As Boolean
         Dim timeLimit As Date = Now.AddSeconds(120)
         CalibratingOAT = True
+        CalOKCnt = 0
         ' The timer is stopped so its ticks don't overwrite OATUpDown during the loop.
         OATTimer.Enabled = False
         StatusOut("Calibrating OAT to " & clOAT)
@@ -467,9 +468,11 @@ Public Class ExpertCal
             ' 122 s to report.
             If Now > timeLimit Then
                 StatusOut("Calibration failed!")
+                ChangingOAT = False
                 Return False
             End If
         End While
+        ChangingOAT = False
         StatusOut("Calibration complete")
         Return True
     End Function

@@ -21,6 +21,32 @@ Public Class CalibrationTests
         End Using
     End Sub
 
+    ' Model 950: the OAT calibrated a step down, then a click on the OAT box, then no answer.
+    <Fact>
+    Public Sub OATCalibrationMarksTheCalibrationAndLeavesTheBoxWorking()
+        Using inst As New Instrument()
+            Assert.True(inst.Connect())
+            EDM.Cfg.cfg7 = EDM.Cfg.cfg7 Or CfgData.Cfg7Bits.BLIND_ENABLE
+            Dim page As ExpertCal = OpenCalPage()
+            Dim oat As Integer = CInt(page.OATUpDown.Value)
+            Assert.False(EDM.Cal.Changed)
+            Assert.True(page.DoOATAutoCal(oat - 1))
+            Assert.True(inst.Received("$O-"))
+            Assert.True(EDM.Cal.Changed)
+            ' Mono's spin box raises no Click: raised here.
+            page.OATUpDown.Value = oat
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(page.OATUpDown, {EventArgs.Empty})
+            Assert.True(inst.Received("$O+"))
+            ' A second calibration counts its own four matching readings.
+            Dim asked As Integer = inst.Commands().FindAll(Function(c) c = "$O?").Count
+            Assert.True(page.DoOATAutoCal(oat))
+            Assert.Equal(asked + 4, inst.Commands().FindAll(Function(c) c = "$O?").Count)
+            EDM.Close()
+            Assert.Equal(0.0, EDM.GetOAT())
+            WizardForm.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub VersionShownWhenStartedFromAnotherFolder()
         Dim dir As String = Environment.CurrentDirectory
