@@ -57,13 +57,15 @@
         End Try
     End Sub
     ''' <summary>
-    ''' The copy shares one DisplayCfgData object with the source, so setting DisplayIndex and the
-    ''' dp_loc rewrite in SetFlags change both gauges. The limit is not copied, so SetFlags fetches
-    ''' it from EDM.Limits.
+    ''' The copy gets its own DisplayCfgData, so setting DisplayIndex, the dp_loc rewrite in
+    ''' SetFlags and later edits leave the source as it is. The limit is not copied, so SetFlags
+    ''' fetches it from EDM.Limits.
     ''' </summary>
     Public Sub New(ByVal from As Gauge)
         Try
-            m_DispCfg = from.DispCfg
+            m_DispCfg = New DisplayCfgData(from.DispCfg.data_idx, from.DispCfg.limit_idx, from.DispCfg.dp_loc, from.DispCfg.colors, "")
+            m_DispCfg.units = CType(from.DispCfg.units.Clone(), Byte())
+            m_DispCfg.label = from.DispCfg.label
             Me.DisplayIndex = from.DisplayIndex
             m_Label = from.Label
             SetFlags(from.m_DispCfg.dp_loc)
@@ -550,8 +552,7 @@ End Class
 
 #Region "___Private Data"
     ''' <summary>
-    ''' These are public fields. Gauge changes dp_loc and colors on this object directly, and copied
-    ''' gauges share it.
+    ''' These are public fields. Gauge changes dp_loc and colors on this object directly.
     ''' </summary>
     Public label As String
     Public data_idx As Byte

@@ -12,6 +12,9 @@ Public Class CoreTests
             Assert.Equal("RPM", EDM.Gauges(MFD_MAP_IDX.RPM_MAP_IDX).Label)
             Dim rpm As LimitData = EDM.Limits(MFD_MAP_IDX.RPM_MAP_IDX)
             Assert.Equal(Dflt.Piston.Limits(MFD_MAP_IDX.RPM_MAP_IDX).ToString, rpm.ToString)
+            ' The gauge is a copy: editing it leaves the default gauge as it is.
+            EDM.Gauges(MFD_MAP_IDX.RPM_MAP_IDX).DispCfg.colors(0) = CByte(TELVERIA_BLUE)
+            Assert.NotEqual(CByte(TELVERIA_BLUE), Dflt(MFD_MAP_IDX.RPM_MAP_IDX).DispCfg.colors(0))
             ' The value goes to the alarm point and on into Cfg; a value above the top raises it.
             Assert.True(EDM.SetHighLimit(MFD_MAP_IDX.RPM_MAP_IDX, 2600))
             Assert.Equal(2600, CInt(rpm(rpm.RangeCnt - 2)))
