@@ -655,10 +655,14 @@ Module Globals
                     ' CRB shares the CDT slot; GetLabel decides which of the two labels is shown.
                     Case CRB_LABEL
                         data_idx = MFD_MAP_IDX.CDT_MAP_IDX
+                    Case CHT_LABEL
+                        data_idx = MFD_MAP_IDX.CHT_MAP_IDX
                     Case CLD_LABEL
                         data_idx = MFD_MAP_IDX.CLD_MAP_IDX
                     Case DIF_LABEL
                         data_idx = MFD_MAP_IDX.DIF_MAP_IDX
+                    Case EGT_LABEL
+                        data_idx = MFD_MAP_IDX.EGT_MAP_IDX
                     Case FF_LABEL
                         data_idx = MFD_MAP_IDX.FF_MAP_IDX
                     Case FP_LABEL
@@ -1605,7 +1609,7 @@ Module Globals
     ''' <remarks>Arrangement is high byte -> low byte in a little-endian/big-endian
     ''' architecture.</remarks>
     Public Function GetLongValue(ByRef Data As Byte(), ByVal Index As Short) As Long
-        Return ((Data(Index) * 256 + Data(Index + 1)) * 256 + Data(Index + 2)) * 256 + Data(Index + 3)
+        Return ((CLng(Data(Index)) * 256 + Data(Index + 1)) * 256 + Data(Index + 2)) * 256 + Data(Index + 3)
     End Function
 
 
@@ -1816,7 +1820,8 @@ Module Globals
             Else
                 Select Case g.DispCfg.data_idx
                     Case EngArg.CDT, EngArg.CHT1, EngArg.CHT2, EngArg.CHT3, EngArg.CHT4, EngArg.CHT5, _
-                        EngArg.CHT6, EngArg.CLD, EngArg.HottestCHT, EngArg.IAT, EngArg.OilTemp
+                        EngArg.CHT6, EngArg.CLD, EngArg.HottestCHT, EngArg.IAT, EngArg.OilTemp, _
+                        EngArg.CHT7, EngArg.CHT8, EngArg.CHT9
                         limit = EDM.Limits(g.DispCfg.limit_idx)
                         mult = 5
                         round = 3
@@ -1849,7 +1854,7 @@ Module Globals
                 End Select
             Else
                 ' Only the gauge that owns a Cfg setting converts it here. CHT1 carries hi_cht, so
-                ' CHT2 to CHT6, HottestCHT, IAT and the EGT channels change only their limit
+                ' CHT2 to CHT9, HottestCHT, IAT and the EGT channels change only their limit
                 ' ranges in the loop below.
                 Select Case g.DispCfg.data_idx
                     Case EngArg.CDT

@@ -546,6 +546,7 @@ Partial Public Class WizDisplay
                     System.Threading.Thread.Sleep(1000)
                     Globals.EDM.LoadGaugeDefaults(Globals.EDM.GaugeMap(i))
                     dispCfg = Globals.EDM.GetGauge(i).DispCfg
+                    lim = Globals.EDM.Limits(CInt(dispCfg.limit_idx))
                 End Try
                 If Globals.TurbineMode Then
                     ' Turbine gauges are placed from TIT_X_TIT1 onward, offset by the loop index.

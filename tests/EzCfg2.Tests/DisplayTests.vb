@@ -88,6 +88,13 @@ Public Class DisplayTests
             Assert.DoesNotContain("HCHT", page.lbGauges.Items.Cast(Of String)())
             Assert.Contains("FUEL-P", page.lbGauges.Items.Cast(Of String)())
             Assert.True(EDM.DisplayChanged)
+            ' A model 950 configures no gauge, so its list holds EGT as well; EGT takes a slot too.
+            EDM.Cfg.cfg7 = EDM.Cfg.cfg7 Or CfgData.Cfg7Bits.BLIND_ENABLE
+            w.btnNext.PerformClick()
+            w.btnPrev.PerformClick()
+            page.lbGauges.SelectedItem = "EGT"
+            Raise(page.Gauge2, "OnEnter")
+            Assert.Equal(CByte(MFD_MAP_IDX.EGT_MAP_IDX), EDM.GetGauge(2).DispCfg.limit_idx)
             w.Close()
         End Using
     End Sub
