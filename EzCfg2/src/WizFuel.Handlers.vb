@@ -478,8 +478,12 @@ Partial Public Class WizFuel
             ' Button2 makes No the default answer.
             If MessageBox.Show("Copy all left fuel tank calibration data to the right tank?", "Are you sure?", MessageBoxButtons.YesNo, CType(RIGHT_LOW, MessageBoxIcon), MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ' Gallons are copied before readings, lowest point first, so each clamp compares
-                ' against a value already copied. The handlers run normally and store the copied
-                ' values in EDM.Cfg.
+                ' against a value already copied. Readings 3 to 5 are cleared first, so the
+                ' direction test sees no reading that is not copied yet. The handlers run normally
+                ' and store the copied values in EDM.Cfg.
+                RRdg3.Value = 0
+                RRdg4.Value = 0
+                RRdg5.Value = 0
                 RGal1.Value = LGal1.Value
                 RRdg1.Value = LRdg1.Value
                 RGal2.Value = LGal2.Value
@@ -503,6 +507,9 @@ Partial Public Class WizFuel
     Private Sub btnRightToLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRightToLeft.Click
         Try
             If MessageBox.Show("Copy all right fuel tank calibration data to the left tank?", "Are you sure?", MessageBoxButtons.YesNo, CType(RIGHT_LOW, MessageBoxIcon), MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+                LRdg3.Value = 0
+                LRdg4.Value = 0
+                LRdg5.Value = 0
                 LGal1.Value = RGal1.Value
                 LRdg1.Value = RRdg1.Value
                 LGal2.Value = RGal2.Value

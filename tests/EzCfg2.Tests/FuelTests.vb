@@ -86,6 +86,26 @@ Public Class FuelTests
     End Sub
 
     <Fact>
+    Public Sub CopyLeftToRightGivesTheRightTankTheLeftReadings()
+        Using inst As New Instrument()
+            Dim page As WizFuel = OpenFuelPage(inst)
+            ' Left readings made falling; the right ones rise to 200.
+            Dim left = {page.LRdg1, page.LRdg2, page.LRdg3, page.LRdg4, page.LRdg5}
+            Dim right = {page.RRdg1, page.RRdg2, page.RRdg3, page.RRdg4, page.RRdg5}
+            For i As Integer = 0 To 4
+                left(i).Value = 107 - 23 * i
+            Next
+            page.RRdg5.Value = 200
+            Using b As New MessageBoxes()
+                page.btnLeftToRight.PerformClick()
+            End Using
+            Assert.Equal({107D, 84D, 61D, 38D, 15D}, right.Select(Function(r) r.Value).ToArray())
+            Assert.Equal(610S, EDM.Cfg.lvl_rht(2).rdg)
+            WizardForm.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnitsChangeConvertsTankSizes()
         Using inst As New Instrument()
             Dim page As WizFuel = OpenFuelPage(inst)
