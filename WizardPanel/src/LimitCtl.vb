@@ -32,9 +32,9 @@ Public Class LimitCtl
         Set(ByVal Value As Byte)
             m_Color = Value
             SelectColor(Value)
-            ' Only the low three bits pick the entry, and they must be 0 to 5, one for each of the
-            ' six list items.
-            Color.SelectedIndex = Value And 7
+            ' Only the low three bits pick the entry. SelectColor has set m_Color to it, Blue for 6
+            ' and 7, which name none of the six list items.
+            Color.SelectedIndex = m_Color
         End Set
     End Property
 
@@ -200,8 +200,8 @@ Public Class LimitCtl
     End Sub
 
     Private Sub Numeric_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Numeric.LostFocus
-        ' Pushes typed text into Value. Non-numeric text, or a value outside Minimum and Maximum,
-        ' makes this throw.
-        If CDbl(Numeric.Text) <> Numeric.Value Then Numeric.Value = CDec(Numeric.Text)
+        ' Pushes typed text into Value, kept within Minimum and Maximum. Text that is not a number
+        ' leaves Value as it is.
+        If IsNumeric(Numeric.Text) AndAlso CDbl(Numeric.Text) <> Numeric.Value Then Numeric.Value = Math.Min(Math.Max(CDec(Numeric.Text), Numeric.Minimum), Numeric.Maximum)
     End Sub
 End Class

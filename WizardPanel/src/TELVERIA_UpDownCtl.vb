@@ -36,24 +36,24 @@ Partial Public Class TELVERIA_UpDownCtl
     ''' <summary>
     ''' Trims to DecimalPlaces with Int, which rounds toward negative infinity: 12.3456 at 2 places
     ''' gives 12.34, and -1.255 gives -1.26. Any DecimalPlaces other than 1 to 3 trims to whole
-    ''' numbers. A scaled value beyond the Integer range throws on the assignment.
+    ''' numbers.
     ''' </summary>
     Private Function RoundUp(ByVal val As Double) As Double
         Select Case UpDownCtl.DecimalPlaces
             Case 3
-                Dim tmp As Integer = Int(val * 1000)
+                Dim tmp As Long = Int(val * 1000)
                 Return tmp / 1000
             Case 2
-                Dim tmp As Integer = Int(val * 100)
+                Dim tmp As Long = Int(val * 100)
                 Return tmp / 100
             Case 1
-                Dim tmp As Integer = Int(val * 10)
+                Dim tmp As Long = Int(val * 10)
                 Return tmp / 10
             Case 0
-                Dim tmp As Integer = Int(val)
+                Dim tmp As Long = Int(val)
                 Return tmp
             Case Else
-                Dim tmp As Integer = Int(val)
+                Dim tmp As Long = Int(val)
                 Return tmp
         End Select
     End Function
@@ -64,19 +64,19 @@ Partial Public Class TELVERIA_UpDownCtl
     Private Function RoundDown(ByVal val As Double) As Double
         Select Case UpDownCtl.DecimalPlaces
             Case 3
-                Dim tmp As Integer = Fix(val * 1000)
+                Dim tmp As Long = Fix(val * 1000)
                 Return tmp / 1000
             Case 2
-                Dim tmp As Integer = Fix(val * 100)
+                Dim tmp As Long = Fix(val * 100)
                 Return tmp / 100
             Case 1
-                Dim tmp As Integer = Fix(val * 10)
+                Dim tmp As Long = Fix(val * 10)
                 Return tmp / 10
             Case 0
-                Dim tmp As Integer = Fix(val)
+                Dim tmp As Long = Fix(val)
                 Return tmp
             Case Else
-                Dim tmp As Integer = Fix(val)
+                Dim tmp As Long = Fix(val)
                 Return tmp
         End Select
     End Function

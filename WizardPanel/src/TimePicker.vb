@@ -137,6 +137,7 @@ Public Class TimePicker
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         ' The clock stays stopped until the box loses focus for the first time.
         RunClock = False
+        MyBase.OnLoad(e)
     End Sub
 
     Private Sub m_TextBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_TextBox.Enter

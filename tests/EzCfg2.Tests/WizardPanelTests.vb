@@ -42,6 +42,9 @@ Public Class WizardPanelTests
             Assert.Equal(CByte(197), ctl.SelectedColor)
             ctl.ColorValue = Color.FromArgb(0, 0, 255)
             Assert.Equal(CByte(193), ctl.SelectedColor)
+            ' Low bits 6 and 7 name no entry and show Blue.
+            ctl.SelectedColor = 198
+            Assert.Equal(CByte(197), ctl.SelectedColor)
         End Using
     End Sub
 
@@ -60,6 +63,21 @@ Public Class WizardPanelTests
             ctl.Enabled = False
             Assert.True(ctl.HighOrLowLimit)
             Assert.Equal(Color.LightSteelBlue, list.BackColor)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LimitCtl_ClearedOrTooLargeNumberIsLeftInRange()
+        Using ctl As New WizardPanel.LimitCtl
+            Dim num As NumericUpDown = ctl.Controls("Numeric")
+            Dim onLostFocus As MethodInfo = GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic)
+            ctl.Maximum = 100
+            ctl.Value = 42
+            For Each typed As String In {"", "500"}
+                num.Controls.OfType(Of TextBox)().Single().Text = typed
+                onLostFocus.Invoke(num, {EventArgs.Empty})
+            Next
+            Assert.Equal(100.0, ctl.Value)
         End Using
     End Sub
 
@@ -110,6 +128,9 @@ Public Class WizardPanelTests
             whole.DecimalPlaces = 4
             whole.Maximum = 12.3456D
             Assert.Equal(12D, whole.Maximum)
+            ctl.DecimalPlaces = 3
+            ctl.Maximum = 3000000
+            Assert.Equal(3000000D, ctl.Maximum)
         End Using
     End Sub
 
@@ -160,9 +181,12 @@ Public Class WizardPanelTests
     Public Sub TimePicker_TypedTimeIsKeptWhenTheBoxIsLeft()
         Using frm As New Form, picker As New OpenPicker, other As New Button
             other.Top = 40
+            Dim loaded As Boolean = False
+            AddHandler picker.Load, Sub() loaded = True
             frm.Controls.Add(picker)
             frm.Controls.Add(other)
             frm.Show()
+            Assert.True(loaded)
             picker.Box.Focus()
             Pump(100)
             picker.Value = Today.AddHours(10)
