@@ -35,7 +35,7 @@ Public Class CalibrationTests
             Assert.True(EDM.Cal.Changed)
             ' Mono's spin box raises no Click: raised here.
             page.OATUpDown.Value = oat
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(page.OATUpDown, {EventArgs.Empty})
+            Raise(page.OATUpDown, "OnClick")
             Assert.True(inst.Received("$O+"))
             ' A second calibration counts its own four matching readings.
             Dim asked As Integer = inst.Commands().FindAll(Function(c) c = "$O?").Count

@@ -8,6 +8,16 @@ Friend Module Wizards
         w.ShowPage(idx)
         Return Pages(idx)
     End Function
+
+    ''' <summary>The control's event handler On<name> runs, as when the user causes the event.</summary>
+    Public Sub Raise(ctl As Control, onName As String)
+        GetType(Control).GetMethod(onName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Text typed into a spin box's edit field, not yet taken into its value.</summary>
+    Public Sub Type(box As UpDownBase, text As String)
+        box.Controls.OfType(Of TextBox)().Single().Text = text
+    End Sub
 End Module
 
 ''' <summary>

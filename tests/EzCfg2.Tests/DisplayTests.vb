@@ -9,19 +9,9 @@ Public Class DisplayTests
         Raise(ctl, "OnDoubleClick")
     End Sub
 
-    ' The control's event handler On<name> runs, as when the user causes the event.
-    Private Shared Sub Raise(ctl As Control, onName As String)
-        GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {EventArgs.Empty})
-    End Sub
-
     ' A left-button mouse event at height y on the control, as the user gives it.
     Private Shared Sub Mouse(ctl As Control, onName As String, y As Integer)
         GetType(Control).GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 20, y, 0)})
-    End Sub
-
-    ' Text typed into a spin box's edit field, not yet taken into its value.
-    Private Shared Sub Type(box As UpDownBase, text As String)
-        box.Controls.OfType(Of TextBox)().Single().Text = text
     End Sub
 
     ' The control paints itself, as on the screen.

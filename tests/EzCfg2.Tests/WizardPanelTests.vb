@@ -70,12 +70,11 @@ Public Class WizardPanelTests
     Public Sub LimitCtl_ClearedOrTooLargeNumberIsLeftInRange()
         Using ctl As New WizardPanel.LimitCtl
             Dim num As NumericUpDown = ctl.Controls("Numeric")
-            Dim onLostFocus As MethodInfo = GetType(Control).GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic)
             ctl.Maximum = 100
             ctl.Value = 42
             For Each typed As String In {"", "500"}
-                num.Controls.OfType(Of TextBox)().Single().Text = typed
-                onLostFocus.Invoke(num, {EventArgs.Empty})
+                Type(num, typed)
+                Raise(num, "OnLostFocus")
             Next
             Assert.Equal(100.0, ctl.Value)
         End Using
